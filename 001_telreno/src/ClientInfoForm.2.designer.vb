@@ -1,0 +1,53 @@
+Partial Class ClientInfoForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ed비고 As System.Windows.Forms.TextBox
+    Friend WithEvents ed사업자번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed상호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed사업장주소 As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents ed사업장상가명_동 As System.Windows.Forms.TextBox
+    Friend WithEvents btn사업장우편번호 As System.Windows.Forms.Button
+    Friend WithEvents ed사업장우편번호 As System.Windows.Forms.TextBox
+    Friend WithEvents spread거래처마스터 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread거래처마스터_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents ed상가명_동 As System.Windows.Forms.TextBox
+    Friend WithEvents ed상품DC율 As System.Windows.Forms.TextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents ed기초외상매입금액 As System.Windows.Forms.TextBox
+    Friend WithEvents ed기초외상매출금액 As System.Windows.Forms.TextBox
+    Friend WithEvents schk사업자 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents ed기초카드외상매출금액 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents btn검색 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents UltraPrintDocument1 As Infragistics.Win.Printing.UltraPrintDocument
+    Friend WithEvents btnAppend As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnWrite As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents ed자료개수 As System.Windows.Forms.TextBox
+    Friend WithEvents ed최대개수 As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents pm폐기 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm영구삭제 As System.Windows.Forms.MenuItem
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents ed여신한도액 As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents ed여신일수 As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents ed결제계좌 As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents ed예금주 As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class DatabaseSettingsForm
+	Inherits System.Windows.Forms.Form
+
+	Friend WithEvents Label20 As System.Windows.Forms.Label
+	Friend WithEvents ed전자우편 As System.Windows.Forms.TextBox
+	Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents UltraLabel2 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents chkDB생성포함 As System.Windows.Forms.CheckBox
+    Friend WithEvents llb기존만상DB연결하기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents btn기본값 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents utp플러그인인증 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents edG마켓인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents btnG마켓인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraLabel4 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel5 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed다나와인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn다나와인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ed에누리인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn에누리인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents llb만상DB분리하기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb자료복원 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llbDB서버암호보기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents pmDB서버암호변경 As System.Windows.Forms.MenuItem
+    Friend WithEvents pmDB서버포트변경 As System.Windows.Forms.MenuItem
+    Friend WithEvents lbDB서버암호 As System.Windows.Forms.Label
+    Friend WithEvents lbDB서버포트 As System.Windows.Forms.Label
+    Friend WithEvents llbDB서버포트보기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb분리DB파일명변경 As System.Windows.Forms.LinkLabel
+    Friend WithEvents UltraLabel6 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents utp상품분류 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents ed독립몰인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel7 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed디어몰인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn독립몰인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn디어몰인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents llb인증키요청 As System.Windows.Forms.LinkLabel
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents spread상품마스터_가져오기 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품마스터_가져오기_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents edDB명_상품마스터_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents edDB소유자_상품마스터_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents ed테이블명_상품마스터_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents spread상품분류_가져오기 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품분류_가져오기_Sheet1 As FarPoint.Win.Spread.SheetView
+End Class

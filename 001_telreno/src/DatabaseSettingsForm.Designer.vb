@@ -1,0 +1,56 @@
+Partial Class DatabaseSettingsForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkDB분리_거래처마스터 As System.Windows.Forms.CheckBox
+    Friend WithEvents edDB명_거래처마스터 As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents edDB소유자_거래처마스터 As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents ed테이블명_거래처마스터 As System.Windows.Forms.TextBox
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ed사업자번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed상호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed대표자 As System.Windows.Forms.TextBox
+    Friend WithEvents ed우편번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed주소 As System.Windows.Forms.TextBox
+    Friend WithEvents ed업태 As System.Windows.Forms.TextBox
+    Friend WithEvents ed업종 As System.Windows.Forms.TextBox
+    Friend WithEvents ed주요품목 As System.Windows.Forms.TextBox
+    Friend WithEvents ed홈페이지 As System.Windows.Forms.TextBox
+    Friend WithEvents ed전화 As System.Windows.Forms.TextBox
+    Friend WithEvents ed긴급전화 As System.Windows.Forms.TextBox
+    Friend WithEvents ed팩스 As System.Windows.Forms.TextBox
+    Friend WithEvents ed비고 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents edDB_UID As System.Windows.Forms.TextBox
+    Friend WithEvents edDB_PWD As System.Windows.Forms.TextBox
+    Friend WithEvents btn테이블생성 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn연결테스트 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents btn확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn취소 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn적용 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents spread지역환경 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread지역환경_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents spread공용환경 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread공용환경_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents edDB_포트 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents SettingsTabControl As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents utp회사정보 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp지역환경 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp공용환경 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp상품마스터 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp거래처마스터 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp사용자인증 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents UltraLabel3 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class EmployeeMasterForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cb직원사용권한 As System.Windows.Forms.ComboBox
+    Friend WithEvents dt직원입사일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed사용자아이디 As System.Windows.Forms.TextBox
+    Friend WithEvents ed사용자암호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원명 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원직급 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원직책 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원부서 As System.Windows.Forms.TextBox
+    Friend WithEvents dt직원퇴사일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed직원주민번호 As System.Windows.Forms.TextBox
+    Friend WithEvents dt직원생일 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed직원전화번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원긴급연락처 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원우편번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원주소 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원전자우편 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원급여통장 As System.Windows.Forms.TextBox
+    Friend WithEvents ed직원비고 As System.Windows.Forms.TextBox
+    Friend WithEvents spread직원마스터 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents chk직원재직여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents rb전체 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb재직 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb퇴사 As System.Windows.Forms.RadioButton
+    Friend WithEvents pm삭제 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm추가 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm조회 As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents btnAppend As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnWrite As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents UltraPrintDocument1 As Infragistics.Win.Printing.UltraPrintDocument
+    Friend WithEvents dt등록일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents ed등록자 As System.Windows.Forms.TextBox
+    Friend WithEvents ed수정자 As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents dt수정일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed폐기자 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents dt폐기일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents pnl검색조건 As System.Windows.Forms.GroupBox
+    Friend WithEvents btn신규번호 As Infragistics.Win.Misc.UltraButton
+End Class

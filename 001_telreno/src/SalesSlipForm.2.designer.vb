@@ -1,0 +1,66 @@
+Partial Class SalesSlipForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pm위탁출고 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm재고조정 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.MenuItem
+    Friend WithEvents ContextMenu2 As System.Windows.Forms.ContextMenu
+    Friend WithEvents pm전표수정 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm전표조회 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm전표폐기 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm수정전전표조회 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm속성 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents chk폐기여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents btn일괄수정 As System.Windows.Forms.Button
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents dt시작일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btn검색 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents BottomStatusBar As System.Windows.Forms.StatusBar
+    Friend WithEvents dt거래일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ToolbarManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents llb은행금액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb카드금액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb어음금액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents chk운반비 As System.Windows.Forms.CheckBox
+    Friend WithEvents uscb전표종류 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents ucb전표종류 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents pm거래처원장 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm현금출납장 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm은행계좌잔액 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm분개장 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm신용카드잔액 As System.Windows.Forms.MenuItem
+    Friend WithEvents pnl검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents chk매출손익 As System.Windows.Forms.CheckBox
+    Friend WithEvents ed매출손익2 As System.Windows.Forms.TextBox
+    Friend WithEvents ed매출손익 As System.Windows.Forms.TextBox
+    Friend WithEvents lb매출손익2 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익 As System.Windows.Forms.Label
+    Friend WithEvents chk세액 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk검색어공백분리 As System.Windows.Forms.CheckBox
+    Friend WithEvents pnl고급검색 As System.Windows.Forms.Panel
+    Friend WithEvents rb검색어AND As System.Windows.Forms.RadioButton
+    Friend WithEvents rb검색어OR As System.Windows.Forms.RadioButton
+    Friend WithEvents chk품목검색 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk고급검색 As System.Windows.Forms.CheckBox
+    Friend WithEvents schk등록일자 As System.Windows.Forms.CheckBox
+    Friend WithEvents schk수정일자 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb영업담당자 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents ed고객담당자 As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents chkToolTip As System.Windows.Forms.CheckBox
+    Friend WithEvents lb매출손익3 As System.Windows.Forms.Label
+    Friend WithEvents ed매출손익3 As System.Windows.Forms.TextBox
+
+End Class

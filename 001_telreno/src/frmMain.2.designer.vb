@@ -1,0 +1,64 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ed사내게시판_제목 As System.Windows.Forms.TextBox
+    Friend WithEvents ed사내게시판_폐기자 As System.Windows.Forms.TextBox
+    Friend WithEvents ed사내게시판_폐기일시 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents ed사내게시판_완료일시 As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents dt사내게시판_예정일시 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents chk사내게시판_항상표시 As System.Windows.Forms.CheckBox
+    Friend WithEvents btn사내게시판_갱신 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn사내게시판_추가 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents pnlUpdateInfo As System.Windows.Forms.Panel
+    Friend WithEvents lbUpdateInfo As System.Windows.Forms.Label
+    Friend WithEvents ExplorerBar As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+    Friend WithEvents llb만상고객지원 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb만상공지사항보기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents pnl사내게시판_검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents pnl사내게시판_제목 As System.Windows.Forms.Panel
+    Friend WithEvents pnl라이센스안내 As System.Windows.Forms.Panel
+    Friend WithEvents ed라이센스안내 As System.Windows.Forms.RichTextBox
+    Friend WithEvents edNoticeContents As System.Windows.Forms.RichTextBox
+    Friend WithEvents pnl작업상태_검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents llb업데이트검사 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb다른ID로그인 As System.Windows.Forms.LinkLabel
+    Friend WithEvents UltraLabel2 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed단가소수점 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel3 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed수량소수점 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel4 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed금액소수점 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lbNotice2 As System.Windows.Forms.Label
+    Friend WithEvents llb우편번호 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb거래처 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb인증키요청 As System.Windows.Forms.LinkLabel
+    Friend WithEvents pm사내게시판_추가_초기화포함 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents dt시작일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents dt종료일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents dt시작일자_작업로그 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btn검색_작업로그 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ed검색어_작업로그 As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents dt종료일자_작업로그 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents spread작업로그 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread작업로그_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents pnl작업로그_검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents ed작업내용_작업로그 As System.Windows.Forms.RichTextBox
+    Friend WithEvents Splitter3 As System.Windows.Forms.Splitter
+    Friend WithEvents ed최대개수_작업로그 As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents UltraLabel15 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed계산서소수점 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel18 As Infragistics.Win.Misc.UltraLabel
+End Class
