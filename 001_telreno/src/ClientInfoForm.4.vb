@@ -10,8 +10,8 @@ Partial Public Class ClientInfoForm
 									 "담당자명", "담당자긴급전화", "전화", "긴급전화", "팩스", "상가명_동", "외상잔액", _
 									 "주소", "사업장우편번호", "사업장주소", "업태", "업종", "ID"}
 
-    Private m_strCallerID As String = ""                    'Caller ID
-	Private m_b오류발생 As Boolean = False          'Flag 변수.
+    Friend m_strCallerID As String = ""                    'Caller ID
+	Friend m_b오류발생 As Boolean = False          'Flag 변수.
 	Private m_str작업종류 As String = DbManager.cls작업종류.조회     '현재 작업이 어떤 상황인지 가리킴 - 처음은 조회
     Private m_str거래처구분 As String = ""          '거래처구분
     Private m_str거래처구분명 As String = ""        '거래처구분명

@@ -90,23 +90,31 @@ Partial Public Class CustomerLedgerForm
     Friend WithEvents pnl잔액확인 As System.Windows.Forms.Panel
 #End Region
 
-    Public strFieldArray() As String
+    Public strFieldArray() As String = {"거래일자", "전표번호", "이전전표번호", "전표종류", "적요", "수량", "단가", "합계금액", "결제방법", "거래금액", "외상매출금", "외상매입금", _
+        "외상매출금차변", "외상매출금대변", "외상매출잔액", "카드외상매출금차변", "카드외상매출금대변", "카드외상매출잔액", "외상매입금차변", "외상매입금대변", "외상매입잔액", "외상잔액", _
+        "이전거래일자", "이전전표종류", "ID", "행구분"}
     Public m_strCallerID As String
     Public m_b오류발생 As Boolean
     Public m_str거래처코드, m_str거래처명, m_str거래처상호 As String
-    Private m_외상잔액 As cls누계금액
-    Private m_cls거래처원장 As cls거래처원장
-    Private m_cls거래처마스터 As cls거래처마스터
-    Private m_cls검색조건 As cls거래처원장검색조건
+    Private m_외상잔액 As New cls누계금액
+    Private m_cls거래처원장 As New cls거래처원장("")
+    Private m_cls거래처마스터 As New cls거래처마스터("")
+    Private m_cls검색조건 As New cls거래처원장검색조건
     Private m_bDoEvents As Boolean
-    Private m_사용권한 As cls사용권한
-    Private m_여신 As cls거래처여신한도
-    Private m_수금예정액 As cls수금예정액
+    Private m_사용권한 As New cls사용권한("")
+    Private m_여신 As New cls거래처여신한도("")
+    Private m_수금예정액 As New cls수금예정액
 
     ''' <summary>
     ''' When set, the start date is left equal to the end date instead of the first of the month.
     ''' </summary>
     Protected m_b당일기간 As Boolean
+
+    Public Sub New(ByVal b당일기간 As Boolean)
+        MyBase.New()
+        InitializeComponent()
+        m_b당일기간 = b당일기간
+    End Sub
 
     ''' <summary>
     ''' The two kinds of running total are mutually exclusive. Combined sales/purchase totals (10,
@@ -485,21 +493,21 @@ Partial Public Class CustomerLedgerForm
     Private data_step As Single
     Private page_no As Integer
 
-    Private pen As System.Drawing.Pen
+    Private pen As New System.Drawing.Pen(System.Drawing.Color.Black)
     Private font1 As System.Drawing.Font
-    Private font제목 As System.Drawing.Font
-    Private font거래처 As System.Drawing.Font
-    Private font전화 As System.Drawing.Font
-    Private font자료타이틀 As System.Drawing.Font
+    Private font제목 As New System.Drawing.Font("굴림", FSIZE_제목, FontStyle.Bold Or FontStyle.Underline, GraphicsUnit.Millimeter)
+    Private font거래처 As New System.Drawing.Font("돋움", FSIZE_거래처, FontStyle.Regular, GraphicsUnit.Millimeter)
+    Private font전화 As New System.Drawing.Font("돋움", FSIZE_전화, FontStyle.Regular, GraphicsUnit.Millimeter)
+    Private font자료타이틀 As New System.Drawing.Font("굴림", FSIZE_자료타이틀, FontStyle.Regular, GraphicsUnit.Millimeter)
     Private font자료 As System.Drawing.Font
-    Private font상품 As System.Drawing.Font
-    Private font상호 As System.Drawing.Font
-    Private font페이지 As System.Drawing.Font
-    Private fontDemo As System.Drawing.Font
+    Private font상품 As New System.Drawing.Font("굴림", FSIZE_상품, FontStyle.Regular, GraphicsUnit.Millimeter)
+    Private font상호 As New System.Drawing.Font("돋움", FSIZE_상호, FontStyle.Regular, GraphicsUnit.Millimeter)
+    Private font페이지 As New System.Drawing.Font("돋움", FSIZE_페이지, FontStyle.Regular, GraphicsUnit.Millimeter)
+    Private fontDemo As New System.Drawing.Font("굴림", FSIZE_DEMO, FontStyle.Regular, GraphicsUnit.Millimeter)
 
-    Private brush As System.Drawing.SolidBrush
+    Private brush As New System.Drawing.SolidBrush(System.Drawing.Color.Black)
     Private lgBrush As System.Drawing.SolidBrush
-    Private demoBrush As System.Drawing.SolidBrush
+    Private demoBrush As New System.Drawing.SolidBrush(System.Drawing.Color.LightPink)
 
 #Region "update_log"
     Private m_bFirstRun As Boolean

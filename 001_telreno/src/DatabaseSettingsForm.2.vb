@@ -4,13 +4,13 @@ Imports System.Drawing.Printing
 Partial Public Class DatabaseSettingsForm
     Inherits System.Windows.Forms.Form
 
-    Private m_strCallerID As String = ""
-    Private m_b오류발생 As Boolean = False
+    Friend m_strCallerID As String = ""
+    Friend m_b오류발생 As Boolean = False
     Private m_bModified As Boolean = False
-    Private m_bFirstRun As Boolean = False
+    Friend m_bFirstRun As Boolean = False
     Private m_bCanLoadConfig As Boolean = True
     Private m_bInitLocalConfig As Boolean = True
-    Private m_bAutoCreateDBTable As Boolean = False
+    Friend m_bAutoCreateDBTable As Boolean = False
     Private m_bSuccess As Boolean = False
     Private m_bDoEvents As Boolean = False
     Private m_상품필드 As New cls상품마스터_필드정보()

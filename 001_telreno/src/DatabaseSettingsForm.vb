@@ -103,7 +103,6 @@ Partial Public Class DatabaseSettingsForm
     ''' The parentheses only group the literal, so this is a plain String constant. Its text says
     ''' that a key request is sent automatically when a plugin is bought online.
     ''' </summary>
-    Private Const cMSG_플러그인_인증키요청 = ("만상 플러그인은 온라인상에서 플러그인을 구입하시면 자동으로 인증키 요청이 실행됩니다.")
 
 #Region "환경설정 ToolTip"
 

@@ -33,7 +33,7 @@ Partial Public Class ProductMasterForm
     '프로그램에서 사용되는 변수 선언
     '---------------------------------------------------
     '<**변수설명**>
-    Dim m_b오류발생 As Boolean = False 'True:insert,FALSE:UPDATE
+    Friend m_b오류발생 As Boolean = False 'True:insert,FALSE:UPDATE
     Dim m_str검색어 As String = ""
     Dim m_bDoEvents As Boolean = False
     Dim m_cls상품 As cls상품마스터 = New cls상품마스터("")

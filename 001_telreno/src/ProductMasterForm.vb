@@ -53,6 +53,31 @@ Partial Class ProductMasterForm
     ''' </summary>
     Private Const 행자료_개수 As Integer = 20
 
+    '스프레드 spread상품마스터 컬럼 순서 (ID = SEQ 컬럼 = 행자료_개수)
+    Enum COL_LIST
+        상품분류명 = 0
+        상품코드
+        상품제조사
+        상품모델명
+        상품명
+        상품규격
+        상품단위
+        상품설명
+        매입가격세액포함여부
+        매입가격
+        매출가격세액포함여부
+        상품도매출가격
+        상품소매출가격
+        매출가격3
+        매출가격4
+        매출가격5
+        기초매입가격
+        상품기초재고
+        상품현재고
+        상품분류코드
+        ID
+    End Enum
+
     Private components As System.ComponentModel.IContainer
 
     Private Shared 검색_bRun As Boolean = False

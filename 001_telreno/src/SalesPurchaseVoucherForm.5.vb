@@ -25,10 +25,10 @@ Partial Public Class SalesPurchaseVoucherForm
     , "", "" _
     }
 
-    Private m_str작업종류 As String = ""
-    Private m_strCallerID As String = ""
-    Private m_전표번호 As Integer = 0
-    Private m_str전표종류 As String = ""
+    Public m_str작업종류 As String = ""
+    Public m_strCallerID As String = ""
+    Public m_전표번호 As Integer = 0
+    Public m_str전표종류 As String = ""
     Private m_str전표종류2 As String = ""
     Private m_str거래처코드 As String = ""
     Private m_str거래처명 As String = ""
@@ -45,7 +45,7 @@ Partial Public Class SalesPurchaseVoucherForm
 
     Private m_사용권한 As cls사용권한 = New cls사용권한("")
 
-    Private m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
     Private m_bDoEvents As Boolean = False
     Private m_bIsFirstTime As Boolean = True
 

@@ -525,4 +525,94 @@ Partial Public Class SalesPurchaseVoucherForm
         End Try
     End Sub
     '======================================================================================
+    ''' <summary>
+    ''' Alt+1 / llb거래처: the customer's recent dealings, in 5610 for this customer over the last month.
+    ''' </summary>
+    Private Sub process거래처최근거래내역조회()
+        Try
+            If m_전표.거래처코드 = "" Then Exit Sub
+            Dialog.EnsureDialog5610()
+            With Dialog.Dialog5610
+                .m_strCallerID = cls공통.getScrId(ScreenId)
+                .m_dt시작일자 = Date.Now.AddMonths(-1)
+                .m_dt종료일자 = Date.Now
+                .m_str거래처코드 = m_전표.거래처코드
+                .m_str거래처명 = m_전표.거래처명
+                .Show()
+                If Not .m_b오류발생 Then .Focus()
+            End With
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Alt+2 / llb외상잔액: opens 5310 거래처원장 for this voucher's customer, as 2100 does.
+    ''' </summary>
+    Private Sub process거래처거래처원장조회()
+        Dim dlg5310 As CustomerLedgerForm
+        Try
+            If m_전표.거래처코드 = "" Then Exit Sub
+            dlg5310 = New CustomerLedgerForm(True)
+            With dlg5310
+                .m_strCallerID = cls공통.getScrId(ScreenId)
+                .m_str거래처코드 = m_전표.거래처코드
+                .m_str거래처명 = m_전표.거래처명
+                .m_str거래처상호 = ""
+                .Show()
+            End With
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Registers the purchase tax invoice received for the saved 매입 voucher in 계산서발행대장 (kind 5),
+    ''' so that 5210 lists it and 2100 shows the voucher as registered.
+    ''' </summary>
+    Private Sub process매입계산서()
+        Dim 거래처자료 As New cls거래처마스터("")
+        Dim 발행대장 As New cls계산서발행대장
+        Try
+            If 거래처자료.get레코드(m_전표.거래처코드) = False Then Exit Sub
+            With 발행대장
+                .init레코드()
+                .등록일자 = m_전표.거래일자
+                .계산서종류 = cls계산서종류.매입세금계산서
+                .거래처코드 = m_전표.거래처코드
+                .사업자번호 = 거래처자료.사업자번호
+                .상호 = 거래처자료.상호
+                .대표자성명 = 거래처자료.대표자명
+                .사업장주소 = 거래처자료.사업장주소
+                .업태 = 거래처자료.업태
+                .종목 = 거래처자료.업종
+                .합계공급가액 = m_전표.공급가액
+                .합계세액 = m_전표.부가세
+                .합계금액 = m_전표.합계금액
+                .현금 = m_전표.현금금액
+                .어음 = m_전표.어음금액
+                .외상미수금 = m_전표.외상금액
+                ' Receipt when nothing is left on credit, as the sales invoice marks 영수/청구.
+                .영수여부 = IIf(.외상미수금 = 0, "Y", "N")
+                .거래일자 = m_전표.거래일자
+                .전표번호 = m_전표.전표번호
+                .write레코드(ScreenId, cls기록종류.추가)
+            End With
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Drops the voucher's invoice entries (and their item lines). Callers run it inside their own
+    ''' transaction (b트랜잭션 False), so an error is left to them to roll back.
+    ''' </summary>
+    Private Sub process매출계산서발행대장삭제(ByVal dt거래일자 As Date, ByVal n전표번호 As Integer, ByVal b트랜잭션 As Boolean)
+        Call New cls계산서발행대장().delete레코드BY전표번호(dt거래일자, n전표번호)
+    End Sub
+
+    Private Sub process매입계산서발행대장삭제(ByVal dt거래일자 As Date, ByVal n전표번호 As Integer, ByVal b트랜잭션 As Boolean)
+        Call process매출계산서발행대장삭제(dt거래일자, n전표번호, b트랜잭션)
+    End Sub
+    '======================================================================================
 End Class

@@ -35,7 +35,7 @@ Partial Public Class SalesSlipForm
     ''' Holds the slip from the most recently loaded list row. The print and ledger actions
     ''' overwrite it before using it.
     ''' </summary>
-    Private m_전표 As cls전표 = New cls전표("")     ' <spread전표리스트> 리스트의 전표정보를 표시하기위해 멤버 정의함
+    Friend m_전표 As cls전표 = New cls전표("")     ' <spread전표리스트> 리스트의 전표정보를 표시하기위해 멤버 정의함
     Private m_계정일계 As cls계정일계 = New cls계정일계("")
     Private m_검색조건 As cls전표검색조건 = New cls전표검색조건()
     Private m_사용권한 As cls사용권한 = New cls사용권한("")

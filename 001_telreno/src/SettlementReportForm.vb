@@ -9,6 +9,9 @@ Partial Public Class SettlementReportForm
     Public Const ROW_실적_경상이익 As Integer = 13
 #Region "Private Variables"
     Public m_str작업종류 As String
+    Public m_strCallerID As String = ""
+    Public m_dt기준일 As Date
+    Public m_b오류발생 As Boolean = False
     Private m_cls결산보고서 As 결산보고서.cls결산보고서
     Private m_bDoEvents As Boolean
     Private m_사용권한 As cls사용권한
@@ -568,6 +571,76 @@ Partial Public Class SettlementReportForm
         Cursor = Cursors.Default
 
         Me.m_bDoEvents = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Shows the report for m_dt기준일: a daily report ("1") covers that day, a monthly one ("2") its
+    ''' whole month, as frmMain's 작업통계 does; 집계및표시 compares it with the day or month before.
+    ''' </summary>
+    Private Sub SettlementReportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Me.Text = Me.SCR_ID
+            Me.m_사용권한 = New cls사용권한(Me.SCR_ID)
+            Me.m_사용권한.화면번호 = cls공통.getScrId(Me.SCR_ID)
+            Me.m_사용권한.사용자아이디 = g_작업환경.작업자아이디
+            If Me.m_사용권한.read사용권한레코드() AndAlso Me.m_사용권한.have거부권한() Then
+                Throw New System.Exception("이 기능은 사용할 수 없습니다. 프로그램 관리자에게 문의하여 주십시오.")
+            End If
+            Me.m_cls결산보고서 = New 결산보고서.cls결산보고서
+            Me.m_cls결산보고서.보고서종류 = Me.m_str작업종류
+            Me.전일시재 = New 결산보고서.cls시재
+            Me.전일실적 = New 결산보고서.cls결산실적
+            Me.dt시작일자.Value = Me.m_dt기준일
+            Me.dt종료일자.Value = Me.m_dt기준일
+            If Me.m_str작업종류 = "2" Then
+                Me.dt시작일자.Value = New Date(Me.m_dt기준일.Year, Me.m_dt기준일.Month, 1)
+                Me.dt종료일자.Value = Me.dt시작일자.Value.AddMonths(1).AddDays(-1)
+            End If
+            Me.rb일.Checked = (Me.m_str작업종류 = "1")
+            Me.rb월.Checked = (Me.m_str작업종류 = "2")
+            Call 집계및표시()
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(Me.SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
+        Me.m_bDoEvents = True
+    End Sub
+
+    Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If Not m_bDoEvents Then Exit Sub
+        Select Case e.Tool.Key
+            Case "새로고치기" : Call 집계및표시()
+            Case "매출원가재계산" : Call 집계및표시(True)
+            Case "닫기" : Me.Close()
+        End Select
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+
+        '이 호출은 Windows Form 디자이너에 필요합니다.
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Blanks every number cell, so the designer's sample figures and rows a run leaves unfilled
+    ''' (those gated by have모든권한) show empty. Header texts and check boxes stay.
+    ''' </summary>
+    Private Function initSpread() As Boolean
+        Try
+            With Me.spread결산.ActiveSheet
+                For r As Integer = 0 To .RowCount - 1
+                    For c As Integer = 0 To .ColumnCount - 1
+                        If TypeOf .Cells(r, c).CellType Is FarPoint.Win.Spread.CellType.NumberCellType Then .Cells(r, c).Text = ""
+                    Next
+                Next
+            End With
+        Catch ex As Exception
+            disErrMsg(Me.SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Return False
+        End Try
         Return True
     End Function
 End Class

@@ -84,6 +84,12 @@ Partial Public Class TradeStatementForm
     Private font고객담당자 As New Drawing.Font("굴림", 3.0, FontStyle.Regular, GraphicsUnit.Millimeter)
     Private font작업자 As New Drawing.Font("굴림", 2.5, FontStyle.Regular, GraphicsUnit.Millimeter)
     Private font만상 As New Drawing.Font("굴림", 60.0, FontStyle.Bold, GraphicsUnit.Millimeter)
+    ''' <summary>
+    ''' Item-row fonts, made by initMe at FSIZE_품명/수량/단가/금액 in the configured typeface.
+    ''' </summary>
+    Private font품명, font수량, font단가, font금액 As Drawing.Font
+    Private m_수량합계 As Double = 0
+    Private m_str인감File As String = ""
 
     ''' <summary>
     ''' Printing sets Landscape only. This field is not applied to the page settings here.
@@ -130,6 +136,75 @@ Partial Public Class TradeStatementForm
             components.Dispose()
         End If
         MyBase.Dispose(disposing)
+    End Sub
+
+    Public Sub set거래명세서(ByVal 거래명세서 As cls거래명세서)
+        m_cls거래명세서.copyFrom(거래명세서)
+    End Sub
+
+    ''' <summary>
+    ''' Prepares the form for the statement given by set거래명세서 (licence marks, paper kind and margins,
+    ''' fonts, the voucher's item lines) and prints it, then marks the voucher's statement as printed.
+    ''' m_b오류발생 tells the caller whether it failed.
+    ''' </summary>
+    Public Sub initMe()
+        Try
+            m_b오류발생 = False
+            m_bValidPrint = g_작업환경.환경설정.valid인증키(g_작업환경) And Mid(g_작업환경.회사정보.사업자번호, 1, 3) <> cls환경설정.getZero3()
+            m_bValidPrint2 = m_bValidPrint
+            m_strDemoPrint = cls환경설정.getDCN()
+
+            With g_작업환경
+                If .거래명세서_출력양식종류 = cls거래명세서_출력양식종류.백지 Then
+                    m_nPaperKind = 1
+                    base_x = mm2unit(.거래명세서_여백_왼쪽)
+                    base_y = mm2unit(.거래명세서_여백_위쪽)
+                Else
+                    base_x = mm2unit(.거래명세서_양식지여백_왼쪽)
+                    base_y = mm2unit(.거래명세서_양식지여백_위쪽)
+                End If
+                If .거래명세서_글꼴크기 > 0 Then
+                    FSIZE_품명 = .거래명세서_글꼴크기
+                    FSIZE_단가 = .거래명세서_글꼴크기
+                    FSIZE_금액 = .거래명세서_글꼴크기
+                End If
+                If .거래명세서_수량글꼴크기 > 0 Then FSIZE_수량 = .거래명세서_수량글꼴크기
+                Dim s글꼴 As String = "굴림"
+                If Trim(.거래명세서_글꼴이름) <> "" Then s글꼴 = Trim(.거래명세서_글꼴이름)
+                font품명 = New Drawing.Font(s글꼴, CSng(FSIZE_품명), FontStyle.Regular, GraphicsUnit.Millimeter)
+                font수량 = New Drawing.Font(s글꼴, CSng(FSIZE_수량), FontStyle.Regular, GraphicsUnit.Millimeter)
+                font단가 = New Drawing.Font(s글꼴, CSng(FSIZE_단가), FontStyle.Regular, GraphicsUnit.Millimeter)
+                font금액 = New Drawing.Font(s글꼴, CSng(FSIZE_금액), FontStyle.Regular, GraphicsUnit.Millimeter)
+            End With
+
+            With m_cls거래명세서
+                ed거래처코드.Text = .거래처코드
+                ed거래처명.Text = .거래처명
+                ed전화.Text = .전화
+                ed긴급전화.Text = .긴급전화
+                ed주소.Text = .주소
+                ' 비고 (column 13) is loaded because the print skips "/조립부품" rows by it.
+                If Not .loadSpread거래명세서(ScreenId, spread거래명세서, .거래일자, CInt(.전표번호), True) Then
+                    m_b오류발생 = True
+                    Exit Sub
+                End If
+            End With
+
+            m_nCurrentRow = 0
+            page_no = 1
+            m_수량합계 = 0
+            process인쇄_양식지()
+
+            If g_작업환경.패치_전표_명세서출력여부 Then
+                Dim 전표 As New cls전표(ScreenId)
+                전표.거래일자 = CDate(m_cls거래명세서.거래일자)
+                전표.전표번호 = CInt(m_cls거래명세서.전표번호)
+                전표.update명세서출력여부("Y")
+            End If
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 
 #Region "공통함수 모음"

@@ -10,7 +10,7 @@ Partial Public Class TradeStatementForm
     ''' m_nCurrentRow and page_no carry the position between calls, and item rows continue from
     ''' the saved cursor.
     ''' </summary>
-    Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As PrintPageEventArgs)
+    Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As PrintPageEventArgs) Handles UltraPrintDocument1.PrintPage
         Dim sFont As Font = Nothing
         Dim td_s As Single = 0
         Dim f마지막행위치 As Single = 0

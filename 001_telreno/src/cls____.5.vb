@@ -89,6 +89,20 @@ Public Class cls작업환경
     Private m_bLoaded화면리스트 As Boolean
 
     ''' <summary>
+    ''' Creates the settings, company, update-history and field-info objects that the settings
+    ''' reads (check환경설정, getDBConfig) fill.
+    ''' </summary>
+    Public Sub New()
+        환경설정 = New cls환경설정
+        회사정보 = New cls회사정보
+        m_cls업데이트이력 = New cls업데이트이력
+        m_cls상품마스터_필드정보 = New cls상품마스터_필드정보
+        m_cls상품마스터_필드정보_가져오기 = New cls상품마스터_필드정보_가져오기
+        m_cls거래처마스터_필드정보 = New cls거래처마스터_필드정보
+        m_cls상품분류_필드정보_가져오기 = New cls상품분류_필드정보_가져오기
+    End Sub
+
+    ''' <summary>
     ''' Needs oleConn to be set. Any earlier command and open reader are dropped first.
     ''' </summary>
     Private Sub setCmd()

@@ -4,6 +4,7 @@ Option Explicit On
 
 Imports System.Data.Odbc
 Imports System.Security.Cryptography
+Imports 거래처외상잔액Columns = telreno.SupplierBalanceForm.COL_LIST
 
 Partial Public Class cls거래처원장
 

@@ -25,7 +25,7 @@ Partial Public Class cls매입매출장
             odbcCmd.ExecuteNonQuery()
 
 
-            Select Case Common.g_작업환경.DB종류()
+            Select Case Common.g_작업환경.DB종류
                 Case "MDB"
                     sql수량 = "iif(입출.전표종류='" & telreno.cls전표종류.매출 & "'"
                     sql수량 = sql수량 & " or 입출.전표종류='" & telreno.cls전표종류.AS선출고 & "',"

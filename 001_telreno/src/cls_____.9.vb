@@ -546,4 +546,12 @@ Partial Public Class cls매입매출장
         DbManager.resetodbcCmd(cmd구매, rs구매)
         Return rtn
     End Function
+
+    '검색조건.재고종류 값: 상품(일반재고), AS, 데모, 수탁 재고
+    Public Class cls재고종류
+        Public Const 상품 As String = "0"
+        Public Const AS상품 As String = "1"
+        Public Const 데모상품 As String = "2"
+        Public Const 수탁상품 As String = "3"
+    End Class
 End Class

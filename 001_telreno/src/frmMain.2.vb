@@ -13,7 +13,6 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Passed to getScrId as the config section for this window and to disErrMsg in error reports.
     ''' </summary>
-    Public Const ScreenId As String = "0001-만상"
 
 #Region " Windows Form 디자이너에서 생성한 코드 "
 
@@ -221,22 +220,22 @@ Partial Public Class frmMain
         Dim lPos As Integer
         ' A saved left or top that is negative or past the primary screen's size is reset to 0, so
         ' the window never opens off that screen.
-        lPos = CInt(cls환경설정.getConfigString만상폴더("Left", cls공통.getScrId(ScreenId)))
+        lPos = CInt(Val(cls환경설정.getConfigString만상폴더("Left", cls공통.getScrId(ScreenId))))
         If lPos < 0 Then lPos = 0
         If lPos >= Screen.PrimaryScreen.Bounds.Width Then lPos = 0
         Me.Left = lPos
 
-        lPos = CInt(cls환경설정.getConfigString만상폴더("Top", cls공통.getScrId(ScreenId)))
+        lPos = CInt(Val(cls환경설정.getConfigString만상폴더("Top", cls공통.getScrId(ScreenId))))
         If lPos < 0 Then lPos = 0
         If lPos >= Screen.PrimaryScreen.Bounds.Height Then lPos = 0
         Me.Top = lPos
 
-        lPos = CInt(cls환경설정.getConfigString만상폴더("Width", cls공통.getScrId(ScreenId)))
+        lPos = CInt(Val(cls환경설정.getConfigString만상폴더("Width", cls공통.getScrId(ScreenId))))
         ' A missing or non-positive size falls back to 984 x 644.
         If lPos <= 0 Then lPos = 984
         Me.Width = lPos
 
-        lPos = CInt(cls환경설정.getConfigString만상폴더("Height", cls공통.getScrId(ScreenId)))
+        lPos = CInt(Val(cls환경설정.getConfigString만상폴더("Height", cls공통.getScrId(ScreenId))))
         If lPos <= 0 Then lPos = 644
         Me.Height = lPos
     End Sub

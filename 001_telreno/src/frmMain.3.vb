@@ -6,7 +6,6 @@ Imports merchant.DB
 Partial Public Class frmMain : Inherits System.Windows.Forms.Form
 
 #Region " 멤버변수 영역 "
-    Public Const ScreenId As String = "0001-" & "만상"
 
 #End Region
 

@@ -6,7 +6,6 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Passed as the caller ID to every database, settings and error call on this screen.
     ''' </summary>
-    Public Const ScreenId As String = "0001-만상" '화면 ID
 
 #End Region
 

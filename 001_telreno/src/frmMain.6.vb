@@ -4,7 +4,6 @@ Partial Public Class frmMain : Inherits System.Windows.Forms.Form
     ''' Identifies this main window as the caller. It is passed to cls공통.getScrId for each dialog's
     ''' m_strCallerID and to disErrMsg whenever a launch fails.
     ''' </summary>
-    Public Const ScreenId As String = "0001-만상"
 
     'DB Setting Error Check
 

@@ -9,7 +9,6 @@ Partial Public Class frmMain
     ''' Passed both to getScrId, which builds the caller ID handed to every opened window, and to
     ''' disErrMsg for error reports.
     ''' </summary>
-    Public Const ScreenId As String = "0001-만상"
 #End Region
 
 #Region "변수선언"

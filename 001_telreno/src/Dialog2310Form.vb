@@ -1,0 +1,10 @@
+Public Class Dialog2310Form
+    Inherits System.Windows.Forms.Form
+
+    Public m_strCallerID As String
+    Public m_b오류발생 As Boolean = False
+
+    Public Sub New()
+        Me.Text = "2310"
+    End Sub
+End Class

@@ -1,0 +1,10 @@
+Public Class Dialog3230Form
+    Inherits System.Windows.Forms.Form
+
+    Public m_strCallerID As String
+    Public m_b오류발생 As Boolean = False
+
+    Public Sub New()
+        Me.Text = "3230"
+    End Sub
+End Class

@@ -1,0 +1,10 @@
+Public Class Dialog6200Form
+    Inherits System.Windows.Forms.Form
+
+    Public m_strCallerID As String
+    Public m_b오류발생 As Boolean = False
+
+    Public Sub New()
+        Me.Text = "6200"
+    End Sub
+End Class

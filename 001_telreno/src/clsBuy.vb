@@ -1,0 +1,5 @@
+Public Class clsBuy
+
+    Public Shared TBLNAME_buy As String = "buy"
+
+End Class

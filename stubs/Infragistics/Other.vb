@@ -1,0 +1,153 @@
+' Stand-in for the Infragistics controls (tree, explorer bar, calendar info, print document),
+' written from the calls this project makes.
+Imports System.Collections.ObjectModel
+Imports System.ComponentModel
+
+Namespace Infragistics.Win.UltraWinTree
+
+    Public Enum NodeStyle
+        Standard
+    End Enum
+
+    Public Enum SelectType
+        None
+    End Enum
+
+    Public Class Override
+        Public Property NodeStyle As NodeStyle
+        Public Property SelectionType As SelectType
+    End Class
+
+    Public Class UltraTreeNode
+        Inherits TreeNode
+        Public Property Override As Override
+
+        Public Property CheckedState As CheckState
+            Get
+                Return If(Checked, CheckState.Checked, CheckState.Unchecked)
+            End Get
+            Set(value As CheckState)
+                Checked = (value = CheckState.Checked)
+            End Set
+        End Property
+    End Class
+
+    Public Class UltraTree
+        Inherits TreeView
+        Implements ISupportInitialize
+        Public Property Override As Override
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace Infragistics.Win.UltraWinExplorerBar
+
+    Public Class ItemSettings
+        Friend Label As Label
+        Private m_enabled As DefaultableBoolean
+
+        Public Property Enabled As DefaultableBoolean
+            Get
+                Return m_enabled
+            End Get
+            Set(value As DefaultableBoolean)
+                m_enabled = value
+                If Label IsNot Nothing Then Label.Enabled = (value <> DefaultableBoolean.False)
+            End Set
+        End Property
+    End Class
+
+    Public Class UltraExplorerBarItem
+        Public Property Key As String
+        Public Property Text As String
+        Public ReadOnly Property Settings As New ItemSettings
+    End Class
+
+    Public Class UltraExplorerBarItemsCollection
+        Inherits KeyedCollection(Of String, UltraExplorerBarItem)
+
+        Protected Overrides Function GetKeyForItem(item As UltraExplorerBarItem) As String
+            Return item.Key
+        End Function
+
+        Public Sub AddRange(items As UltraExplorerBarItem())
+            For Each i As UltraExplorerBarItem In items
+                Add(i)
+            Next
+        End Sub
+    End Class
+
+    Public Class UltraExplorerBarGroup
+        Public Property Key As String
+        Public Property Text As String
+        Public ReadOnly Property Items As New UltraExplorerBarItemsCollection
+    End Class
+
+    Public Class UltraExplorerBarGroupsCollection
+        Inherits KeyedCollection(Of String, UltraExplorerBarGroup)
+        Private ReadOnly m_owner As UltraExplorerBar
+
+        Friend Sub New(owner As UltraExplorerBar)
+            m_owner = owner
+        End Sub
+
+        Protected Overrides Function GetKeyForItem(item As UltraExplorerBarGroup) As String
+            Return item.Key
+        End Function
+
+        Public Sub AddRange(groups As UltraExplorerBarGroup())
+            For Each g As UltraExplorerBarGroup In groups
+                Add(g)
+                m_owner.ShowGroup(g)
+            Next
+        End Sub
+    End Class
+
+    ' Each group is a bold heading over a line for each of its items.
+    Public Class UltraExplorerBar
+        Inherits FlowLayoutPanel
+
+        Public ReadOnly Property Groups As UltraExplorerBarGroupsCollection
+
+        Public Sub New()
+            Groups = New UltraExplorerBarGroupsCollection(Me)
+            FlowDirection = FlowDirection.TopDown
+        End Sub
+
+        Friend Sub ShowGroup(g As UltraExplorerBarGroup)
+            Controls.Add(New Label With {.Text = g.Text, .AutoSize = True, .Font = New Font(Font, FontStyle.Bold)})
+            For Each item As UltraExplorerBarItem In g.Items
+                item.Settings.Label = New Label With {.Text = item.Text, .AutoSize = True}
+                item.Settings.Enabled = item.Settings.Enabled
+                Controls.Add(item.Settings.Label)
+            Next
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace Infragistics.Win.UltraWinSchedule
+
+    Public Class UltraCalendarInfo
+        Inherits Component
+    End Class
+
+End Namespace
+
+Namespace Infragistics.Win.Printing
+
+    Public Class UltraPrintDocument
+        Inherits System.Drawing.Printing.PrintDocument
+
+        Public Sub New(container As IContainer)
+            container.Add(Me)
+        End Sub
+    End Class
+
+End Namespace
