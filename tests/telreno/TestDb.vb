@@ -4,6 +4,8 @@ Imports System.Data.Odbc
 ''' Points the ERP at a fresh MariaDB database on this machine (user telreno, see .ci/setup) and
 ''' builds it with the program's own schema code.
 ''' </summary>
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module TestDb
     Public Function NewDatabase(ByVal prefix As String) As String
         Dim name As String = prefix & "_" & Guid.NewGuid.ToString("N").Substring(0, 8)
