@@ -154,7 +154,7 @@ Public Class UpdaterTests
     <Fact>
     Public Sub NotInstalled_ShowsMessageAndCloses()
         Dim r As New UpdaterRun
-        Assert.True(r.waitEnd(), "DBG " & r.allMessages() & Application.OpenForms.Count)
+        Assert.True(r.waitEnd())
         Assert.Contains("설치되어 있지 않습니다", r.allMessages())
     End Sub
 
