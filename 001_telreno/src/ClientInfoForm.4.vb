@@ -446,6 +446,65 @@ endOfLine:
 
 #End Region
 
+#Region "Events"
+
+    Private Sub frm5100_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            initForms()
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        Select Case e.Tool.Key
+            Case "추가" : process추가(e.Tool)
+            Case "수정" : process수정(e.Tool)
+            Case "조회" : process조회(e.Tool)
+            Case "폐기" : process폐기()
+            Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "엑셀가져오기" : process엑셀가져오기()
+            Case "거래처정보인쇄" : process거래처정보인쇄()
+            Case "사업자정보인쇄" : process사업자정보인쇄()
+            Case "닫기" : process종료()
+        End Select
+    End Sub
+
+    ' The menu items 추가/수정/조회 switch the mode as the toolbar state buttons of the same key do.
+    Private Sub pm작업종류_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pm추가.Click, pm수정.Click, pm조회.Click
+        Dim sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool = ToolbarsManager.Tools(CType(sender, MenuItem).Text)
+        sbt.Checked = Not CType(sender, MenuItem).Checked
+        ToolbarsManager_ToolClick(sender, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(sbt))
+    End Sub
+
+    Private Sub pm폐기_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pm폐기.Click
+        process폐기()
+    End Sub
+
+    Private Sub pm영구삭제_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pm영구삭제.Click
+        process영구삭제()
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        process검색()
+    End Sub
+
+    Private Sub btnAppend_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAppend.Click, btnWrite.Click
+        process기록()
+    End Sub
+
+    ' The partner of the row moved to is shown in the dialog, but for a new partner being typed.
+    Private Sub spread거래처마스터_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread거래처마스터.LeaveCell
+        If btnAppend.Enabled Then Exit Sub
+        getValueSpread거래처마스터(e.NewRow)
+        setValueDialogItems(m_거래처마스터, m_거래처여신한도)
+    End Sub
+
+#End Region
+
 #Region "Windows 폼 디자이너에서 생성한 코드 "
 
 	Public Sub New()

@@ -514,4 +514,74 @@ Partial Public Class CustomerLedgerForm
 
 #End Region
 
+    Private Sub CustomerLedgerForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_b오류발생 = Not initForms()
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        If m_b오류발생 Then Me.Close() : Exit Sub
+        m_bDoEvents = True
+        ' A partner handed over by the caller is searched at once.
+        If m_str거래처코드 <> "" Then process검색()
+    End Sub
+
+    Private Sub CustomerLedgerForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If m_bDoEvents Then saveFormConfig()
+    End Sub
+
+    Private Sub ToolbarsManager_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If Not m_bDoEvents Then Exit Sub
+        Select Case e.Tool.Key
+            Case "전표조회" : process전표조회()
+            Case "전표수정" : process전표수정()
+            Case "수정전전표" : process수정전전표조회()
+            Case "계산서발행내역" : process계산서발행내역()
+            Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "미리보기" : process인쇄(True)
+            Case "인쇄" : process인쇄(False)
+            Case "닫기" : process닫기()
+        End Select
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents Then process검색()
+    End Sub
+
+    Private Sub pm전표조회_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm전표조회.Click
+        If m_bDoEvents Then process전표조회()
+    End Sub
+
+    Private Sub pm전표수정_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm전표수정.Click
+        If m_bDoEvents Then process전표수정()
+    End Sub
+
+    ' Enter in the partner or keyword box searches; in the grid Space opens and Enter edits the voucher.
+    Private Sub ed_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed거래처명.KeyDown, ed검색어.KeyDown
+        If m_bDoEvents AndAlso e.KeyCode = Keys.Enter Then process검색()
+    End Sub
+
+    Private Sub spread거래처원장_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread거래처원장.KeyDown
+        If Not m_bDoEvents Then Exit Sub
+        If e.KeyCode = Keys.Space Then process전표조회()
+        If e.KeyCode = Keys.Enter Then process전표수정()
+    End Sub
+
+    Private Sub CustomerLedgerForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If Not m_bDoEvents Then Exit Sub
+        If e.KeyCode = Keys.F5 Then process검색()
+        If e.KeyCode = Keys.F9 Then process인쇄(False)
+        If e.KeyCode = Keys.Escape Then process닫기()
+    End Sub
+
+    Private Sub chk열_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk품목포함.CheckedChanged, chk합계금액.CheckedChanged, chk잔액분리인쇄.CheckedChanged, chk외상매출.CheckedChanged, chk카드외상매출.CheckedChanged, chk외상매입.CheckedChanged
+        If m_bDoEvents Then setColumnInvisible()
+    End Sub
+
+    Private Sub chk고급조건_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk고급조건.CheckedChanged, chk기본여신한도일수.CheckedChanged
+        pnl고급조건.Visible = chk고급조건.Checked
+        ed기본여신한도일수.Enabled = chk기본여신한도일수.Checked
+    End Sub
+
 End Class

@@ -141,11 +141,11 @@ Partial Public Class DatabaseSettingsForm
     End Sub
 
     Private Sub set회사환경DB명()
-        updateSpreadValue필드정보(spread공용환경, "DB명_BUY", Common.g_작업환경.DB명)
-        updateSpreadValue필드정보(spread공용환경, "DB명_SALE", Common.g_작업환경.DB명)
-        updateSpreadValue필드정보(spread공용환경, "DB명_거래처마스터", Common.g_작업환경.DB명)
-        updateSpreadValue필드정보(spread공용환경, "DB명_상품마스터", Common.g_작업환경.DB명)
-        updateSpreadValue필드정보(spread공용환경, "DB명_상품분류", Common.g_작업환경.DB명)
+        updateSpreadValue(spread공용환경, "DB명_BUY", Common.g_작업환경.DB명)
+        updateSpreadValue(spread공용환경, "DB명_SALE", Common.g_작업환경.DB명)
+        updateSpreadValue(spread공용환경, "DB명_거래처마스터", Common.g_작업환경.DB명)
+        updateSpreadValue(spread공용환경, "DB명_상품마스터", Common.g_작업환경.DB명)
+        updateSpreadValue(spread공용환경, "DB명_상품분류", Common.g_작업환경.DB명)
     End Sub
 
     Private Function process테이블생성() As Boolean

@@ -212,6 +212,8 @@ Partial Public Class DatabaseSettingsForm
         edDB_PWD.Text = g_작업환경.DB_PWD
 
         temp = Trim(cls시스템환경.getMSDEPort())
+        ' Without a local MSDE the stored port stays (3306 for MariaDB), so the save finds one.
+        If temp = "" Then temp = Trim(cls환경설정.getConfigString만상폴더("DB포트", ""))
         g_작업환경.DB포트 = temp
         edDB_포트.Text = g_작업환경.DB포트
 

@@ -81,7 +81,9 @@ Public Module DbManager
             Case "MYSQL"
                 str = "DRIVER=" & cls작업환경.DRIVER_MYSQL & ";SERVER=" & g_strDBServer & ";PORT=" & g_strDBPort
                 If g_작업환경.DB명 <> "" Then str &= ";DATABASE=" & g_작업환경.DB명
-                str &= ";CHARSET=utf8mb4"
+                ' OPTION=2 counts matched rows in UPDATE, as the code's update-else-insert steps expect, and
+                ' the session takes the lenient sql_mode of the MySQL servers the code was written for.
+                str &= ";CHARSET=utf8mb4;OPTION=2;INITSTMT=SET SESSION sql_mode='NO_ENGINE_SUBSTITUTION'"
             Case "ORACLE"
                 str = "DRIVER=" & cls작업환경.DRIVER_ORACLE & ";SERVER=" & g_strDBServer
             Case "MDB"

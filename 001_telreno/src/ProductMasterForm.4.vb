@@ -707,6 +707,75 @@ FLAG_BREAK_C:
     End Function
 
     '====================================================
+    '이벤트
+    '----------------------------------------------------
+    Private Sub frm6100_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            If initForm() = False Then
+                m_b오류발생 = True
+                Me.Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        Select Case e.Tool.Key
+            Case "추가" : process추가()
+            Case "수정" : process수정()
+            Case "조회" : process조회()
+            Case "폐기" : process폐기()
+            Case "기초재고집계" : process기초재고집계()
+            Case "현재고집계" : process현재고집계()
+            Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "엑셀가져오기" : process엑셀가져오기()
+            Case "미리보기" : process인쇄(True)
+            Case "인쇄" : process인쇄(False)
+            Case "상품분류" : process분류()
+            Case "분류단계" : process분류단계()
+            Case "닫기" : process닫기()
+        End Select
+    End Sub
+
+    Private Sub pm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pm추가.Click, pm수정.Click, pm조회.Click, pm폐기.Click, pm단종.Click, pm영구삭제.Click, pm상품분류.Click, pm분류단계.Click
+        If sender Is pm추가 Then
+            process추가()
+        ElseIf sender Is pm수정 Then
+            process수정()
+        ElseIf sender Is pm조회 Then
+            process조회()
+        ElseIf sender Is pm폐기 Then
+            process폐기()
+        ElseIf sender Is pm단종 Then
+            process단종()
+        ElseIf sender Is pm영구삭제 Then
+            process영구삭제()
+        ElseIf sender Is pm상품분류 Then
+            process분류()
+        Else
+            process분류단계()
+        End If
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        process검색()
+    End Sub
+
+    ' The product of the row moved to is shown with its sale prices.
+    Private Sub spread상품마스터_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread상품마스터.LeaveCell
+        setDialogItems(Trim(spread상품마스터.ActiveSheet.Cells(e.NewRow, 1).Text))
+    End Sub
+
+    Private Sub chk표시_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk분류.CheckedChanged, chk상품코드.CheckedChanged, chk모델명.CheckedChanged, chk상품규격.CheckedChanged, chk단위.CheckedChanged, chk상품설명.CheckedChanged
+        If m_bDoEvents Then setColumnVisible()
+    End Sub
+
+    '====================================================
     '화면레이아웃(폼디자이너 코드)
     '====================================================
     Public Sub New()

@@ -48,4 +48,23 @@ Partial Public Class SalesPurchaseVoucherForm
         ToolbarsManager.ShowToolTips = chk툴팁표시.Checked
 
     End Sub
+
+    Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If m_bDoEvents = False Then Return
+        Select Case e.Tool.Key
+            Case "수정전전표" : process수정전전표조회()
+            Case "명세서" : process명세서()
+            Case "계산서" : process계산서()
+            Case "저장후명세서출력" : process저장후닫기(True)
+            Case "닫기" : process닫기()
+        End Select
+    End Sub
+
+    Private Sub llb_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles llb거래처.LinkClicked, llb외상잔액.LinkClicked, llb은행금액.LinkClicked, llb카드금액.LinkClicked, llb어음금액.LinkClicked
+        If sender Is llb거래처 Then process거래처최근거래내역조회()
+        If sender Is llb외상잔액 Then process거래처거래처원장조회()
+        If sender Is llb은행금액 Then process은행금액()
+        If sender Is llb카드금액 Then process카드금액()
+        If sender Is llb어음금액 Then process어음금액()
+    End Sub
 End Class

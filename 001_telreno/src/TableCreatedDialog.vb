@@ -7,17 +7,24 @@ Public Class TableCreatedDialog
     Public Sub New()
         Dim lst As New ListBox, btn확인 As New Button
         Me.Text = "생성된 테이블"
-        Me.StartPosition = FormStartPosition.CenterParent
+        Me.StartPosition = FormStartPosition.CenterScreen
         Me.ClientSize = New Size(300, 400)
         btn확인.Text = "확인"
         btn확인.Dock = DockStyle.Bottom
         btn확인.DialogResult = DialogResult.OK
         lst.Dock = DockStyle.Fill
-        ' A failed schema read leaves the list empty, so the caller still goes on to save.
+        ' A failed read leaves the list empty, so the caller still goes on to save. The database is
+        ' the schema on MySQL and the catalog on SQL Server.
         Try
-            For Each row As DataRow In g_odbcConnection.GetSchema("Tables").Rows
-                lst.Items.Add(row("TABLE_NAME"))
-            Next
+            Using cmd As New Odbc.OdbcCommand("SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_SCHEMA=? OR TABLE_CATALOG=? ORDER BY TABLE_NAME", g_odbcConnection)
+                cmd.Parameters.AddWithValue("?", g_odbcConnection.Database)
+                cmd.Parameters.AddWithValue("?", g_odbcConnection.Database)
+                Using dr As Odbc.OdbcDataReader = cmd.ExecuteReader()
+                    While dr.Read()
+                        lst.Items.Add(dr.GetString(0))
+                    End While
+                End Using
+            End Using
         Catch ex As Exception
         End Try
         Me.Controls.AddRange(New Control() {lst, btn확인})

@@ -89,8 +89,8 @@ Public Class cls작업환경
     Private m_bLoaded화면리스트 As Boolean
 
     ''' <summary>
-    ''' Creates the settings, company, update-history and field-info objects that the settings
-    ''' reads (check환경설정, getDBConfig) fill.
+    ''' Creates the settings, company, update-history and field-info objects and the account, bank
+    ''' account and card lists that the settings reads (check환경설정, getDBConfig) fill.
     ''' </summary>
     Public Sub New()
         환경설정 = New cls환경설정
@@ -100,6 +100,9 @@ Public Class cls작업환경
         m_cls상품마스터_필드정보_가져오기 = New cls상품마스터_필드정보_가져오기
         m_cls거래처마스터_필드정보 = New cls거래처마스터_필드정보
         m_cls상품분류_필드정보_가져오기 = New cls상품분류_필드정보_가져오기
+        str계정리스트 = New ArrayList
+        str계좌리스트 = New ArrayList
+        str카드리스트 = New ArrayList
     End Sub
 
     ''' <summary>

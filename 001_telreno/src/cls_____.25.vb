@@ -688,8 +688,8 @@ Partial Public Class cls거래처원장
                             End With
                         Else
                             str상품코드 = "상품코드"
-                            str상품명 = "상품명"
-                            str상품제조사 = "상품제조사"
+                            str상품명 = ", 상품.상품명"
+                            str상품제조사 = ", 상품.상품제조사"
                         End If
 
                         strQuery = "select 입출.*" & str상품명 & str상품제조사 &

@@ -188,6 +188,7 @@ Public Class cls거래처마스터_필드정보
                 strFields = strFields & "'' AS " & f.Name
             End If
         Next
+        If SEQ <> "" Then strFields = strFields & ", " & strPrefix & SEQ & " AS ID"
         Return strFields
     End Function
 

@@ -17,6 +17,7 @@ Public Module cls공통
             Return 0
         End If
         If strKind <> "S" AndAlso Trim(v.ToString()) = "" Then Return 0
+        If strKind = "S" Then Return v.ToString()
         Return v
     End Function
 

@@ -294,7 +294,10 @@ Public Class cls데이터테이블
             테이블생성(cls작업이벤트.TBLNAME_작업이벤트, "등록일시 DATETIME NULL, 화면ID VARCHAR(64) NULL, 사용자아이디 VARCHAR(32) NULL, 내용 VARCHAR(4000) NULL, 제목 VARCHAR(255) NULL, 이벤트종류 CHAR(1) NULL, 오류번호 INT NULL DEFAULT 0, 컴퓨터명 VARCHAR(64) NULL, IP주소 VARCHAR(64) NULL, INDEX (등록일시)")
             테이블생성(cls작업상태.TBLNAME_작업상태, "컴퓨터명 VARCHAR(64) NOT NULL, IP주소 VARCHAR(64) NULL, 사용자아이디 VARCHAR(32) NULL, 화면ID VARCHAR(64) NULL, 작업내용 VARCHAR(1024) NULL, 작업일시 DATETIME NULL, 접속일시 DATETIME NULL, INDEX (작업일시)")
             테이블생성(cls일련번호발행대장.TBLNAME_일련번호발행대장_default, "일련번호종류 VARCHAR(32) NOT NULL, 기준일자 DATETIME NOT NULL, 일련번호 INT NULL DEFAULT 0, 등록일시 DATETIME NULL, 등록자 VARCHAR(32) NULL, PRIMARY KEY (일련번호종류, 기준일자)")
-            테이블생성(TBLNAME_견적서, "견적일자 DATETIME NOT NULL, 견적번호 INT NOT NULL DEFAULT 0, 거래처코드 VARCHAR(32) NULL, 제목 VARCHAR(255) NULL, 합계금액" & F & ", 비고 VARCHAR(1024) NULL, 등록일시 DATETIME NULL, 등록자 VARCHAR(32) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', PRIMARY KEY (견적일자, 견적번호)")
+            테이블생성(TBLNAME_견적서, "견적일자 DATETIME NOT NULL, 견적번호 INT NOT NULL DEFAULT 0, 거래처코드 VARCHAR(32) NULL, 고객담당자 VARCHAR(32) NULL, 출력여부 VARCHAR(1) NULL DEFAULT 'N', 매출여부 VARCHAR(1) NULL DEFAULT 'N', 유형번호 INT NULL DEFAULT 0, 제목 VARCHAR(255) NULL, 공급가액" & F & ", 세액" & F & ", 합계금액" & F & ", 비고 VARCHAR(1024) NULL, 세액표시 VARCHAR(1) NULL DEFAULT 'N', 등록일시 DATETIME NULL, 등록자 VARCHAR(32) NULL, 최종수정일자 DATETIME NULL, 최종수정자 VARCHAR(32) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', 폐기일자 DATETIME NULL, 폐기자 VARCHAR(32) NULL, 사업장코드 VARCHAR(10) NULL, PRIMARY KEY (견적일자, 견적번호)")
+            테이블생성(cls견적서품목.TBLNAME_견적서품목, "견적일자 DATETIME NOT NULL, 견적번호 INT NOT NULL DEFAULT 0, 품목순서 INT NULL DEFAULT 0, 상품분류코드 VARCHAR(32) NULL, 상품코드 VARCHAR(128) NULL, 상품제조사 VARCHAR(32) NULL, 상품모델명 VARCHAR(32) NULL, 상품명 VARCHAR(255) NULL, 상품규격 VARCHAR(255) NULL, 상품단위 VARCHAR(32) NULL, 수량" & Q & ", 단가" & F & ", 공급가액" & F & ", 세액" & F & ", 합계금액" & F & ", INDEX (견적일자, 견적번호)")
+            테이블생성(cls견적서유형.TBLNAME_견적서유형, "유형번호 INT NOT NULL DEFAULT 0, 유형명칭 VARCHAR(128) NULL, 사용여부 VARCHAR(1) NULL DEFAULT 'Y', 등록일자 DATETIME NULL, 등록자 VARCHAR(32) NULL, 최종수정일자 DATETIME NULL, 최종수정자 VARCHAR(32) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', 폐기일자 DATETIME NULL, 폐기자 VARCHAR(32) NULL, 사업장코드 VARCHAR(10) NULL, PRIMARY KEY (유형번호)")
+            테이블생성(cls견적서유형항목.TBLNAME_견적서유형항목, "유형번호 INT NOT NULL DEFAULT 0, 순서 INT NULL DEFAULT 0, 상품분류코드 VARCHAR(32) NULL, 사용여부 VARCHAR(1) NULL DEFAULT 'Y', 등록일자 DATETIME NULL, 등록자 VARCHAR(32) NULL, 최종수정일자 DATETIME NULL, 최종수정자 VARCHAR(32) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', 폐기일자 DATETIME NULL, 폐기자 VARCHAR(32) NULL, 사업장코드 VARCHAR(10) NULL, INDEX (유형번호)")
             테이블생성(TBLNAME_보조부원장출력, "계정코드 VARCHAR(24) NOT NULL, 출력순서 INT NULL DEFAULT 0, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', PRIMARY KEY (계정코드)")
             테이블생성(TBLNAME_주문서_개별, "주문일자 DATETIME NOT NULL, 주문서번호 INT NOT NULL DEFAULT 0, 거래처코드 VARCHAR(32) NULL, 상품코드 VARCHAR(128) NULL, 수량" & Q & ", 단가" & F & ", 금액" & F & ", 비고 VARCHAR(255) NULL, 등록일시 DATETIME NULL, 등록자 VARCHAR(32) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', INDEX (주문일자, 주문서번호)")
             테이블생성(TBLNAME_주문서_집계, "주문일자 DATETIME NOT NULL, 주문서번호 INT NOT NULL DEFAULT 0, 거래처코드 VARCHAR(32) NULL, 상품코드 VARCHAR(128) NULL, 수량" & Q & ", 단가" & F & ", 금액" & F & ", 비고 VARCHAR(255) NULL, 등록일시 DATETIME NULL, 등록자 VARCHAR(32) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', INDEX (주문일자, 주문서번호)")
@@ -369,6 +372,7 @@ Public Class cls데이터테이블
                 values.Add(f)
             End If
         Next
+        If 필드목록(tbl필드정보).Contains("SEQ") And 원본.Contains("ID") Then cols &= ", SEQ" : vals &= ", 'ID'"
         실행("INSERT INTO " & tbl필드정보 & " (" & cols & ") VALUES (" & vals & ")", values.ToArray())
         Return True
     End Function

@@ -109,7 +109,7 @@ Public Class cls환경설정
                 지역저장소()
                 Return 0
             End If
-            For Each s As String In New String() {"DB종류=MSSQL", "DB서버=127.0.0.1", "DB포트=1433", "DB명=telreno",
+            For Each s As String In New String() {"DB종류=MYSQL", "DB서버=127.0.0.1", "DB포트=3306", "DB명=telreno",
                                                   "출력문서폴더=" & cls작업환경.출력문서폴더, "환경설정여부=False", "환경재설정여부=False"}
                 지역기록("", getsplitvalue(s, 0), getsplitvalue(s, 1), "True")
             Next
@@ -119,7 +119,7 @@ Public Class cls환경설정
                     "재고조정거래처명=$$재고조정$$", "한글IME=True", "단일계좌사용=True", "단일카드사용=True"}
                 지역기록("", getsplitvalue(s, 0), Mid(s, InStr(s, "=") + 1), "False")
             Next
-            변수값복사("MSSQL")
+            변수값복사("MYSQL")
             Return 1
         Catch ex As Exception
             disErrMsg(scrid, "환경설정 파일을 읽을 수 없습니다.", ex, 0)
@@ -244,7 +244,8 @@ Public Class cls환경설정
     Public Shared Function get지역환경값(ByVal 작업환경 As cls작업환경, ByVal whereSql As String) As Boolean
         Try
             For Each row As DataRow In 지역조회(whereSql)
-                값대입(작업환경, CStr(row("변수")), CStr(checknull(row("값"), "S")))
+                ' The plain DB_UID/DB_PWD rows are kept blank; the values live encoded (getDBServerInfo).
+                If CStr(row("변수")) <> "DB_UID" AndAlso CStr(row("변수")) <> "DB_PWD" Then 값대입(작업환경, CStr(row("변수")), CStr(checknull(row("값"), "S")))
             Next
             Return True
         Catch ex As Exception
@@ -312,13 +313,16 @@ Public Class cls환경설정
         Dim cmd As OdbcCommand = Nothing, dr As OdbcDataReader = Nothing
         Try
             setodbcCmd(cmd, dr)
-            cmd.CommandText = "UPDATE " & TBLNAME_환경설정 & " SET 값=? WHERE 변수=?"
+            ' Looked up first: MySQL counts an UPDATE that leaves the value as it was as no row.
+            cmd.CommandText = "SELECT COUNT(*) FROM " & TBLNAME_환경설정 & " WHERE 변수=?"
+            cmd.Parameters.AddWithValue("변수", 변수)
+            Dim b있음 As Boolean = CInt(cmd.ExecuteScalar()) > 0
+            cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("값", CStr(checknull(값, "S")))
             cmd.Parameters.AddWithValue("변수", 변수)
-            If cmd.ExecuteNonQuery() = 0 Then
-                cmd.CommandText = "INSERT INTO " & TBLNAME_환경설정 & " (값, 변수, isitlocal, canwrite) VALUES (?, ?, 'False', 'True')"
-                cmd.ExecuteNonQuery()
-            End If
+            cmd.CommandText = "UPDATE " & TBLNAME_환경설정 & " SET 값=? WHERE 변수=?"
+            If Not b있음 Then cmd.CommandText = "INSERT INTO " & TBLNAME_환경설정 & " (값, 변수, isitlocal, canwrite) VALUES (?, ?, 'False', 'True')"
+            cmd.ExecuteNonQuery()
             Return True
         Catch ex As Exception
             disErrMsg(scrid, "환경설정값을 기록할 수 없습니다.", ex, 0)
@@ -332,8 +336,23 @@ Public Class cls환경설정
 
 #Region "settings sheets (변수, 값, Local, CanWrite)"
 
-    Private Shared Sub 시트행(ByVal spread As FpSpread, ByVal row As Integer, ByVal 변수 As Object, ByVal 값 As Object, ByVal isitlocal As Object, ByVal canwrite As Object)
+    ''' <summary>
+    ''' The types of the value cells (the designer's combos, as for DB종류) by variable, so that each
+    ''' stays with its variable wherever the row lands.
+    ''' </summary>
+    Private Shared Function 값형식(ByVal spread As FpSpread) As Hashtable
+        Dim h As New Hashtable
         With spread.ActiveSheet
+            For i As Integer = 0 To .RowCount - 1
+                If .Cells(i, 1).CellType IsNot Nothing Then h(.Cells(i, 0).Text) = .Cells(i, 1).CellType
+            Next
+        End With
+        Return h
+    End Function
+
+    Private Shared Sub 시트행(ByVal spread As FpSpread, ByVal row As Integer, ByVal 변수 As Object, ByVal 값 As Object, ByVal isitlocal As Object, ByVal canwrite As Object, ByVal 형식 As Hashtable)
+        With spread.ActiveSheet
+            .Cells(row, 1).CellType = 형식(CStr(checknull(변수, "S")))
             .Cells(row, 0).Text = CStr(checknull(변수, "S"))
             .Cells(row, 1).Text = CStr(checknull(값, "S"))
             .Cells(row, 2).Text = CStr(checknull(isitlocal, "S"))
@@ -344,9 +363,10 @@ Public Class cls환경설정
     Public Shared Function loadSpread환경변수FromLocal(ByVal scrid As String, ByVal spread As FpSpread, ByVal whereSql As String) As Boolean
         Try
             Dim rows() As DataRow = 지역조회(whereSql)
+            Dim 형식 As Hashtable = 값형식(spread)
             spread.ActiveSheet.RowCount = rows.Length
             For i As Integer = 0 To rows.Length - 1
-                시트행(spread, i, rows(i)("변수"), rows(i)("값"), rows(i)("isitlocal"), rows(i)("canwrite"))
+                시트행(spread, i, rows(i)("변수"), rows(i)("값"), rows(i)("isitlocal"), rows(i)("canwrite"), 형식)
             Next
             Return True
         Catch ex As Exception
@@ -364,10 +384,11 @@ Public Class cls환경설정
             setodbcCmd(cmd, dr)
             cmd.CommandText = "SELECT 변수, 값, isitlocal, canwrite FROM " & TBLNAME_환경설정 & " WHERE isitlocal <> 'True' ORDER BY 변수"
             dr = cmd.ExecuteReader()
+            Dim 형식 As Hashtable = 값형식(spread)
             spread.ActiveSheet.RowCount = 0
             While dr.Read()
                 spread.ActiveSheet.RowCount += 1
-                시트행(spread, spread.ActiveSheet.RowCount - 1, dr.GetValue(0), dr.GetValue(1), dr.GetValue(2), dr.GetValue(3))
+                시트행(spread, spread.ActiveSheet.RowCount - 1, dr.GetValue(0), dr.GetValue(1), dr.GetValue(2), dr.GetValue(3), 형식)
             End While
             Return True
         Catch ex As Exception

@@ -20,17 +20,21 @@ Partial Public Class frmMain
                 dlg.m_bAutoCreateDBTable = True
                 dlg.ShowDialog()
                 dlg.Dispose()
+                ' The DB server and account as the settings screen saved them.
+                g_작업환경.getDBServerInfo()
             End If
             If Not DbManager.openDB도소매관리(DbManager.g_odbcConnection, g_작업환경.작업일자, False) Then
                 MsgBox("DB서버에 연결할 수 없습니다.", MsgBoxStyle.Critical)
                 Me.Close()
                 Return
             End If
-            If Not g_작업환경.getDBConfig(ScreenId) Or Not processLogin() Then
+            If Not g_작업환경.getDBConfig(ScreenId) OrElse Not processLogin() Then
                 Me.Close()
                 Return
             End If
             g_작업환경.set작업자정보()
+            ' The company values for the title that initForms sets first.
+            g_작업환경.환경설정.get공용환경값_오류무시(g_작업환경)
 
             m_사용권한 = New cls사용권한(ScreenId)
             m_게시판 = New cls사내게시판
