@@ -198,6 +198,32 @@ Module Dialog
     End Function
 
     ''' <summary>
+    ''' Same reuse-or-rebuild rule, applied to Dialog2030.
+    ''' </summary>
+    Public Function EnsureDialog2030() As Boolean
+        Try
+            If Dialog2030 IsNot Nothing Then
+                If Dialog2030.m_b오류발생 Then
+                    Dialog2030.Dispose()
+                    Dialog2030 = Nothing
+                Else
+                    Dialog2030.Show()
+                End If
+            End If
+        Catch ex As Exception
+            Try
+                Dialog2030.Dispose()
+            Catch exI As System.Exception
+            End Try
+            Dialog2030 = Nothing
+        End Try
+        If Dialog2030 Is Nothing Then
+            Dialog2030 = New Dialog2030Form
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Same reuse-or-rebuild rule, applied to Dialog2110.
     ''' </summary>
     Public Function EnsureDialog2110() As Boolean

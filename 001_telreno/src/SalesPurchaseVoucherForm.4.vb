@@ -479,7 +479,7 @@ error_exit:
         If Not check거래처여신한도액() Then Exit Sub
 
         '*** Main Process ***************************************************************************************
-        If m_전표.전표번호 = 0 Then
+        If m_전표.전표번호 = 0 Or m_str작업종류 = DbManager.cls작업종류.추가 Then
             bOK = process전표추가(b명세서출력)
         Else
             bOK = process전표갱신(b명세서출력)

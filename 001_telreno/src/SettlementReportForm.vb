@@ -588,6 +588,8 @@ Partial Public Class SettlementReportForm
                 Throw New System.Exception("이 기능은 사용할 수 없습니다. 프로그램 관리자에게 문의하여 주십시오.")
             End If
             Me.m_cls결산보고서 = New 결산보고서.cls결산보고서
+            ' 2100's process일결산보고서 passes the name "일" of the code frmMain's launch2510 passes as "1".
+            If Me.m_str작업종류 = "일" Then Me.m_str작업종류 = 결산보고서.cls결산보고서종류.일
             Me.m_cls결산보고서.보고서종류 = Me.m_str작업종류
             Me.전일시재 = New 결산보고서.cls시재
             Me.전일실적 = New 결산보고서.cls결산실적

@@ -752,7 +752,8 @@ Module 결산보고서
                     선수금 = CDbl(cls공통.checknull(odbcReader.GetValue(odbcReader.GetOrdinal("선수금")), "D"))
                     예수금 = CDbl(cls공통.checknull(odbcReader.GetValue(odbcReader.GetOrdinal("예수금")), "D"))
                     가수금 = CDbl(cls공통.checknull(odbcReader.GetValue(odbcReader.GetOrdinal("가수금")), "D"))
-                    기타유동부채 = CDbl(cls공통.checknull(odbcReader.GetValue(odbcReader.GetOrdinal("기타유동부채")), "D"))
+                    ' Read by its place in the SELECT (8th): the ODBC driver cuts this column's name short, so GetOrdinal("기타유동부채") fails.
+                    기타유동부채 = CDbl(cls공통.checknull(odbcReader.GetValue(7), "D"))
                     유동부채합계 = 외상매입금 + 지급어음 + 미지급금 + 차입금 + 선수금 + 예수금 + 가수금 + 기타유동부채
                     고정부채 = CDbl(cls공통.checknull(odbcReader.GetValue(odbcReader.GetOrdinal("고정부채")), "D"))
                     이연부채 = CDbl(cls공통.checknull(odbcReader.GetValue(odbcReader.GetOrdinal("이연부채")), "D"))

@@ -151,8 +151,8 @@ Public Class cls작업환경
     Public DB_TIMEOUT_기본 As Integer
     Public DB_TIMEOUT_집계 As Integer
 
-    Public DB분리여부_상품마스터 As Boolean
-    Public DB분리여부_거래처마스터 As Boolean
+    Public DB분리여부_상품마스터 As Boolean = True
+    Public DB분리여부_거래처마스터 As Boolean = True
     Public DB분리여부_상품분류 As Boolean
     Public DB명_상품마스터 As String
     Public DB명_상품마스터_가져오기 As String
@@ -227,8 +227,8 @@ Public Class cls작업환경
     Public b거래처_여신한도0_사용여부 As Boolean
     Public b거래처_신규추가시_항목초기화여부 As Boolean
 
-    Public 거래처상태_활성 As String
-    Public 거래처상태_비활성 As String
+    Public 거래처상태_활성 As String = "Active"
+    Public 거래처상태_비활성 As String = "Retired"
 
     '거래명세서 출력옵션
     Public 거래명세서_프린터명 As String
@@ -438,7 +438,7 @@ Public Class cls작업환경
     Public 패치_계산서발행대장_자료종류 As Boolean
 
     '상품분류정렬기준
-    Public 상품분류정렬기준 As String
+    Public 상품분류정렬기준 As String = "상품분류코드"
     Public b상품선택화면_현재고표시여부 As Boolean
     Public 상품선택화면_자료최대개수 As Integer
     Public 조립품선택시_b부품포함여부 As Boolean

@@ -26,7 +26,7 @@ Public Class cls데이터테이블
         "필드_날짜구분문자='", "부가세계산여부_매입=True", "부가세계산여부=True", "부가세율=10",
         "부가세포함매입단가=True", "부가세포함단가=True", "매입단가처리방법=매출가격/요율=2", "매입단가요율=1.06",
         "일반거래처코드=$$일반$$", "일반거래처명=$$일반$$", "재고조정거래처코드=$$재고조정$$",
-        "재고조정거래처명=$$재고조정$$", "한글IME=True", "단일계좌사용=True", "단일카드사용=True"}
+        "재고조정거래처명=$$재고조정$$", "한글IME=True", "단일계좌사용=True", "단일카드사용=True", "사내게시판_사용여부=False"}
 
     ' 은행코드=은행명 of the default banks.
     Private Shared ReadOnly 기본은행() As String = {
@@ -287,7 +287,7 @@ Public Class cls데이터테이블
             For Each tbl As String In New String() {TBLNAME_어음대장, TBLNAME_어음대장임시}
                 테이블생성(tbl, "사업장코드 VARCHAR(10) NULL, 거래일자 DATETIME NOT NULL, 자료종류 CHAR(1) NULL DEFAULT '0', 전표번호 INT NULL DEFAULT 0, 전표종류 VARCHAR(2) NULL, 거래처코드 VARCHAR(32) NULL, 어음구분 CHAR(1) NULL, 어음번호 VARCHAR(32) NULL, 어음금액" & F & ", 발행일자 DATETIME NULL, 만기일자 DATETIME NULL, 발행인 VARCHAR(50) NULL, 지급은행 VARCHAR(50) NULL, 처리상태 CHAR(1) NULL, 처리일자 DATETIME NULL, 적요 VARCHAR(1024) NULL, 비고 VARCHAR(255) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', INDEX (거래일자, 전표번호)")
             Next
-            테이블생성(cls상품분류단계.TBLNAME_상품분류단계, "상품분류단계 INT NOT NULL, 상품분류단계명 VARCHAR(50) NULL, PRIMARY KEY (상품분류단계)")
+            테이블생성(cls상품분류단계.TBLNAME_상품분류단계, "상품분류단계 INT NOT NULL, 상품분류단계명 VARCHAR(50) NULL, 상품분류코드길이 INT NULL DEFAULT 0, PRIMARY KEY (상품분류단계)")
             테이블생성(cls상품실사재고.TBLNAME_상품실사재고, "사업장코드 VARCHAR(10) NULL, 조사일자 DATETIME NOT NULL, 상품코드 VARCHAR(128) NOT NULL, 실사재고" & Q & ", 조정수량" & Q & ", 조정여부 CHAR(1) NULL DEFAULT 'N', 비고 VARCHAR(255) NULL, 폐기여부 VARCHAR(1) NULL DEFAULT 'N', PRIMARY KEY (조사일자, 상품코드)")
             테이블생성(cls상품월마감.TBLNAME_상품월마감, "사업장코드 VARCHAR(10) NULL, 거래일자 DATETIME NOT NULL, 상품코드 VARCHAR(128) NOT NULL, 수량" & Q & ", 매입금액" & F & ", 매출금액" & F & ", 현재고" & Q & ", 폐기여부 VARCHAR(1) NULL DEFAULT 'N', PRIMARY KEY (거래일자, 상품코드)")
             테이블생성(cls사용권한.TBLNAME_사용권한, "사용자아이디 VARCHAR(32) NOT NULL, 화면번호 VARCHAR(6) NOT NULL, 모든권한 CHAR(1) NULL DEFAULT 'N', 거부권한 CHAR(1) NULL DEFAULT 'N', 조회권한 CHAR(1) NULL DEFAULT 'Y', 추가권한 CHAR(1) NULL DEFAULT 'Y', 수정권한 CHAR(1) NULL DEFAULT 'Y', 폐기권한 CHAR(1) NULL DEFAULT 'Y', 출력권한 CHAR(1) NULL DEFAULT 'Y', 폐기여부 VARCHAR(1) NULL DEFAULT 'N', PRIMARY KEY (사용자아이디, 화면번호)")

@@ -29,7 +29,12 @@ Public Class cls사용권한
             cmd.Parameters.AddWithValue("사용자아이디", 사용자아이디)
             cmd.Parameters.AddWithValue("화면번호", 화면번호)
             dr = cmd.ExecuteReader()
-            If Not dr.Read() Then Return False
+            If Not dr.Read() Then
+                ' No record: the administrator and a user of level 1 (모든권한=1 in 6500) have all rights.
+                If Not (사용자아이디 = 관리자ID() OrElse (사용자아이디 = g_작업환경.작업자아이디 AndAlso g_작업환경.작업자보안레벨 = 1)) Then Return False
+                m_권한("모든권한") = True
+                Return True
+            End If
             For i As Integer = 0 To dr.FieldCount - 1
                 m_권한(dr.GetName(i)) = (checknull(dr.GetValue(i), "S") = "Y")
             Next

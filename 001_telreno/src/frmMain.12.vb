@@ -32,7 +32,6 @@ Partial Public Class frmMain
                 Me.Close()
                 Return
             End If
-            g_작업환경.set작업자정보()
             ' The company values for the title that initForms sets first.
             g_작업환경.환경설정.get공용환경값_오류무시(g_작업환경)
 
@@ -116,6 +115,27 @@ Partial Public Class frmMain
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", err, 0)
         End Try
     End Sub
+
+    Private Sub launch8004() '차기이월
+        Try
+            Dialog.EnsureDialog8004()
+            Dialog8004.m_strCallerID = cls공통.getScrId(ScreenId)
+            If Dialog8004.Visible = False Then
+                Dialog8004.Show()
+            End If
+            If Dialog8004.m_b오류발생 = False Then
+                Dialog8004.Focus()
+            End If
+        Catch err As Exception
+            Try
+                If Dialog8004 Is Nothing = False Then
+                    Dialog8004.Dispose()
+                End If
+            Catch err2 As Exception
+            End Try
+            Call disErrMsg(ScreenId, "오류가 발생되었습니다.", err, 0)
+        End Try
+    End Sub
 #End Region
 
 #Region "Timer"
@@ -172,6 +192,12 @@ Partial Public Class frmMain
     Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown, ed검색어_작업로그.KeyDown
         If m_bDoEvents = False Or e.KeyCode <> Keys.Enter Then Return
         If sender Is ed검색어 Then process검색_작업상태() Else process검색_작업로그()
+    End Sub
+
+    ' 작업통계 and 당일시재 are read from 결산보고서 when their tab is opened.
+    Private Sub MainTabControl_SelectedTabChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles MainTabControl.SelectedTabChanged
+        If m_bDoEvents = False Then Return
+        If e.Tab.Key = "작업통계" OrElse e.Tab.Key = "당일시재" Then set작업통계()
     End Sub
 
     Private Sub dt작업일자_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dt작업일자.ValueChanged

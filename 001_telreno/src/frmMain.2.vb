@@ -135,7 +135,7 @@ Partial Public Class frmMain
             If Not dlgMain.newClient() Then
                 g_작업환경.m_b2100사용가능 = True
             Else
-                dlgMain.lbNotice2.Text = "업데이트 검사 중..."
+                dlgMain.Invoke(Sub() dlgMain.lbNotice2.Text = "업데이트 검사 중...")
                 m_update.connect(dlgMain.m_remoteEP, m_client)
                 ' On an update error nothing is installed or checked; the status label is just
                 ' cleared and the thread waits for the next pass.
@@ -156,27 +156,27 @@ Partial Public Class frmMain
                     End If
 
                     ' 업데이트 알림
-                    dlgMain.lbNotice.Text = ""
-                    dlgMain.edNoticeContents.Text = ""
+                    dlgMain.Invoke(Sub() dlgMain.lbNotice.Text = "")
+                    dlgMain.Invoke(Sub() dlgMain.edNoticeContents.Text = "")
                     ' With m_b업데이트가능 False neither branch runs, so the notice panel keeps whatever
                     ' state it had.
                     If m_update.m_listUpdateFile.Count > 0 And m_b업데이트가능 Then
                         strActionMessage = "사용가능한 업데이트가 있습니다."
-                        dlgMain.pnlUpdateInfo.Visible = True
-                        dlgMain.lbUpdateInfo.Text = strActionMessage
-                        dlgMain.pnl업데이트알림.Visible = True
+                        dlgMain.Invoke(Sub() dlgMain.pnlUpdateInfo.Visible = True)
+                        dlgMain.Invoke(Sub() dlgMain.lbUpdateInfo.Text = strActionMessage)
+                        dlgMain.Invoke(Sub() dlgMain.pnl업데이트알림.Visible = True)
 
                         strData = strActionMessage
-                        dlgMain.lbNotice.Text = strData
-                        dlgMain.edNoticeContents.Text = "업데이트 버전: " + clsUpdate.m_strSourceManSangVersion + vbCrLf _
-                                                      + "요약 내용: " + vbCrLf + clsPacket.m_strUpdateContents
+                        dlgMain.Invoke(Sub() dlgMain.lbNotice.Text = strData)
+                        dlgMain.Invoke(Sub() dlgMain.edNoticeContents.Text = "업데이트 버전: " + clsUpdate.m_strSourceManSangVersion + vbCrLf _
+                                                      + "요약 내용: " + vbCrLf + clsPacket.m_strUpdateContents)
                     ElseIf m_b업데이트가능 Then
-                        dlgMain.pnl업데이트알림.Visible = False
+                        dlgMain.Invoke(Sub() dlgMain.pnl업데이트알림.Visible = False)
                         strData = "사용가능한 업데이트가 없습니다."
-                        dlgMain.lbNotice2.Text = strData
+                        dlgMain.Invoke(Sub() dlgMain.lbNotice2.Text = strData)
                     End If
 
-                    dlgMain.lbNotice2.Text = "업데이트 검사 완료."
+                    dlgMain.Invoke(Sub() dlgMain.lbNotice2.Text = "업데이트 검사 완료.")
 
                     dlgMain.m_bExplicitUpdateCheck = False
 
@@ -187,11 +187,11 @@ Partial Public Class frmMain
                     ' Holds "업데이트 검사 완료." on screen for 10 seconds before it is cleared.
                     System.Threading.Thread.Sleep(10000)
                     If dlgMain.lbNotice2.Text <> "" Then
-                        dlgMain.lbNotice2.Text = ""
+                        dlgMain.Invoke(Sub() dlgMain.lbNotice2.Text = "")
                     End If
                 End If
 
-                dlgMain.lbNotice2.Text = ""
+                dlgMain.Invoke(Sub() dlgMain.lbNotice2.Text = "")
             End If
 
             ' Seconds between checks: 7200 s is 2 hours, and 7200 * 1000 = 7,200,000 ms fits in
@@ -481,7 +481,7 @@ Partial Public Class frmMain
 
             ' Only an empty 등록자 is filled, so editing a saved entry keeps its original author.
             If .등록자 = "" Then
-                .등록자 = g_작업환경.작업자아이디
+                .등록자 = g_작업환경.작업자명
             End If
 
             .자료종류 = CStr(Me.cb사내게시판_자료종류.Value)

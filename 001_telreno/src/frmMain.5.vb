@@ -483,6 +483,8 @@ seed작업통계:
             ' If all three attempts fail, the last False stays as the return value.
             processLogin = dlgLogin.m_bSuccessful
             If (processLogin = True) Then
+                g_작업환경.set작업자정보()
+                g_작업환경.로그인일시 = Now
                 Exit For
             End If
         Next

@@ -82,7 +82,7 @@ Namespace FarPoint.Win.Spread
         Private _dataSource As Object
         Private WithEvents Combo As New ComboBox
         Private comboRow, comboCol As Integer
-        Private syncing, editing As Boolean
+        Private syncing, editing, syncPosted As Boolean
         Private lastRow As Integer = -1, lastCol As Integer = -1
 
         Public ReadOnly Property Sheets As SheetViewCollection
@@ -119,12 +119,6 @@ Namespace FarPoint.Win.Spread
             Combo.Visible = False
             Grid.Controls.Add(Combo)
             Controls.Add(Grid)
-            AddHandler Application.Idle, AddressOf OnIdle
-        End Sub
-
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            RemoveHandler Application.Idle, AddressOf OnIdle
-            MyBase.Dispose(disposing)
         End Sub
 
         Public ReadOnly Property ActiveSheet As SheetView
@@ -234,8 +228,22 @@ Namespace FarPoint.Win.Spread
             MyBase.Refresh()
         End Sub
 
-        Private Sub OnIdle(ByVal sender As Object, ByVal e As EventArgs)
-            If ActiveSheet IsNot Nothing AndAlso (ActiveSheet.Dirty OrElse ActiveSheet.HeaderSheet.Dirty) Then SyncSheet()
+        ' A change to a sheet posts one sync for the next message loop pass, so a load of many cells
+        ' shows once, after it, whether the loop is Application.Run or DoEvents.
+        Friend Sub SheetChanged()
+            If syncPosted OrElse syncing OrElse Not IsHandleCreated Then Return
+            syncPosted = True
+            BeginInvoke(New MethodInvoker(AddressOf PostedSync))
+        End Sub
+
+        Private Sub PostedSync()
+            syncPosted = False
+            If Not IsDisposed AndAlso ActiveSheet IsNot Nothing AndAlso (ActiveSheet.Dirty OrElse ActiveSheet.HeaderSheet.Dirty) Then SyncSheet()
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            SheetChanged()
         End Sub
 
         ' Brings the grid in line with the sheet: columns, rows, headers and the active cell.
@@ -397,8 +405,10 @@ Namespace FarPoint.Win.Spread
             If s Is Nothing OrElse p.Y < 0 OrElse p.X < 0 Then Return
             Dim oldRow = lastRow, oldCol = lastCol
             lastRow = p.Y : lastCol = p.X
+            ' While syncing the grid follows the sheet, not the other way round.
+            If syncing Then Return
             s.SetActive(p.Y, p.X)
-            If Not syncing AndAlso oldRow >= 0 AndAlso (oldRow <> p.Y OrElse oldCol <> p.X) Then RaiseEvent LeaveCell(Me, New LeaveCellEventArgs(oldRow, oldCol, p.Y, p.X))
+            If oldRow >= 0 AndAlso (oldRow <> p.Y OrElse oldCol <> p.X) Then RaiseEvent LeaveCell(Me, New LeaveCellEventArgs(oldRow, oldCol, p.Y, p.X))
         End Sub
 
         Private Sub Grid_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles Grid.CellBeginEdit

@@ -52,6 +52,7 @@ Namespace FarPoint.Win.Spread
             Set(ByVal value As Single)
                 _height = value
                 Sheet.CustomHeights = True
+                Sheet.Touch()
             End Set
         End Property
     End Class
@@ -78,6 +79,7 @@ Namespace FarPoint.Win.Spread
             End Get
             Set(ByVal value As Object)
                 _value = value : _formula = Nothing
+                Row.Sheet.Touch()
             End Set
         End Property
 
@@ -230,6 +232,7 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Public Function [Get](ByVal row As Integer, ByVal column As Integer) As HeaderCell
+            sheet.Touch()
             Return New HeaderCell(If(columnHeader, CType(sheet.ColAt(column), Band), sheet.RowAt(row)))
         End Function
     End Class
@@ -329,6 +332,7 @@ Namespace FarPoint.Win.Spread
 
         Friend Sub Touch()
             Dirty = True
+            If Parent IsNot Nothing Then Parent.SheetChanged()
         End Sub
 
         Friend Function RowAt(ByVal index As Integer) As Row
@@ -531,7 +535,7 @@ Namespace FarPoint.Win.Spread
 
         Public Sub AddRange(ByVal sheets() As SheetView)
             For Each s In sheets
-                s.Parent = owner
+                s.Parent = owner : s.HeaderSheet.Parent = owner
                 list.Add(s)
             Next
             owner.ShowActiveCell()

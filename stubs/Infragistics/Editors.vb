@@ -30,7 +30,21 @@ Namespace Infragistics.Win.UltraWinEditors
         Public Property ButtonStyle As UIElementButtonStyle
 
         Public Sub New()
-            Items = New ValueListItemsCollection(MyBase.Items)
+            Items = New ValueListItemsCollection(MyBase.Items, Sub(item) If item.Appearance IsNot Nothing Then DrawMode = DrawMode.OwnerDrawFixed)
+        End Sub
+
+        ' Items with an appearance are drawn in its colors.
+        Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index < 0 Then Return
+            Dim item As ValueListItem = Items.Get(e.Index)
+            Dim a As Appearance = If((e.State And DrawItemState.Selected) = 0, item.Appearance, Nothing)
+            If a IsNot Nothing AndAlso Not a.BackColor.IsEmpty Then
+                Using b As New SolidBrush(a.BackColor)
+                    e.Graphics.FillRectangle(b, e.Bounds)
+                End Using
+            End If
+            TextRenderer.DrawText(e.Graphics, item.DisplayText, e.Font, e.Bounds, If(a Is Nothing OrElse a.ForeColor.IsEmpty, e.ForeColor, a.ForeColor), TextFormatFlags.VerticalCenter)
         End Sub
 
         Public Shadows Property DropDownStyle As Infragistics.Win.DropDownStyle
@@ -123,6 +137,16 @@ Namespace Infragistics.Win.UltraWinEditors
         Public Property Appearance As Appearance
         Public Property ItemAppearance As Appearance
         Public Shadows Property BorderStyle As UIElementBorderStyle
+
+        ' The buttons take the appearance's text color.
+        Public Overrides Property ForeColor As Color
+            Get
+                Return If(Appearance Is Nothing OrElse Appearance.ForeColor.IsEmpty, MyBase.ForeColor, Appearance.ForeColor)
+            End Get
+            Set(value As Color)
+                MyBase.ForeColor = value
+            End Set
+        End Property
 
         Public Sub New()
             Items = New ValueListItemsCollection(New ArrayList, Sub(item) Controls.Add(New RadioButton With {.Text = item.DisplayText, .AutoSize = True}))

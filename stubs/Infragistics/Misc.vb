@@ -13,15 +13,24 @@ Namespace Infragistics.Win.Misc
 
         Public Property BorderStyleInner As UIElementBorderStyle
 
-        Private m_appearance As Appearance
         Public Property Appearance As Appearance
+
+        ' The appearance's colors win over the label's own, as the designer sets both.
+        Public Overrides Property BackColor As Color
             Get
-                Return m_appearance
+                Return If(Appearance Is Nothing OrElse Appearance.BackColor.IsEmpty, MyBase.BackColor, Appearance.BackColor)
             End Get
-            Set(value As Appearance)
-                m_appearance = value
-                If Not value.BackColor.IsEmpty Then BackColor = value.BackColor
-                If Not value.ForeColor.IsEmpty Then ForeColor = value.ForeColor
+            Set(value As Color)
+                MyBase.BackColor = value
+            End Set
+        End Property
+
+        Public Overrides Property ForeColor As Color
+            Get
+                Return If(Appearance Is Nothing OrElse Appearance.ForeColor.IsEmpty, MyBase.ForeColor, Appearance.ForeColor)
+            End Get
+            Set(value As Color)
+                MyBase.ForeColor = value
             End Set
         End Property
 

@@ -262,6 +262,8 @@ Namespace Infragistics.Win.UltraWinToolbars
                 ElseIf TypeOf img Is Integer AndAlso ImageListSmall IsNot Nothing AndAlso CInt(img) < ImageListSmall.Images.Count Then
                     it.Image = ImageListSmall.Images(CInt(img))
                 End If
+                If Not sp.AppearancesSmall.Appearance.ForeColor.IsEmpty Then it.ForeColor = sp.AppearancesSmall.Appearance.ForeColor
+                If Not sp.AppearancesSmall.Appearance.BackColor.IsEmpty Then it.BackColor = sp.AppearancesSmall.Appearance.BackColor
             End If
             Select Case sp.DisplayStyle
                 Case ToolDisplayStyle.TextOnlyAlways

@@ -1,0 +1,140 @@
+''' <summary>
+''' Issue 10: 2510/2520 settlement reports, 4100 stock ledger and the 8004 carry-over, opened from the
+''' main window's tools, on vouchers posted the way 2120 posts them.
+''' </summary>
+<Collection("db")>
+Public Class ReportTests
+    Private Shared ReadOnly 작업일 As Date = #3/15/2026#
+
+    ' A fresh database, user "tester" with all rights on 2510, one partner, account classes for the
+    ' accounts the report reads (the fresh chart has none), and a main window that takes tool clicks.
+    Private Shared Function Start() As frmMain
+        Ui.AutoClose()
+        If Dialog.Dialog2510 IsNot Nothing Then Dialog.Dialog2510.Close() ' one test's report left open would hold the next
+        TestDb.NewDatabase("t_rep")
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        TestDb.Scalar("SET SESSION sql_mode=''")
+        g_작업환경.str날짜구분문자 = "'"
+        Assert.True(g_작업환경.getDBConfig("test"))
+        g_작업환경.작업자아이디 = "tester"
+        g_작업환경.set작업일자(작업일)
+        TestDb.Scalar("INSERT INTO " & cls사용권한.TBLNAME_사용권한 & " (사용자아이디, 화면번호, 모든권한) VALUES ('tester', '2510', 'Y')")
+        TestDb.Scalar("INSERT INTO " & cls거래처마스터.TBLNAME_거래처마스터 & " (거래처코드, 거래처명, 거래처구분, 폐기여부) VALUES ('C001', '가나상사', '2', 'N')")
+        TestDb.Scalar("INSERT INTO " & cls계정대분류.TBLNAME_계정대분류 & " (계정대분류, 상위식별자, 식별자) VALUES ('A1', '자산', '당좌자산'), ('L1', '부채', '유동부채'), ('R1', '손익', '매출액'), ('R2', '손익', '매출원가')")
+        For Each a As String In {"현금 A1", "부예 L1", "매출 R1", "매원 R2"}
+            TestDb.Scalar("UPDATE " & cls계정과목.TBLNAME_계정과목 & " SET 계정대분류=?, 그룹식별자='' WHERE 계정코드=?", a.Split(" "c)(1), a.Split(" "c)(0))
+        Next
+        TestDb.Scalar("INSERT INTO " & cls계정과목.TBLNAME_계정과목 & " (계정코드, 계정명, 차대변구분, 계정대분류) VALUES ('매원', '상품매출원가', '차', 'R2')")
+        Dim main As New frmMain
+        main.m_bDoEvents = True
+        Return main
+    End Function
+
+    ''' <summary>Posts a cash sale with 10% VAT as 2120's 전표추가 does; with a unit cost, one item line of 2 units.</summary>
+    Private Shared Sub Sale(ByVal d As Date, ByVal supply As Double, Optional ByVal cost As Double = 0)
+        Dim v As New cls전표("t")
+        v.거래일자 = d : v.전표종류 = cls전표종류.매출 : v.거래처코드 = "C001" : v.전표보조종류 = "1"
+        v.공급가액 = supply : v.부가세 = supply / 10 : v.합계금액 = supply * 1.1 : v.현금금액 = supply * 1.1
+        Dim a As New cls자동분개
+        DbManager.beginTrans()
+        v.전표번호 = cls전표.get신규전표번호("t", d)
+        Assert.True(v.write전표레코드("t", v, DbManager.cls기록종류.추가))
+        Assert.True(a.전표관련자료기록("t", v, True))
+        Assert.True(a.거래처관련자료기록("t", v))
+        If cost <> 0 Then
+            ' The item grid: 상품코드, 현재고, 수량, 단가, 공급가, 부가세, 합계금액, 비고, 이전단가, 이전단가세액포함여부.
+            Dim items As New FarPoint.Win.Spread.FpSpread
+            items.Sheets.AddRange({New FarPoint.Win.Spread.SheetView})
+            items.ActiveSheet.ColumnCount = 12 : items.ActiveSheet.RowCount = 1
+            Dim cells() As Object = {"P1", 0, 2, supply / 2, supply, supply / 10, supply * 1.1, "", cost, "N"}
+            For c As Integer = 0 To cells.Length - 1
+                items.ActiveSheet.Cells(0, c).Text = CStr(cells(c))
+            Next
+            Assert.True(a.상품관련자료기록("t", v, items, 0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, False))
+        End If
+        DbManager.commitTrans()
+    End Sub
+
+    Private Shared Function Cells(ByVal f As SettlementReportForm, ByVal row As Integer, ParamArray cols() As Integer) As String
+        Return String.Join("|", cols.Select(Function(c) f.spread결산.ActiveSheet.Cells(row, c).Text))
+    End Function
+
+    ''' <summary>2510: the working day's sales, cash and balances beside the day before's and the change.</summary>
+    <Fact>
+    Public Sub DailyReportFillsForWorkingDateAgainstDayBefore()
+        Dim main As frmMain = Start()
+        Sale(#3/14/2026#, 30000)
+        Sale(작업일, 50000)
+        Sale(#3/16/2026#, 70000)
+        Ui.ClickTool(main, "2510")
+        Dim f As SettlementReportForm = Dialog.Dialog2510
+        Assert.Empty(Ui.Shown)
+        Assert.Equal("2510-일 결산보고서|2026-03-15|2026-03-15", f.Text & "|" & f.dt시작일자.Value.ToString("yyyy-MM-dd") & "|" & f.dt종료일자.Value.ToString("yyyy-MM-dd"))
+        Assert.Equal("55,000|50,000|5,000", Cells(f, 1, 1, 2, 3))
+        Assert.Equal("당일|전일", Cells(f, 5, 1, 2))
+        Assert.Equal("50,000|30,000|20,000", Cells(f, 6, 1, 2, 3))
+        Assert.Equal("55,000|33,000|22,000", Cells(f, 6, 5, 6, 7))
+        Assert.Equal("88,000|33,000|55,000", Cells(f, 16, 1, 2, 3))
+        f.Close()
+    End Sub
+
+    ''' <summary>2520: the working month against the month before.</summary>
+    <Fact>
+    Public Sub MonthlyReportComparesWithMonthBefore()
+        Dim main As frmMain = Start()
+        Sale(#2/20/2026#, 10000)
+        Sale(#3/2/2026#, 20000)
+        Sale(작업일, 50000)
+        Ui.ClickTool(main, "2520")
+        Dim f As SettlementReportForm = Dialog.Dialog2510
+        Assert.Empty(Ui.Shown)
+        Assert.Equal("2510-월 결산보고서|2026-03-01|2026-03-31", f.Text & "|" & f.dt시작일자.Value.ToString("yyyy-MM-dd") & "|" & f.dt종료일자.Value.ToString("yyyy-MM-dd"))
+        Assert.Equal("당월|전월", Cells(f, 5, 1, 2))
+        Assert.Equal("70,000|10,000|60,000", Cells(f, 6, 1, 2, 3))
+        Assert.Equal("77,000|11,000|66,000", Cells(f, 6, 5, 6, 7))
+        f.Close()
+    End Sub
+
+    ''' <summary>
+    ''' 매출원가재계산 re-runs with the cost of goods rebuilt from the sold items' purchase price;
+    ''' 새로고치기 re-runs with the rows the user ticked (기타유동부채, the VAT received).
+    ''' </summary>
+    <Fact>
+    Public Sub RefreshAndCostRecalculationRunTheReportAgain()
+        Dim main As frmMain = Start()
+        Sale(작업일, 50000, 15000)
+        Ui.ClickTool(main, "2510")
+        Dim f As SettlementReportForm = Dialog.Dialog2510
+        Assert.Equal("0|50,000|0", Cells(f, 7, 1) & "|" & Cells(f, 8, 1) & "|" & Cells(f, 23, 5))
+        Ui.ClickTool(f, "매출원가재계산")
+        Assert.Equal("30,000|20,000", Cells(f, 7, 1) & "|" & Cells(f, 8, 1))
+        ' 새로고치기 sits in the tool manager but on no toolbar, so it is raised as the manager raises it.
+        f.spread결산.ActiveSheet.Cells(23, 4).Value = True
+        f.GetType.GetMethod("ToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.ToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(f.ToolbarsManager.Tools("새로고치기"))})
+        Assert.Equal("30,000|5,000|5,000", Cells(f, 7, 1) & "|" & Cells(f, 23, 5) & "|" & Cells(f, 24, 5))
+        Assert.Empty(Ui.Shown)
+        f.Close()
+    End Sub
+
+    ''' <summary>4100 opens from its tool with its title and grid columns.</summary>
+    <Fact>
+    Public Sub StockLedgerOpensWithItsLayout()
+        Dim main As frmMain = Start()
+        Ui.ClickTool(main, "4100")
+        Dim f As StockLedgerForm = Dialog.Dialog4100
+        Assert.True(f.Visible)
+        Assert.Equal("4100-상품 재고장|23|분류코드|최근 매입가", f.Text & "|" & f.spread상품재고장.ActiveSheet.ColumnCount & "|" & f.spread상품재고장.ActiveSheet.ColumnHeader.Cells(0, 0).Text & "|" & f.spread상품재고장.ActiveSheet.ColumnHeader.Cells(0, 9).Text)
+        f.Close()
+    End Sub
+
+    ''' <summary>The 8004 tool opens the carry-over screen for the working year.</summary>
+    <Fact>
+    Public Sub CarryOverOpensFromItsTool()
+        Dim main As frmMain = Start()
+        Ui.ClickTool(main, "8004")
+        Dim f As Dialog8004Form = Dialog.Dialog8004
+        Assert.True(f.Visible)
+        Assert.Equal("8004-차기이월 작업|2026-12-31|2027-01-01", f.Text & "|" & CDate(f.dt당기연도.Value).ToString("yyyy-MM-dd") & "|" & CDate(f.dt차기연도.Value).ToString("yyyy-MM-dd"))
+        f.Close()
+    End Sub
+End Class
