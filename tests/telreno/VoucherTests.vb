@@ -18,8 +18,6 @@ Public Class VoucherTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
         g_작업환경.str날짜구분문자 = "'"
         Assert.True(g_작업환경.getDBConfig("test"))
-        ' The product master is written through its field map only when this setting is on.
-        g_작업환경.DB분리여부_상품마스터 = True
         g_작업환경.b단일계좌사용 = True : g_작업환경.b단일카드사용 = True
         g_작업환경.작업자아이디 = "tester"
         g_작업환경.set작업일자(Date.Today)
