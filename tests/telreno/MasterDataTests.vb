@@ -6,24 +6,13 @@ Imports System.Reflection
 ''' </summary>
 <Collection("db")>
 Public Class MasterDataTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        g_작업환경.DB분리여부_거래처마스터 = False
-        g_작업환경.DB분리여부_상품마스터 = False
-    End Sub
 
     ''' <summary>A fresh database read as the program's start reads it, and a user with all rights on the screen.</summary>
     Private Shared Sub Login(ByVal prefix As String, ByVal scr As String, Optional ByVal user As String = "tester")
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
         TestDb.NewDatabase(prefix)
-        ' TODO(lead): nothing in the program sets these: the partner and product classes build their SQL only when set
-        g_작업환경.DB분리여부_거래처마스터 = True
-        g_작업환경.DB분리여부_상품마스터 = True
         Assert.True(g_작업환경.getDBConfig("test"))
         g_작업환경.set작업일자(Date.Today)
-        g_작업환경.거래처상태_활성 = "Active" ' TODO(lead): cls작업환경 leaves these two Nothing (5100 compares 상태 with it,
-        g_작업환경.상품분류정렬기준 = "상품분류코드" '   6100 sorts the categories by it)
         g_작업환경.작업자아이디 = user
         TestDb.Scalar("INSERT INTO " & cls사용권한.TBLNAME_사용권한 & " (사용자아이디, 화면번호, 모든권한) VALUES (?, ?, 'Y')", user, scr)
     End Sub
