@@ -5,6 +5,10 @@ Imports FarPoint.Win.Spread
 Partial Public Class TradeStatementForm
     Inherits System.Windows.Forms.Form
 
+    Private Sub pd1_BeginPrint(ByVal Sender As Object, ByVal e As PrintEventArgs) Handles UltraPrintDocument1.BeginPrint
+        m_nCurrentRow = 0 : page_no = 1 : m_수량합계 = 0
+    End Sub
+
     ''' <summary>
     ''' Draws one printed page holding up to two copies of the statement, one per loop pass.
     ''' m_nCurrentRow and page_no carry the position between calls, and item rows continue from

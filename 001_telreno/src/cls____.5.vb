@@ -299,7 +299,7 @@ Public Class cls작업환경
     Public 일반보고서_여백_왼쪽 As Double
     Public 일반보고서_여백_위쪽 As Double
     Public 일반보고서_프린터명 As String
-    Public 일반보고서_자료글꼴_크기 As Double
+    Public 일반보고서_자료글꼴_크기 As Double = 3.2
     Public 일반보고서_자료글꼴_이름 As String
 
     'BUY ORDER
