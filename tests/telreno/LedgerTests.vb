@@ -78,6 +78,20 @@ Public Class LedgerTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub BalancesPreviewAndPrintDrawTheListedPartners()
+        Setup("5300")
+        Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
+        Post(cls전표종류.매입, #3/3/2026#, "S001", 30000, 30000)
+        Dim f As SupplierBalanceForm = Open5300()
+        Dim pages As List(Of Integer) = MasterDataTests.PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Ui.ClickTool(f, "미리보기")
+        Ui.ClickTool(f, "인쇄")
+        Assert.Equal({f.spread거래처외상잔액.ActiveSheet.RowCount}, pages.Distinct())
+        Assert.Equal({"", "Print"}, Ui.Shown)
+        f.Close()
+    End Sub
+
     ''' <summary>기초잔액수정 (frm5301) saves the opening row; 현잔액집계 and 기초잔액집계 rebuild from it.</summary>
     <Fact>
     Public Sub OpeningBalanceEditAndRebuilds()
@@ -185,6 +199,24 @@ Public Class LedgerTests
         Assert.Equal("2120-매입전표 조회 (다라물산)", Ui.Shown(0))
         Ui.ClickTool(f, "계산서발행내역")
         Assert.Equal("다라물산", Application.OpenForms.OfType(Of Dialog5210Form)().Single().m_str검색어)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LedgerPreviewAndPrintDrawItsLines()
+        Setup("5310")
+        Post(cls전표종류.매입, #3/3/2026#, "S001", 30000, 30000)
+        Dialog.EnsureDialog5310()
+        Dim f As CustomerLedgerForm = Dialog.Dialog5310
+        f.Show()
+        Application.DoEvents()
+        f.ed거래처명.Text = "다라물산=S001"
+        f.btn검색.PerformClick()
+        Dim pages As List(Of Integer) = MasterDataTests.PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Ui.ClickTool(f, "미리보기")
+        Ui.ClickTool(f, "인쇄")
+        Assert.Equal({f.spread거래처원장.ActiveSheet.RowCount}, pages.Distinct())
+        Assert.Equal({"", "Print"}, Ui.Shown)
         f.Close()
     End Sub
 End Class

@@ -221,6 +221,43 @@ Public Class MasterDataTests
         f.Close()
     End Sub
 
+    ''' <summary>
+    ''' Hooks PrintPage after the form's own handler: each page the document draws (printed, or drawn by
+    ''' the preview dialog, which is left open one tick more to paint) records the form's row cursor.
+    ''' </summary>
+    Friend Shared Function PagesDrawn(ByVal f As Form, ByVal doc As Printing.PrintDocument, ByVal cursor As String) As List(Of Integer)
+        Dim rows As New List(Of Integer), before As Action(Of Form) = Ui.OnDialog, reply As DialogResult = Ui.Reply, waited As Boolean
+        Dim keep As Printing.PrintController = doc.PrintController
+        doc.PrintController = New Printing.PreviewPrintController
+        doc.Print() ' a fault in the form's drawing fails the test here, not in the preview's own message box
+        doc.PrintController = keep
+        AddHandler doc.PrintPage, Sub(s, e) rows.Add(Field(Of Integer)(f, cursor))
+        Ui.OnDialog = Sub(d)
+                          If before IsNot Nothing Then before(d)
+                          If Not TypeOf d Is PrintPreviewDialog Then Return
+                          waited = Not waited
+                          Ui.Reply = If(waited, DialogResult.None, reply)
+                          If waited Then Ui.Shown.RemoveAt(Ui.Shown.Count - 1)
+                      End Sub
+        Return rows
+    End Function
+
+    <Fact>
+    Public Sub Client_PrintPreviewsPartnersAndBusinessInfo()
+        Login("t5100r", "5100")
+        AddPartner("C001", "호랑이상사", "1")
+        AddPartner("C002", "사자상회", "2")
+        Answer(DialogResult.OK)
+        Dim f As ClientInfoForm = Open5100()
+        Search5100(f, "전체=0", "", "200", False)
+        Dim pages As List(Of Integer) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Ui.ClickTool(f, "거래처정보인쇄")
+        Ui.ClickTool(f, "사업자정보인쇄")
+        Assert.Equal({2}, pages.Distinct()) ' each page drawn (at least one a job) holds both rows
+        f.Close()
+        Assert.Equal({"Print", "", "Print", ""}, Ui.Shown) ' the print dialog, then the preview
+    End Sub
+
     Private Shared Function Open6100() As ProductMasterForm
         Dialog.EnsureDialog6100()
         Dialog.Dialog6100.m_strCallerID = "0000"
@@ -396,6 +433,23 @@ Public Class MasterDataTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Product_PreviewAndPrintDrawTheListedProducts()
+        Login("t6100p", "6100")
+        AddCategory()
+        AddProduct("01000001", "연필")
+        AddProduct("01000002", "볼펜")
+        Answer(DialogResult.OK)
+        Dim f As ProductMasterForm = Open6100()
+        Search6100(f, "")
+        Dim pages As List(Of Integer) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Ui.ClickTool(f, "미리보기")
+        Ui.ClickTool(f, "인쇄")
+        Assert.Equal({2}, pages.Distinct())
+        f.Close()
+        Assert.Equal({"", "Print"}, Ui.Shown)
+    End Sub
+
     Private Shared Function Open6500() As EmployeeMasterForm
         Dialog.EnsureDialog6500()
         Dialog.Dialog6500.m_strCallerID = "0000"
@@ -479,6 +533,20 @@ Public Class MasterDataTests
         Ui.ClickTool(f, "엑셀파일로저장")
         Assert.Contains("사용자 인증을 받지 않아 이 기능을 사용할 수 없습니다.", String.Join("|", Ui.Shown))
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Employee_PreviewAndPrintDrawTheListedEmployees()
+        Login("t6500p", "6500")
+        AddEmployee("E01", "김재직", "Y")
+        Answer(DialogResult.OK)
+        Dim f As EmployeeMasterForm = Open6500()
+        Dim pages As List(Of Integer) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Ui.ClickTool(f, "미리보기")
+        Ui.ClickTool(f, "인쇄")
+        Assert.Equal({2}, pages.Distinct()) ' the administrator and E01
+        f.Close()
+        Assert.Equal({"", "Print"}, Ui.Shown)
     End Sub
 
     <Fact>
