@@ -47,8 +47,9 @@ Public Class frmLogin
     End Sub
 
     Private Sub frmLogin_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing the window without a successful login counts as cancel.
-        If Not m_bSuccessful Then m_bCancel = True
+        ' Closing the window without a successful login counts as cancel; a wrong password
+        ' (DialogResult Retry) only ends this try.
+        If Not m_bSuccessful AndAlso Me.DialogResult <> DialogResult.Retry Then m_bCancel = True
     End Sub
 
     Private Sub btn취소_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -84,10 +85,10 @@ Public Class frmLogin
         Call resetodbcCmd(cmd, dr)
 
         If Not bFound Then
-            ' A wrong id or password keeps the dialog open for another try.
+            ' A wrong id or password ends this try; processLogin shows the dialog again, three
+            ' times at most.
             MsgBox("아이디 또는 암호가 올바르지 않습니다.", MsgBoxStyle.Exclamation)
-            ed암호.Text = ""
-            ed암호.Focus()
+            Me.DialogResult = DialogResult.Retry
             Exit Sub
         End If
         m_bSuccessful = True

@@ -136,12 +136,12 @@ Partial Public Class frmMain
 
     Private Sub llb만상고객지원_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb만상고객지원.LinkClicked
         If m_bDoEvents = False Then Return
-        System.Diagnostics.Process.Start("http://www.vendor-site.example/Help/")
+        openWebPage("http://www.vendor-site.example/Help/")
     End Sub
 
     Private Sub llb만상공지사항보기_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb만상공지사항보기.LinkClicked
         If m_bDoEvents = False Then Return
-        System.Diagnostics.Process.Start("http://www.vendor-site.example/Notice/List.asp")
+        openWebPage("http://www.vendor-site.example/Notice/List.asp")
     End Sub
 
     Private Sub chk사내게시판_폐기여부_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk사내게시판_폐기여부.CheckedChanged
@@ -238,7 +238,7 @@ Partial Public Class frmMain
     Private Sub llb인증키요청_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb인증키요청.LinkClicked
         If m_bDoEvents = False Then Return
 
-        System.Diagnostics.Process.Start("http://www.vendor-site.example/MyPage/code_preinsert.asp")
+        openWebPage("http://www.vendor-site.example/MyPage/code_preinsert.asp")
     End Sub
 
 #End Region

@@ -213,7 +213,17 @@ Partial Public Class frmMain
 
     Private Sub llb만상웹사이트_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb만상웹사이트.LinkClicked
         If m_bDoEvents = False Then Return
-        System.Diagnostics.Process.Start("http://www.vendor-site.example/")
+        openWebPage("http://www.vendor-site.example/")
+    End Sub
+
+    ' Opens a web address in the browser. Mono's shell execute of an address finds xdg-open but
+    ' never starts it, so on Linux xdg-open (xdg-utils) is started by name.
+    Private Sub openWebPage(ByVal url As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", url)
+        Else
+            System.Diagnostics.Process.Start(url)
+        End If
     End Sub
 
     ' Checks the key again (after it was entered in 7010-환경설정) and shows the result.

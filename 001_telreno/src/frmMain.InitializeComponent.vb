@@ -967,7 +967,7 @@ Partial Public Class frmMain
         Me.GroupBox5.Controls.Add(Me.lb드라이버)
         Me.GroupBox5.Location = New System.Drawing.Point(390, 176)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(360, 130)
+        Me.GroupBox5.Size = New System.Drawing.Size(220, 130)
         Me.GroupBox5.Text = "DB 서버"
         Me.UltraLabel8.Location = New System.Drawing.Point(10, 22)
         Me.UltraLabel8.Name = "UltraLabel8"
@@ -975,28 +975,28 @@ Partial Public Class frmMain
         Me.UltraLabel8.Text = "서버상태"
         Me.lb서버상태.Location = New System.Drawing.Point(85, 22)
         Me.lb서버상태.Name = "lb서버상태"
-        Me.lb서버상태.Size = New System.Drawing.Size(265, 18)
+        Me.lb서버상태.Size = New System.Drawing.Size(125, 18)
         Me.UltraLabel9.Location = New System.Drawing.Point(10, 48)
         Me.UltraLabel9.Name = "UltraLabel9"
         Me.UltraLabel9.Size = New System.Drawing.Size(70, 18)
         Me.UltraLabel9.Text = "서버종류"
         Me.lb서버종류.Location = New System.Drawing.Point(85, 48)
         Me.lb서버종류.Name = "lb서버종류"
-        Me.lb서버종류.Size = New System.Drawing.Size(265, 18)
+        Me.lb서버종류.Size = New System.Drawing.Size(125, 18)
         Me.UltraLabel10.Location = New System.Drawing.Point(10, 74)
         Me.UltraLabel10.Name = "UltraLabel10"
         Me.UltraLabel10.Size = New System.Drawing.Size(70, 18)
         Me.UltraLabel10.Text = "서버버전"
         Me.lb서버버전.Location = New System.Drawing.Point(85, 74)
         Me.lb서버버전.Name = "lb서버버전"
-        Me.lb서버버전.Size = New System.Drawing.Size(265, 18)
+        Me.lb서버버전.Size = New System.Drawing.Size(125, 18)
         Me.UltraLabel11.Location = New System.Drawing.Point(10, 100)
         Me.UltraLabel11.Name = "UltraLabel11"
         Me.UltraLabel11.Size = New System.Drawing.Size(70, 18)
         Me.UltraLabel11.Text = "드라이버"
         Me.lb드라이버.Location = New System.Drawing.Point(85, 100)
         Me.lb드라이버.Name = "lb드라이버"
-        Me.lb드라이버.Size = New System.Drawing.Size(265, 18)
+        Me.lb드라이버.Size = New System.Drawing.Size(125, 18)
         '
         'tp사내게시판
         '
@@ -1047,7 +1047,7 @@ Partial Public Class frmMain
         Me.pnl사내게시판_검색조건.Controls.Add(Me.chk사내게시판_등록시간)
         Me.pnl사내게시판_검색조건.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnl사내게시판_검색조건.Name = "pnl사내게시판_검색조건"
-        Me.pnl사내게시판_검색조건.Size = New System.Drawing.Size(616, 58)
+        Me.pnl사내게시판_검색조건.Size = New System.Drawing.Size(616, 84)
         Me.Label2.Location = New System.Drawing.Point(8, 10)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(56, 16)
@@ -1078,22 +1078,22 @@ Partial Public Class frmMain
         Me.sdt사내게시판_종료일자.Location = New System.Drawing.Point(330, 6)
         Me.sdt사내게시판_종료일자.Name = "sdt사내게시판_종료일자"
         Me.sdt사내게시판_종료일자.Size = New System.Drawing.Size(100, 21)
-        Me.Label6.Location = New System.Drawing.Point(440, 10)
+        Me.Label6.Location = New System.Drawing.Point(8, 62)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(44, 16)
         Me.Label6.Text = "검색어"
-        Me.sed사내게시판_검색어.Location = New System.Drawing.Point(486, 6)
+        Me.sed사내게시판_검색어.Location = New System.Drawing.Point(66, 58)
         Me.sed사내게시판_검색어.Name = "sed사내게시판_검색어"
-        Me.sed사내게시판_검색어.Size = New System.Drawing.Size(150, 21)
-        Me.btn사내게시판_검색.Location = New System.Drawing.Point(642, 5)
+        Me.sed사내게시판_검색어.Size = New System.Drawing.Size(364, 21)
+        Me.btn사내게시판_검색.Location = New System.Drawing.Point(440, 57)
         Me.btn사내게시판_검색.Name = "btn사내게시판_검색"
         Me.btn사내게시판_검색.Size = New System.Drawing.Size(70, 23)
         Me.btn사내게시판_검색.Text = "검색"
-        Me.Label7.Location = New System.Drawing.Point(720, 10)
+        Me.Label7.Location = New System.Drawing.Point(440, 10)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(56, 16)
         Me.Label7.Text = "자료개수"
-        Me.sed사내게시판_자료개수.Location = New System.Drawing.Point(778, 6)
+        Me.sed사내게시판_자료개수.Location = New System.Drawing.Point(498, 6)
         Me.sed사내게시판_자료개수.Name = "sed사내게시판_자료개수"
         Me.sed사내게시판_자료개수.Size = New System.Drawing.Size(60, 21)
         Me.schk사내게시판_완료.Location = New System.Drawing.Point(66, 32)
@@ -1174,11 +1174,11 @@ Partial Public Class frmMain
         Me.ed사내게시판_대상자.Location = New System.Drawing.Point(490, 6)
         Me.ed사내게시판_대상자.Name = "ed사내게시판_대상자"
         Me.ed사내게시판_대상자.Size = New System.Drawing.Size(100, 21)
-        Me.Label11.Location = New System.Drawing.Point(600, 10)
+        Me.Label11.Location = New System.Drawing.Point(440, 36)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(48, 16)
         Me.Label11.Text = "참조자"
-        Me.ed사내게시판_참조자.Location = New System.Drawing.Point(650, 6)
+        Me.ed사내게시판_참조자.Location = New System.Drawing.Point(490, 32)
         Me.ed사내게시판_참조자.Name = "ed사내게시판_참조자"
         Me.ed사내게시판_참조자.Size = New System.Drawing.Size(100, 21)
         Me.chk사내게시판_항상표시.Location = New System.Drawing.Point(8, 32)
@@ -1217,32 +1217,32 @@ Partial Public Class frmMain
         Me.ed사내게시판_완료일시.Location = New System.Drawing.Point(284, 58)
         Me.ed사내게시판_완료일시.Name = "ed사내게시판_완료일시"
         Me.ed사내게시판_완료일시.Size = New System.Drawing.Size(130, 21)
-        Me.Label14.Location = New System.Drawing.Point(424, 62)
+        Me.Label14.Location = New System.Drawing.Point(440, 62)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(48, 16)
         Me.Label14.Text = "폐기자"
-        Me.ed사내게시판_폐기자.Location = New System.Drawing.Point(474, 58)
+        Me.ed사내게시판_폐기자.Location = New System.Drawing.Point(490, 58)
         Me.ed사내게시판_폐기자.Name = "ed사내게시판_폐기자"
-        Me.ed사내게시판_폐기자.Size = New System.Drawing.Size(90, 21)
-        Me.Label16.Location = New System.Drawing.Point(574, 62)
+        Me.ed사내게시판_폐기자.Size = New System.Drawing.Size(100, 21)
+        Me.Label16.Location = New System.Drawing.Point(432, 88)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(56, 16)
         Me.Label16.Text = "폐기일시"
-        Me.ed사내게시판_폐기일시.Location = New System.Drawing.Point(632, 58)
+        Me.ed사내게시판_폐기일시.Location = New System.Drawing.Point(490, 84)
         Me.ed사내게시판_폐기일시.Name = "ed사내게시판_폐기일시"
-        Me.ed사내게시판_폐기일시.Size = New System.Drawing.Size(130, 21)
+        Me.ed사내게시판_폐기일시.Size = New System.Drawing.Size(116, 21)
         Me.Label12.Location = New System.Drawing.Point(8, 88)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(56, 16)
         Me.Label12.Text = "제목"
         Me.ed사내게시판_제목.Location = New System.Drawing.Point(66, 84)
         Me.ed사내게시판_제목.Name = "ed사내게시판_제목"
-        Me.ed사내게시판_제목.Size = New System.Drawing.Size(540, 21)
-        Me.btn사내게시판_추가.Location = New System.Drawing.Point(614, 83)
+        Me.ed사내게시판_제목.Size = New System.Drawing.Size(360, 21)
+        Me.btn사내게시판_추가.Location = New System.Drawing.Point(490, 110)
         Me.btn사내게시판_추가.Name = "btn사내게시판_추가"
         Me.btn사내게시판_추가.Size = New System.Drawing.Size(70, 23)
         Me.btn사내게시판_추가.Text = "추가"
-        Me.btn사내게시판_갱신.Location = New System.Drawing.Point(690, 83)
+        Me.btn사내게시판_갱신.Location = New System.Drawing.Point(490, 139)
         Me.btn사내게시판_갱신.Name = "btn사내게시판_갱신"
         Me.btn사내게시판_갱신.Size = New System.Drawing.Size(70, 23)
         Me.btn사내게시판_갱신.Text = "갱신"
@@ -1252,7 +1252,7 @@ Partial Public Class frmMain
         Me.Label15.Text = "내용"
         Me.ed사내게시판_내용.Location = New System.Drawing.Point(66, 110)
         Me.ed사내게시판_내용.Name = "ed사내게시판_내용"
-        Me.ed사내게시판_내용.Size = New System.Drawing.Size(694, 84)
+        Me.ed사내게시판_내용.Size = New System.Drawing.Size(360, 84)
         '
         'tp작업상태
         '
@@ -1286,7 +1286,7 @@ Partial Public Class frmMain
         Me.pnl작업상태_검색조건.Controls.Add(Me.lbClientName)
         Me.pnl작업상태_검색조건.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnl작업상태_검색조건.Name = "pnl작업상태_검색조건"
-        Me.pnl작업상태_검색조건.Size = New System.Drawing.Size(616, 34)
+        Me.pnl작업상태_검색조건.Size = New System.Drawing.Size(616, 56)
         Me.Label18.Location = New System.Drawing.Point(8, 10)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(36, 16)
@@ -1314,13 +1314,13 @@ Partial Public Class frmMain
         Me.btn검색.Name = "btn검색"
         Me.btn검색.Size = New System.Drawing.Size(70, 23)
         Me.btn검색.Text = "검색"
-        Me.Label1.Location = New System.Drawing.Point(584, 10)
+        Me.Label1.Location = New System.Drawing.Point(8, 34)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(64, 16)
         Me.Label1.Text = "클라이언트"
-        Me.lbClientName.Location = New System.Drawing.Point(650, 10)
+        Me.lbClientName.Location = New System.Drawing.Point(74, 34)
         Me.lbClientName.Name = "lbClientName"
-        Me.lbClientName.Size = New System.Drawing.Size(250, 16)
+        Me.lbClientName.Size = New System.Drawing.Size(530, 16)
         '
         'UltraTabPageControl1
         '

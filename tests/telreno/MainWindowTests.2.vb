@@ -1,0 +1,90 @@
+''' <summary>
+''' Issue 18: the main window's web links, the three login tries and the layout at the default size.
+''' </summary>
+Partial Public Class MainWindowTests
+
+    <Fact>
+    Public Sub WebLinksStartTheUrlOpenerAndTheErpKeepsRunning()
+        Prepare("t_m7")
+        Dim main As frmMain = Run(Admin())
+        ' xdg-open runs the command that BROWSER names: here one that only writes down the address.
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_m7_" & Guid.NewGuid.ToString("N").Substring(0, 8))
+        IO.Directory.CreateDirectory(dir)
+        Dim opened As String = IO.Path.Combine(dir, "opened")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "browser"), "echo ""$1"" >> " & opened & vbLf)
+        Dim before As String = Environment.GetEnvironmentVariable("BROWSER")
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & IO.Path.Combine(dir, "browser"))
+        Try
+            Dim seen As New List(Of String)
+            For Each l As LinkLabel In {main.llb만상웹사이트, main.llb만상고객지원, main.llb만상공지사항보기, main.llb인증키요청}
+                If l Is main.llb인증키요청 Then Tab(main, "인증키")
+                Link(l)
+                Dim until As Date = Now.AddSeconds(20)
+                Do While (Not IO.File.Exists(opened) OrElse IO.File.ReadAllLines(opened).Length = seen.Count) AndAlso Now < until
+                    Pump(5)
+                Loop
+                seen.Add(l.Name)
+                Assert.True(main.Visible AndAlso Not main.IsDisposed)
+            Next
+            Assert.Equal({"http://www.vendor-site.example/", "http://www.vendor-site.example/Help/", "http://www.vendor-site.example/Notice/List.asp", "http://www.vendor-site.example/MyPage/code_preinsert.asp"}, IO.File.ReadAllLines(opened))
+        Finally
+            Environment.SetEnvironmentVariable("BROWSER", before)
+            IO.Directory.Delete(dir, True)
+        End Try
+        main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ThreeWrongPasswordsEndTheProgram()
+        Prepare("t_m8")
+        AddUser("kim", "김", "2")
+        Dim main As frmMain = Run({"kim", "x"}, {"kim", "y"}, {"kim", "z"}, {"kim", "kimpw"})
+        Assert.Equal(3, Ui.Shown.Where(Function(s) s = "아이디 또는 암호가 올바르지 않습니다.").Count())
+        Assert.Equal(1, Logins.Count)
+        Assert.False(main.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub StaffAddedAsTheReadmeSaysLogsInAndNoOneSees6500()
+        Prepare("t_m10")
+        ' The README's mysql line.
+        TestDb.Scalar("INSERT INTO staff (사용자아이디, 사용자암호, 직원명, 직원사용권한, 직원재직여부, 폐기여부) VALUES ('hong', '1234', '홍길동', '1', 'Y', 'N')")
+        For Each login As String() In {New String() {"hong", "1234"}, Admin()}
+            Dim main As frmMain = Run(login)
+            Assert.True(main.Visible)
+            Assert.Equal(login(0), g_작업환경.작업자아이디)
+            Assert.False(main.ToolbarManager.Tools("6500").SharedProps.Visible)
+            Assert.False(main.ToolbarManager.Tools("직원정보").SharedProps.Visible)
+            main.Close()
+        Next
+    End Sub
+
+    ' Adds each shown control of p (and of its children) that reaches past its container's right edge.
+    Private Shared Sub OffEdge(ByVal p As Control, ByVal found As List(Of String))
+        For Each c As Control In p.Controls
+            If c.Visible AndAlso c.Right > p.ClientSize.Width Then found.Add(c.Name & ":" & c.Right & ">" & p.ClientSize.Width)
+            OffEdge(c, found)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EveryControlOfTheOpenTabsLiesInsideTheWindowAtItsDefaultSize()
+        Prepare("t_m9")
+        TestDb.Scalar("UPDATE " & telreno.cls환경설정.TBLNAME_환경설정 & " SET 값='True' WHERE 변수='사내게시판_사용여부'")
+        Dim main As frmMain = Run(Admin())
+        Assert.Equal(New Size(984, 644), main.Size)
+        Dim outside As New List(Of String)
+        Dim tabs As New List(Of String)
+        For Each t As Infragistics.Win.UltraWinTabControl.UltraTab In main.MainTabControl.Tabs
+            If Not t.Visible Then Continue For
+            tabs.Add(t.Key)
+            Tab(main, t.Key)
+            Pump(3)
+            OffEdge(t.TabPage, outside)
+        Next
+        Assert.Contains("사내게시판", tabs)
+        Assert.Contains("작업상태", tabs)
+        Assert.Empty(outside)
+        main.Close()
+    End Sub
+End Class
