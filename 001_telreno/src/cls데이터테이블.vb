@@ -34,6 +34,26 @@ Public Class cls데이터테이블
         "23=SC제일은행", "27=씨티은행", "31=대구은행", "32=부산은행", "34=광주은행", "35=제주은행",
         "37=전북은행", "39=경남은행", "45=새마을금고", "48=신협", "71=우체국", "81=하나은행", "88=신한은행"}
 
+    ' 계정대분류=식별자=상위식별자 of the account classes that the reports (결산보고서) and the carry-over
+    ' (차기이월) read: 자산, 부채 and 자본 and the income classes under 손익.
+    Private Shared ReadOnly 기본계정대분류() As String = {
+        "11=당좌자산=자산", "12=재고자산=자산", "13=고정자산=자산", "14=이연자산=자산",
+        "21=유동부채=부채", "22=고정부채=부채", "23=이연부채=부채",
+        "31=자본금=자본", "32=자본잉여금=자본", "33=이익잉여금=자본", "34=자본조정=자본",
+        "41=매출액=손익", "42=매출원가=손익", "43=판관비=손익", "44=영업외수익=손익", "45=영업외비용=손익"}
+
+    ' 계정코드=계정대분류=그룹식별자 of the default accounts (cls계정과목.strDefault계정코드 and 잡실), then,
+    ' with =계정명=차대변구분, the accounts that the postings (cls계정코드, 예금종류) use and the default
+    ' chart lacks. The reports read the groups they name, and an empty group (not NULL) keeps the other
+    ' accounts in their 기타 sums, which test 그룹식별자<>'...'.
+    Private Shared ReadOnly 기본계정분류() As String = {
+        "현금=11=현금및등가물", "받어=11=", "지어=21=매입채무", "차입=21=단기차입금", "대여=11=단기대여금", "비품=13=",
+        "부가=11=", "매입=12=", "외입=21=매입채무", "매출=41=", "매할=41=", "매에=41=", "외출=11=",
+        "보예=11=현금및등가물", "부예=21=예수금", "지수=43=", "미비=21=", "미수=11=", "운반=43=", "잡익=44=", "잡실=45=",
+        "부대=11==부가세대급금=차", "매원=42==상품매출원가=차", "재평익=12==재고자산평가이익=대",
+        "재평실=12==재고자산평가손실=차", "송금수수료=43==송금수수료=차", "당예=11=현금및등가물=당좌예금=차",
+        "단금=11==단기금융상품=차", "단차=21=단기차입금=단기차입금=대", "장차=22==장기차입금=대"}
+
     Public Sub New(ByVal scr_id As String)
         scrid = scr_id
     End Sub
@@ -317,6 +337,7 @@ Public Class cls데이터테이블
             Dim 계정과목 As New cls계정과목(scrid)
             If 조회("SELECT COUNT(*) FROM " & cls계정과목.TBLNAME_계정과목) = 0 Then 계정과목.writeDefault계정과목()
             add계정과목("잡실")
+            If Not 기본계정분류복사(scrid) Then Return False
             cls예금종류.load예금종류(scrid, New ComboBox)
             If 조회("SELECT COUNT(*) FROM " & cls카드구분.TBLNAME_신용카드구분) = 0 Then
                 실행("INSERT INTO " & cls카드구분.TBLNAME_신용카드구분 & " (카드구분, 카드구분명) VALUES ('1','구매카드'),('2','판매카드')")
@@ -450,6 +471,32 @@ Public Class cls데이터테이블
                 실행("INSERT INTO " & cls계정과목.TBLNAME_계정과목 & " (계정코드, 계정명, 차대변구분, 수정가능여부, 폐기여부) VALUES (?, ?, ?, 'N', 'N')",
                     str계정코드, str계정명, str차대변)
             End If
+            Return True
+        Catch ex As Exception
+            disErrMsg(scrid, "계정과목을 추가할 수 없습니다.", ex, 0)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Adds the default account classes that 계정대분류 lacks and the posted accounts that the chart lacks,
+    ''' and puts each account of 기본계정분류 that has no class yet in its class.
+    ''' </summary>
+    Private Function 기본계정분류복사(ByVal scrid As String) As Boolean
+        Try
+            For Each s As String In 기본계정대분류
+                Dim f() As String = s.Split("="c)
+                If 조회("SELECT COUNT(*) FROM " & cls계정대분류.TBLNAME_계정대분류 & " WHERE 계정대분류=?", f(0)) = 0 Then
+                    실행("INSERT INTO " & cls계정대분류.TBLNAME_계정대분류 & " (계정대분류, 계정대분류명, 상위식별자, 식별자, 폐기여부) VALUES (?, ?, ?, ?, 'N')", f(0), f(1), f(2), f(1))
+                End If
+            Next
+            For Each s As String In 기본계정분류
+                Dim f() As String = s.Split("="c)
+                If f.Length > 3 AndAlso 조회("SELECT COUNT(*) FROM " & cls계정과목.TBLNAME_계정과목 & " WHERE 계정코드=?", f(0)) = 0 Then
+                    실행("INSERT INTO " & cls계정과목.TBLNAME_계정과목 & " (계정코드, 계정명, 차대변구분, 수정가능여부, 폐기여부) VALUES (?, ?, ?, 'N', 'N')", f(0), f(3), f(4))
+                End If
+                실행("UPDATE " & cls계정과목.TBLNAME_계정과목 & " SET 계정대분류=?, 그룹식별자=? WHERE 계정코드=? AND (계정대분류 IS NULL OR 계정대분류='')", f(1), f(2), f(0))
+            Next
             Return True
         Catch ex As Exception
             disErrMsg(scrid, "계정과목을 추가할 수 없습니다.", ex, 0)

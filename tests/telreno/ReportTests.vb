@@ -6,8 +6,8 @@
 Public Class ReportTests
     Private Shared ReadOnly 작업일 As Date = #3/15/2026#
 
-    ' A fresh database, user "tester" with all rights on 2510, one partner, account classes for the
-    ' accounts the report reads (the fresh chart has none), and a main window that takes tool clicks.
+    ' A fresh database with the schema's own chart of accounts, user "tester" with all rights on 2510,
+    ' one partner, and a main window that takes tool clicks.
     Private Shared Function Start() As frmMain
         Ui.AutoClose()
         If Dialog.Dialog2510 IsNot Nothing Then Dialog.Dialog2510.Close() ' one test's report left open would hold the next
@@ -20,21 +20,19 @@ Public Class ReportTests
         g_작업환경.set작업일자(작업일)
         TestDb.Scalar("INSERT INTO " & cls사용권한.TBLNAME_사용권한 & " (사용자아이디, 화면번호, 모든권한) VALUES ('tester', '2510', 'Y')")
         TestDb.Scalar("INSERT INTO " & cls거래처마스터.TBLNAME_거래처마스터 & " (거래처코드, 거래처명, 거래처구분, 폐기여부) VALUES ('C001', '가나상사', '2', 'N')")
-        TestDb.Scalar("INSERT INTO " & cls계정대분류.TBLNAME_계정대분류 & " (계정대분류, 상위식별자, 식별자) VALUES ('A1', '자산', '당좌자산'), ('L1', '부채', '유동부채'), ('R1', '손익', '매출액'), ('R2', '손익', '매출원가')")
-        For Each a As String In {"현금 A1", "부예 L1", "매출 R1", "매원 R2"}
-            TestDb.Scalar("UPDATE " & cls계정과목.TBLNAME_계정과목 & " SET 계정대분류=?, 그룹식별자='' WHERE 계정코드=?", a.Split(" "c)(1), a.Split(" "c)(0))
-        Next
-        TestDb.Scalar("INSERT INTO " & cls계정과목.TBLNAME_계정과목 & " (계정코드, 계정명, 차대변구분, 계정대분류) VALUES ('매원', '상품매출원가', '차', 'R2')")
         Dim main As New frmMain
         main.m_bDoEvents = True
         Return main
     End Function
 
-    ''' <summary>Posts a cash sale with 10% VAT as 2120's 전표추가 does; with a unit cost, one item line of 2 units.</summary>
-    Private Shared Sub Sale(ByVal d As Date, ByVal supply As Double, Optional ByVal cost As Double = 0)
+    ''' <summary>
+    ''' Posts a sale (or a voucher of 종류) with 10% VAT as 2120's 전표추가 does, 외상 on credit and the rest in
+    ''' cash; with a unit cost, one item line of 2 units.
+    ''' </summary>
+    Private Shared Sub Sale(ByVal d As Date, ByVal supply As Double, Optional ByVal cost As Double = 0, Optional ByVal 외상 As Double = 0, Optional ByVal 종류 As String = Nothing)
         Dim v As New cls전표("t")
-        v.거래일자 = d : v.전표종류 = cls전표종류.매출 : v.거래처코드 = "C001" : v.전표보조종류 = "1"
-        v.공급가액 = supply : v.부가세 = supply / 10 : v.합계금액 = supply * 1.1 : v.현금금액 = supply * 1.1
+        v.거래일자 = d : v.전표종류 = If(종류, cls전표종류.매출) : v.거래처코드 = "C001" : v.전표보조종류 = "1"
+        v.공급가액 = supply : v.부가세 = supply / 10 : v.합계금액 = supply * 1.1 : v.외상금액 = 외상 : v.현금금액 = supply * 1.1 - 외상
         Dim a As New cls자동분개
         DbManager.beginTrans()
         v.전표번호 = cls전표.get신규전표번호("t", d)
@@ -78,6 +76,33 @@ Public Class ReportTests
         f.Close()
     End Sub
 
+    ''' <summary>
+    ''' Issue 16: the new database's own chart carries a purchase and a sale into 3005's day sums (the VAT
+    ''' paid and the cost of sales on their debit side) and into 2510's income and balance rows.
+    ''' </summary>
+    <Fact>
+    Public Sub PurchaseAndSaleReachDaySumsAndReportOnTheNewChart()
+        Dim main As frmMain = Start()
+        TestDb.Scalar("INSERT INTO " & cls사용권한.TBLNAME_사용권한 & " (사용자아이디, 화면번호, 모든권한) VALUES ('tester', '3005', 'Y')")
+        Sale(작업일, 100000, 외상:=100000, 종류:=cls전표종류.매입)
+        Sale(작업일, 60000, 20000, 외상:=36000)
+        Ui.ClickTool(main, "3005")
+        CType(Dialog.Dialog3005.Controls.Find("btn일괄처리", True)(0), Infragistics.Win.Misc.UltraButton).PerformClick()
+        Assert.Equal({"일괄처리 작업이 정상적으로 완료되었습니다."}, Ui.Shown)
+        Dialog.Dialog3005.Close()
+        Dim 일계 As String = "SELECT 잔액 FROM " & cls계정일계.TBLNAME_계정일계 & " WHERE 계정코드=? AND 거래일자=? AND 자료종류='2'"
+        Assert.Equal("10000|40000", CDbl(TestDb.Scalar(일계, cls계정코드.부가세대급금, 작업일)) & "|" & CDbl(TestDb.Scalar(일계, cls계정코드.상품매출원가, 작업일)))
+        Ui.ClickTool(main, "2510")
+        Dim f As SettlementReportForm = Dialog.Dialog2510
+        Assert.Equal("60,000|40,000|20,000", Cells(f, 6, 1) & "|" & Cells(f, 7, 1) & "|" & Cells(f, 8, 1))
+        ' 현금, 외상매출금, 당좌자산 and 자산총계 without the unticked VAT paid, 재고자산; 외상매입금, 유동부채 and
+        ' 부채총계 without the unticked VAT received, and what is left.
+        Dim col = Function(c As Integer, rows() As Integer) String.Join("|", rows.Select(Function(r) f.spread결산.ActiveSheet.Cells(r, c).Text))
+        Assert.Equal("20,000|36,000|56,000|60,000|116,000", col(1, {16, 18, 23, 24, 27}))
+        Assert.Equal("100,000|100,000|100,000|16,000", col(5, {16, 24, 26, 27}))
+        f.Close()
+    End Sub
+
     ''' <summary>2520: the working month against the month before.</summary>
     <Fact>
     Public Sub MonthlyReportComparesWithMonthBefore()
@@ -97,7 +122,7 @@ Public Class ReportTests
 
     ''' <summary>
     ''' 매출원가재계산 re-runs with the cost of goods rebuilt from the sold items' purchase price;
-    ''' 새로고치기 re-runs with the rows the user ticked (기타유동부채, the VAT received).
+    ''' 새로고치기 re-runs with the rows the user ticked (예수금, the VAT received).
     ''' </summary>
     <Fact>
     Public Sub RefreshAndCostRecalculationRunTheReportAgain()
@@ -105,13 +130,13 @@ Public Class ReportTests
         Sale(작업일, 50000, 15000)
         Ui.ClickTool(main, "2510")
         Dim f As SettlementReportForm = Dialog.Dialog2510
-        Assert.Equal("0|50,000|0", Cells(f, 7, 1) & "|" & Cells(f, 8, 1) & "|" & Cells(f, 23, 5))
+        Assert.Equal("0|50,000|0", Cells(f, 7, 1) & "|" & Cells(f, 8, 1) & "|" & Cells(f, 21, 5))
         Ui.ClickTool(f, "매출원가재계산")
         Assert.Equal("30,000|20,000", Cells(f, 7, 1) & "|" & Cells(f, 8, 1))
         ' 새로고치기 sits in the tool manager but on no toolbar, so it is raised as the manager raises it.
-        f.spread결산.ActiveSheet.Cells(23, 4).Value = True
+        f.spread결산.ActiveSheet.Cells(21, 4).Value = True
         f.GetType.GetMethod("ToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.ToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(f.ToolbarsManager.Tools("새로고치기"))})
-        Assert.Equal("30,000|5,000|5,000", Cells(f, 7, 1) & "|" & Cells(f, 23, 5) & "|" & Cells(f, 24, 5))
+        Assert.Equal("30,000|5,000|5,000", Cells(f, 7, 1) & "|" & Cells(f, 21, 5) & "|" & Cells(f, 24, 5))
         Assert.Empty(Ui.Shown)
         f.Close()
     End Sub
