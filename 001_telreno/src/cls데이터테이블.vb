@@ -484,6 +484,9 @@ Public Class cls데이터테이블
     ''' </summary>
     Private Function 기본계정분류복사(ByVal scrid As String) As Boolean
         Try
+            ' Bound through ODBC here, a text holding 동 (유동부채) is stored with a NUL byte at its end, so on
+            ' MYSQL the rows are written on the MySql.Data connection, as the patches are.
+            If g_작업환경.DB종류 = "MYSQL" Then openMySQL(scrid)
             For Each s As String In 기본계정대분류
                 Dim f() As String = s.Split("="c)
                 If 조회("SELECT COUNT(*) FROM " & cls계정대분류.TBLNAME_계정대분류 & " WHERE 계정대분류=?", f(0)) = 0 Then
@@ -501,6 +504,8 @@ Public Class cls데이터테이블
         Catch ex As Exception
             disErrMsg(scrid, "계정과목을 추가할 수 없습니다.", ex, 0)
             Return False
+        Finally
+            closeMySQL()
         End Try
     End Function
 

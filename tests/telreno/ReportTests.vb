@@ -26,13 +26,13 @@ Public Class ReportTests
     End Function
 
     ''' <summary>
-    ''' Posts a sale (or a voucher of 종류) with 10% VAT as 2120's 전표추가 does, 외상 on credit and the rest in
-    ''' cash; with a unit cost, one item line of 2 units.
+    ''' Posts a sale (or a voucher of 종류) with 10% VAT as 2120's 전표추가 does, 외상 on credit, 카드 by card and the
+    ''' rest in cash; with a unit cost, one item line of 2 units.
     ''' </summary>
-    Private Shared Sub Sale(ByVal d As Date, ByVal supply As Double, Optional ByVal cost As Double = 0, Optional ByVal 외상 As Double = 0, Optional ByVal 종류 As String = Nothing)
+    Private Shared Sub Sale(ByVal d As Date, ByVal supply As Double, Optional ByVal cost As Double = 0, Optional ByVal 외상 As Double = 0, Optional ByVal 카드 As Double = 0, Optional ByVal 종류 As String = Nothing)
         Dim v As New cls전표("t")
         v.거래일자 = d : v.전표종류 = If(종류, cls전표종류.매출) : v.거래처코드 = "C001" : v.전표보조종류 = "1"
-        v.공급가액 = supply : v.부가세 = supply / 10 : v.합계금액 = supply * 1.1 : v.외상금액 = 외상 : v.현금금액 = supply * 1.1 - 외상
+        v.공급가액 = supply : v.부가세 = supply / 10 : v.합계금액 = supply * 1.1 : v.외상금액 = 외상 : v.카드금액 = 카드 : v.현금금액 = supply * 1.1 - 외상 - 카드
         Dim a As New cls자동분개
         DbManager.beginTrans()
         v.전표번호 = cls전표.get신규전표번호("t", d)
@@ -84,7 +84,7 @@ Public Class ReportTests
     Public Sub PurchaseAndSaleReachDaySumsAndReportOnTheNewChart()
         Dim main As frmMain = Start()
         TestDb.Scalar("INSERT INTO " & cls사용권한.TBLNAME_사용권한 & " (사용자아이디, 화면번호, 모든권한) VALUES ('tester', '3005', 'Y')")
-        Sale(작업일, 100000, 외상:=100000, 종류:=cls전표종류.매입)
+        Sale(작업일, 100000, 외상:=80000, 카드:=20000, 종류:=cls전표종류.매입)
         Sale(작업일, 60000, 20000, 외상:=36000)
         Ui.ClickTool(main, "3005")
         CType(Dialog.Dialog3005.Controls.Find("btn일괄처리", True)(0), Infragistics.Win.Misc.UltraButton).PerformClick()
@@ -95,11 +95,13 @@ Public Class ReportTests
         Ui.ClickTool(main, "2510")
         Dim f As SettlementReportForm = Dialog.Dialog2510
         Assert.Equal("60,000|40,000|20,000", Cells(f, 6, 1) & "|" & Cells(f, 7, 1) & "|" & Cells(f, 8, 1))
-        ' 현금, 외상매출금, 당좌자산 and 자산총계 without the unticked VAT paid, 재고자산; 외상매입금, 유동부채 and
-        ' 부채총계 without the unticked VAT received, and what is left.
+        ' With 기타당좌자산, 예수금 and 기타유동부채 ticked: 현금, 외상매출금, the VAT paid, 당좌자산, 재고자산 and
+        ' 자산총계; 외상매입금, the VAT received, the card payable (미지급비용), 유동부채, 부채총계 and what is left.
+        f.spread결산.ActiveSheet.Cells(22, 0).Value = True : f.spread결산.ActiveSheet.Cells(21, 4).Value = True : f.spread결산.ActiveSheet.Cells(23, 4).Value = True
+        f.GetType.GetMethod("ToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.ToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(f.ToolbarsManager.Tools("새로고치기"))})
         Dim col = Function(c As Integer, rows() As Integer) String.Join("|", rows.Select(Function(r) f.spread결산.ActiveSheet.Cells(r, c).Text))
-        Assert.Equal("20,000|36,000|56,000|60,000|116,000", col(1, {16, 18, 23, 24, 27}))
-        Assert.Equal("100,000|100,000|100,000|16,000", col(5, {16, 24, 26, 27}))
+        Assert.Equal("20,000|36,000|10,000|66,000|60,000|126,000", col(1, {16, 18, 22, 23, 24, 27}))
+        Assert.Equal("80,000|6,000|20,000|106,000|106,000|20,000", col(5, {16, 21, 23, 24, 26, 27}))
         f.Close()
     End Sub
 
