@@ -165,22 +165,23 @@ Public Class LedgerTests
         Assert.Single(Ui.Shown)
     End Sub
 
-    ''' <summary>8004 carries the year-end partner balance into the next year's opening row.</summary>
+    ''' <summary>8004, opened from its tool, carries the year-end partner balance into the next year's opening row.</summary>
     <Fact>
     Public Sub CarryForwardWritesNextYearsOpeningBalances()
         Setup()
         Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
         Post(cls전표종류.매입, #3/3/2026#, "S001", 30000, 30000)
         Ui.AutoClose(DialogResult.Yes)
-        Dialog.EnsureDialog8004()
+        Dim main As New frmMain With {.m_bDoEvents = True}
+        Ui.ClickTool(main, "8004")
         Dim f As Dialog8004Form = Dialog.Dialog8004
-        f.Show()
         Application.DoEvents()
         f.btn이월.PerformClick()
         Assert.Equal("|차기이월 작업 확인 !!!" & vbCrLf & vbCrLf & "차기이월 작업을 실행 하시겠습니까?|차기이월 작업이 정상적으로 수행되었습니다.", "|" & String.Join("|", Ui.Shown))
         Dim sql As String = "SELECT CONCAT(외상매출차변 - 외상매출대변, '/', 외상매입대변 - 외상매입차변) FROM " & cls거래처원장.TBLNAME_거래처원장 & " WHERE 자료종류='1' AND 거래일자='2027-01-01' AND 거래처코드=?"
         Assert.Equal("50000.0000/0.0000|0.0000/30000.0000", TestDb.Scalar(sql, "C001") & "|" & TestDb.Scalar(sql, "S001"))
         f.Close()
+        main.Dispose()
     End Sub
 
     ''' <summary>5310 from the main menu for a typed partner; 전표조회 opens the voucher in 2120, 계산서발행내역 opens 5210.</summary>

@@ -160,12 +160,17 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
-    Public Sub EveryLauncherToolOpensItsScreenOrSaysWhyAndAdminToolsAreHiddenForAUser()
+    Public Sub EveryLauncherToolOpensTheScreenItsKeyNamesAndAdminToolsAreHiddenForAUser()
         Prepare("t_m3")
         Dim main As frmMain = Run(Admin())
         Dim special() As String = {"3160", "3170", "3180", "7010", "환경설정", "6500", "직원정보"}
         ' Launchers that the first commit leaves empty: they open nothing.
         Dim empty() As String = {"2300", "2400", "2919", "2929", "2939"}
+        ' Where the screen's title does not begin with the key: 2520 is 2510's monthly report,
+        ' 4310-4340 are the one 4330 window set to the kind their captions name, and 1200's form holds
+        ' no code, so it keeps its designer title.
+        Dim named As New Dictionary(Of String, String) From {{"환경설정", "7010-"}, {"2520", "2510-월 결산보고서"}, {"1200", "frm1200"},
+            {"4310", "4330 " & cls전표종류.데모위탁}, {"4320", "4330 " & cls전표종류.판매위탁}, {"4330", "4330 " & cls전표종류.데모수탁}, {"4340", "4330 " & cls전표종류.판매수탁}}
         Dim failed As New List(Of String)
         For Each t As Infragistics.Win.UltraWinToolbars.ToolBase In main.ToolbarManager.Tools.ToList()
             If Not special.Contains(t.Key) AndAlso main.GetType.GetMethod("launch" & t.Key, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, Type.EmptyTypes, Nothing) Is Nothing Then Continue For
@@ -176,7 +181,8 @@ Public Class MainWindowTests
             Ui.ClickTool(main, t.Key)
             Pump(5)
             Dim opened As Form() = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not before.Contains(x)).ToArray()
-            If (opened.Length = 0 AndAlso Ui.Shown.Count = 0) OrElse Ui.Shown.Any(Function(x) x.StartsWith("오류")) Then failed.Add(t.Key & ":" & String.Join("|", Ui.Shown))
+            Dim screens() As String = opened.Select(Function(x) x.Text & If(TypeOf x Is Dialog4330Form, " " & CType(x, Dialog4330Form).m_str전표종류, "")).ToArray()
+            If screens.Length <> 1 OrElse Not screens(0).StartsWith(If(named.ContainsKey(t.Key), named(t.Key), t.Key)) OrElse Ui.Shown.Any(Function(x) x.StartsWith("오류")) Then failed.Add(t.Key & ":" & String.Join("|", screens) & ":" & String.Join("|", Ui.Shown))
             For Each f As Form In opened
                 f.Close()
             Next

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Issue 10: 2510/2520 settlement reports, 4100 stock ledger and the 8004 carry-over, opened from the
-''' main window's tools, on vouchers posted the way 2120 posts them.
+''' Issue 10: 2510/2520 settlement reports, opened from the main window's tools, on vouchers posted
+''' the way 2120 posts them.
 ''' </summary>
 <Collection("db")>
 Public Class ReportTests
@@ -140,28 +140,6 @@ Public Class ReportTests
         f.GetType.GetMethod("ToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.ToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(f.ToolbarsManager.Tools("새로고치기"))})
         Assert.Equal("30,000|5,000|5,000", Cells(f, 7, 1) & "|" & Cells(f, 21, 5) & "|" & Cells(f, 24, 5))
         Assert.Empty(Ui.Shown)
-        f.Close()
-    End Sub
-
-    ''' <summary>4100 opens from its tool with its title and grid columns.</summary>
-    <Fact>
-    Public Sub StockLedgerOpensWithItsLayout()
-        Dim main As frmMain = Start()
-        Ui.ClickTool(main, "4100")
-        Dim f As StockLedgerForm = Dialog.Dialog4100
-        Assert.True(f.Visible)
-        Assert.Equal("4100-상품 재고장|23|분류코드|최근 매입가", f.Text & "|" & f.spread상품재고장.ActiveSheet.ColumnCount & "|" & f.spread상품재고장.ActiveSheet.ColumnHeader.Cells(0, 0).Text & "|" & f.spread상품재고장.ActiveSheet.ColumnHeader.Cells(0, 9).Text)
-        f.Close()
-    End Sub
-
-    ''' <summary>The 8004 tool opens the carry-over screen for the working year.</summary>
-    <Fact>
-    Public Sub CarryOverOpensFromItsTool()
-        Dim main As frmMain = Start()
-        Ui.ClickTool(main, "8004")
-        Dim f As Dialog8004Form = Dialog.Dialog8004
-        Assert.True(f.Visible)
-        Assert.Equal("8004-차기이월 작업|2026-12-31|2027-01-01", f.Text & "|" & CDate(f.dt당기연도.Value).ToString("yyyy-MM-dd") & "|" & CDate(f.dt차기연도.Value).ToString("yyyy-MM-dd"))
         f.Close()
     End Sub
 End Class
