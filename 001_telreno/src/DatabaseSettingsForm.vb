@@ -99,11 +99,6 @@ Partial Public Class DatabaseSettingsForm
     Public Const COL_공용환경_LOCAL = 2
     Public Const COL_공용환경_MODIFY = 3
 
-    ''' <summary>
-    ''' The parentheses only group the literal, so this is a plain String constant. Its text says
-    ''' that a key request is sent automatically when a plugin is bought online.
-    ''' </summary>
-
 #Region "환경설정 ToolTip"
 
     ''' <summary>

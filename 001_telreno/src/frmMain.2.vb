@@ -10,10 +10,6 @@ Imports Microsoft.Office.Interop
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Passed to getScrId as the config section for this window and to disErrMsg in error reports.
-    ''' </summary>
-
 #Region " Windows Form 디자이너에서 생성한 코드 "
 
 #End Region

@@ -3,10 +3,6 @@ Partial Public Class frmMain
 
 #Region " CONSTANTS "
 
-    ''' <summary>
-    ''' Passed as the caller ID to every database, settings and error call on this screen.
-    ''' </summary>
-
 #End Region
 
 #Region " ENUM "

@@ -1,10 +1,5 @@
 Partial Public Class frmMain : Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Identifies this main window as the caller. It is passed to cls공통.getScrId for each dialog's
-    ''' m_strCallerID and to disErrMsg whenever a launch fails.
-    ''' </summary>
-
     'DB Setting Error Check
 
 #Region "주문입력"

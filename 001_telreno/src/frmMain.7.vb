@@ -5,10 +5,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region "화면 ID 정의"
-    ''' <summary>
-    ''' Passed both to getScrId, which builds the caller ID handed to every opened window, and to
-    ''' disErrMsg for error reports.
-    ''' </summary>
 #End Region
 
 #Region "변수선언"
