@@ -1,8 +1,8 @@
 Imports System.Data.Odbc
 
 ''' <summary>
-''' Product category editor: lists the categories in use; new rows and edited names, levels or
-''' parents are saved through cls상품분류.write상품분류레코드 (a new row gets its code there), and 폐기
+''' Product category editor: lists the categories in use; 저장 writes each row's name, level and
+''' parent through cls상품분류.write상품분류레코드 (a row without a code is new and gets its code there), and 폐기
 ''' retires the selected category. m_bModified tells the product screen something changed.
 ''' </summary>
 Public Class CategoryForm
@@ -46,7 +46,7 @@ Public Class CategoryForm
             m_table = New DataTable
             Dim da As New OdbcDataAdapter(cmd)
             da.Fill(m_table)
-            grid.DataSource = m_table
+            fill(grid, m_table)
             grid.Columns("상품분류코드").ReadOnly = True
         Catch ex As Exception
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
@@ -56,19 +56,49 @@ Public Class CategoryForm
 
     Private Sub btn저장_Click(ByVal sender As Object, ByVal e As EventArgs)
         grid.EndEdit()
-        For Each row As DataRow In m_table.Rows
-            If row.RowState = DataRowState.Added OrElse row.RowState = DataRowState.Modified Then
-                Dim 분류 As New cls상품분류(SCR_ID)
-                분류.상품분류코드 = cls공통.checknull(row("상품분류코드"), "S")
-                분류.상품분류명 = cls공통.checknull(row("상품분류명"), "S")
-                분류.상품분류단계 = CInt(cls공통.checknull(row("상품분류단계"), "N"))
-                분류.상품분류상위코드 = cls공통.checknull(row("상품분류상위코드"), "S")
-                If Not 분류.write상품분류레코드(분류, If(row.RowState = DataRowState.Added, cls작업종류.추가, cls작업종류.수정)) Then Exit For
-                m_bModified = True
-            End If
-        Next
-        load분류()
+        Try
+            For Each row As DataGridViewRow In grid.Rows
+                If Not blank(row) Then
+                    Dim 분류 As New cls상품분류(SCR_ID)
+                    분류.상품분류코드 = cls공통.checknull(row.Cells("상품분류코드").Value, "S")
+                    분류.상품분류명 = cls공통.checknull(row.Cells("상품분류명").Value, "S")
+                    분류.상품분류단계 = CInt(cls공통.checknull(row.Cells("상품분류단계").Value, "N"))
+                    분류.상품분류상위코드 = cls공통.checknull(row.Cells("상품분류상위코드").Value, "S")
+                    If Not 분류.write상품분류레코드(분류, If(분류.상품분류코드 = "", cls작업종류.추가, cls작업종류.수정)) Then Exit For
+                    m_bModified = True
+                End If
+            Next
+            load분류()
+        Catch ex As Exception
+            ' A level typed as text, which the grid takes as it is.
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
+
+    ''' <summary>
+    ''' Mono's grid, bound to a table, drops what is typed into a row when Enter moves on and adds
+    ''' blank rows, so the grid holds the table's rows itself, one column per field.
+    ''' </summary>
+    Friend Shared Sub fill(ByVal grid As DataGridView, ByVal table As DataTable)
+        grid.Rows.Clear()
+        If grid.ColumnCount = 0 Then
+            For Each col As DataColumn In table.Columns
+                grid.Columns.Add(col.ColumnName, col.ColumnName)
+            Next
+        End If
+        For Each row As DataRow In table.Rows
+            grid.Rows.Add(row.ItemArray)
+        Next
+    End Sub
+
+    ''' <summary>The grid's new row and a row left empty hold nothing to save.</summary>
+    Friend Shared Function blank(ByVal row As DataGridViewRow) As Boolean
+        If row.IsNewRow Then Return True
+        For Each cell As DataGridViewCell In row.Cells
+            If Trim(cls공통.checknull(cell.Value, "S")) <> "" Then Return False
+        Next
+        Return True
+    End Function
 
     Private Sub btn폐기_Click(ByVal sender As Object, ByVal e As EventArgs)
         If grid.CurrentRow Is Nothing OrElse grid.CurrentRow.IsNewRow Then Exit Sub

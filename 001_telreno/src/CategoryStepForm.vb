@@ -37,7 +37,7 @@ Public Class CategoryStepForm
             m_table = New DataTable
             Dim da As New OdbcDataAdapter(cmd)
             da.Fill(m_table)
-            grid.DataSource = m_table
+            CategoryForm.fill(grid, m_table)
         Catch ex As Exception
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
         End Try
@@ -55,18 +55,17 @@ Public Class CategoryStepForm
             cmd.ExecuteNonQuery()
             cmd.CommandText = "insert into " & cls상품분류단계.TBLNAME_상품분류단계 &
                               " (상품분류단계, 상품분류단계명, 상품분류코드길이) values (?, ?, ?)"
-            For Each row As DataRow In m_table.Rows
-                If row.RowState <> DataRowState.Deleted Then
+            For Each row As DataGridViewRow In grid.Rows
+                If Not CategoryForm.blank(row) Then
                     cmd.Parameters.Clear()
-                    cmd.Parameters.AddWithValue("@단계", CInt(cls공통.checknull(row("상품분류단계"), "N")))
-                    cmd.Parameters.AddWithValue("@단계명", cls공통.checknull(row("상품분류단계명"), "S"))
-                    cmd.Parameters.AddWithValue("@길이", CInt(cls공통.checknull(row("상품분류코드길이"), "N")))
+                    cmd.Parameters.AddWithValue("@단계", CInt(cls공통.checknull(row.Cells("상품분류단계").Value, "N")))
+                    cmd.Parameters.AddWithValue("@단계명", cls공통.checknull(row.Cells("상품분류단계명").Value, "S"))
+                    cmd.Parameters.AddWithValue("@길이", CInt(cls공통.checknull(row.Cells("상품분류코드길이").Value, "N")))
                     cmd.ExecuteNonQuery()
                 End If
             Next
             Call resetodbcCmd(cmd, dr)
             commitTrans()
-            m_table.AcceptChanges()
         Catch ex As Exception
             Call resetodbcCmd(cmd, dr)
             rollbackTrans()

@@ -433,6 +433,57 @@ Public Class MasterDataTests
         f.Close()
     End Sub
 
+    ''' <summary>Types into a cell of an editor's grid as a user does; Enter then moves on as the key does.</summary>
+    Private Shared Sub Type(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As String, ByVal text As String, Optional ByVal enter As Boolean = False)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        If enter Then grid.GetType.GetMethod("ProcessDialogKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {Keys.Enter})
+    End Sub
+
+    ''' <summary>
+    ''' Fills the grid of the next editor of this type that opens and clicks its 저장 after the closing
+    ''' timer's tick (the messages 저장 may show are closed and recorded), then lets the editor close.
+    ''' </summary>
+    Private Shared Sub InEditor(Of T As Form)(ByVal fill As Action(Of DataGridView))
+        Dim done As Boolean
+        Answer(DialogResult.Cancel, Sub(d)
+                                        If Not TypeOf d Is T OrElse done Then Return
+                                        done = True
+                                        Ui.Reply = DialogResult.None
+                                        d.BeginInvoke(New MethodInvoker(Sub()
+                                                                            Ui.Reply = DialogResult.Cancel
+                                                                            fill(Field(Of DataGridView)(d, "grid"))
+                                                                            d.Controls.OfType(Of Panel).Single.Controls.OfType(Of Button).Single(Function(b) b.Text = "저장").PerformClick()
+                                                                        End Sub))
+                                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Product_LevelsAndCategoriesTypedInTheirEditorsTakeTheFirstProduct()
+        Login("t6100k", "6100")
+        Answer(DialogResult.OK)
+        Dim f As ProductMasterForm = Open6100()
+        Assert.Equal({"등록된 상품분류가 없으면 신규 상품를 추가할 수 없습니다." & vbCrLf & "먼저 상품분류를 추가한 후 작업을 진행하여 주십시오."}, Ui.Shown)
+        ' Enter after a row moves to the next; the last row is still being typed when 저장 is clicked.
+        InEditor(Of CategoryStepForm)(Sub(g)
+                                          Type(g, 0, "상품분류단계", "1") : Type(g, 0, "상품분류단계명", "대분류") : Type(g, 0, "상품분류코드길이", "2", True)
+                                          Type(g, 1, "상품분류단계", "2") : Type(g, 1, "상품분류단계명", "중분류") : Type(g, 1, "상품분류코드길이", "3")
+                                      End Sub)
+        Ui.ClickTool(f, "분류단계")
+        Assert.Equal("1 대분류 2|2 중분류 3", TestDb.Scalar("SELECT GROUP_CONCAT(CONCAT_WS(' ', 상품분류단계, 상품분류단계명, 상품분류코드길이) ORDER BY 상품분류단계 SEPARATOR '|') FROM " & cls상품분류단계.TBLNAME_상품분류단계))
+        InEditor(Of CategoryForm)(Sub(g)
+                                      Type(g, 0, "상품분류명", "문구") : Type(g, 0, "상품분류단계", "1", True)
+                                      Type(g, 1, "상품분류명", "필기구") : Type(g, 1, "상품분류단계", "2") : Type(g, 1, "상품분류상위코드", "01")
+                                  End Sub)
+        Ui.ClickTool(f, "상품분류")
+        Assert.Equal("01 문구 1|01001 필기구 2", TestDb.Scalar("SELECT GROUP_CONCAT(CONCAT_WS(' ', 상품분류코드, 상품분류명, 상품분류단계) ORDER BY 상품분류코드 SEPARATOR '|') FROM " & cls상품분류.TBLNAME_상품분류))
+        EditProduct("연필")
+        Ui.ClickTool(f, "추가")
+        Assert.Equal("연필", ProductName("01000001"))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub Product_PreviewAndPrintDrawTheListedProducts()
         Login("t6100p", "6100")
