@@ -84,6 +84,26 @@ Public Class ProductEditForm
         Next
     End Sub
 
+    ''' <summary>
+    ''' The product screen's active row is the product edited: its cells take the saved values, as
+    ''' the screen's search writes them.
+    ''' </summary>
+    Private Sub show수정행()
+        With m_frm6100.spread상품마스터.ActiveSheet
+            Dim r As Integer = .ActiveRowIndex
+            .Cells(r, ProductMasterForm.COL_LIST.상품분류명).Text = m_상품.상품분류명
+            .Cells(r, ProductMasterForm.COL_LIST.상품제조사).Text = m_상품.상품제조사
+            .Cells(r, ProductMasterForm.COL_LIST.상품모델명).Text = m_상품.상품모델명
+            .Cells(r, ProductMasterForm.COL_LIST.상품명).Text = m_상품.상품명
+            .Cells(r, ProductMasterForm.COL_LIST.상품규격).Text = m_상품.상품규격
+            .Cells(r, ProductMasterForm.COL_LIST.상품단위).Text = m_상품.상품단위
+            .Cells(r, ProductMasterForm.COL_LIST.상품설명).Text = m_상품.상품설명
+            .Cells(r, ProductMasterForm.COL_LIST.상품도매출가격).Text = cls작업환경.format_internal_price(m_상품.상품도매출가격)
+            .Cells(r, ProductMasterForm.COL_LIST.상품소매출가격).Text = cls작업환경.format_internal_price(m_상품.상품소매출가격)
+            .Cells(r, ProductMasterForm.COL_LIST.상품분류코드).Text = m_상품.상품분류코드
+        End With
+    End Sub
+
     Private Sub btn저장_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim s() As String = (cb상품분류.Text & "=").Split("="c)
         If Trim(s(1)) = "" OrElse Trim(ed("상품명").Text) = "" Then
@@ -110,6 +130,7 @@ Public Class ProductEditForm
             beginTrans()
             If m_상품.write상품마스터레코드(m_상품, If(m_str작업종류 = cls작업종류.추가, cls기록종류.추가, cls기록종류.갱신)) Then
                 commitTrans()
+                If m_str작업종류 = cls작업종류.수정 Then show수정행()
                 m_frm6100.setDialogItems(m_상품.상품코드)
                 Me.Close()
             Else

@@ -340,6 +340,7 @@ Public Class MasterDataTests
         EditProduct("색연필")
         Ui.ClickTool(f, "수정")
         Assert.Equal("색연필", ProductName("01000001"))
+        Assert.Equal("색연필", Field(Of FarPoint.Win.Spread.FpSpread)(f, "spread상품마스터").ActiveSheet.Cells(0, ProductMasterForm.COL_LIST.상품명).Text)
         Dim readOnlyName As Boolean = False
         Answer(DialogResult.Cancel, Sub(d) If TypeOf d Is ProductEditForm Then readOnlyName = CType(Field(Of Hashtable)(d, "ed")("상품명"), TextBox).ReadOnly AndAlso Not Field(Of Button)(d, "btn저장").Enabled)
         Field(Of MenuItem)(f, "pm조회").PerformClick()
