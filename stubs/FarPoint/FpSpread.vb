@@ -290,6 +290,11 @@ Namespace FarPoint.Win.Spread
         Private Sub MoveCurrentCell()
             Dim s = ActiveSheet
             Dim r = s.ActiveRowIndex, c = s.ActiveColumnIndex
+            ' The grid can't make a hidden column current: the row's first shown cell stands for it.
+            If c >= 0 AndAlso c < Grid.ColumnCount AndAlso Not Grid.Columns(c).Visible Then
+                c = 0
+                Do While c < Grid.ColumnCount AndAlso Not Grid.Columns(c).Visible : c += 1 : Loop
+            End If
             If r >= 0 AndAlso r < Grid.RowCount AndAlso c >= 0 AndAlso c < Grid.ColumnCount AndAlso Grid.Columns(c).Visible Then
                 If Grid.CurrentCellAddress <> New Point(c, r) Then Grid.CurrentCell = Grid(c, r)
                 lastRow = r : lastCol = c

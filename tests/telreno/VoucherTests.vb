@@ -126,6 +126,26 @@ Public Class VoucherTests
     End Sub
 
     <Fact>
+    Public Sub TheRowActiveAfterASearchIsTheOneShownSelectedAnd조회OpensIt()
+        Setup()
+        Dim f = Open2100()
+        NewVoucher(f, "매출전표", "btn저장후닫기")
+        NewVoucher(f, "매출전표", "btn저장후닫기")
+        Dim sp = Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "spread전표리스트")
+        Dim grid = sp.Controls.OfType(Of DataGridView)().Single()
+        ' The user shows 세액, clicks the second voucher's 세액 cell, hides the column again and searches.
+        Ctl(Of CheckBox)(f, "chk세액").Checked = True
+        sp.Refresh()
+        grid.CurrentCell = grid(SalesSlipForm.COL_LIST.세액, 1)
+        Ctl(Of CheckBox)(f, "chk세액").Checked = False
+        Ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn검색").PerformClick()
+        Assert.Equal("1 1", sp.ActiveSheet.ActiveRowIndex & " " & grid.CurrentCellAddress.Y) ' active, and the row the grid highlights
+        Ui.ClickTool(f, "조회")
+        Assert.Equal(sp.ActiveSheet.Cells(1, 8).Text, Ctl(Of TextBox)(Last2120(), "ed전표번호").Text)
+        Last2120().Close()
+    End Sub
+
+    <Fact>
     Public Sub NewPurchaseSavedAndContinuedRaisesStockAndBuyingPrice()
         Setup()
         Dim v = NewVoucher(Open2100(), "매입전표", "btn저장후계속")
