@@ -145,8 +145,32 @@ Namespace Infragistics.Win.Printing
     Public Class UltraPrintDocument
         Inherits System.Drawing.Printing.PrintDocument
 
+        ' The document's own controller, which sends the pages to the printer.
+        Private ReadOnly m_printer As System.Drawing.Printing.PrintController
+
         Public Sub New(container As IContainer)
             container.Add(Me)
+            m_printer = PrintController
+        End Sub
+
+        ' Mono's preview leaves its controller on the document, and keeps the one a print dialog left
+        ' there instead of putting on its own. So a job the preview runs draws into that preview, and
+        ' any other job that finds a preview's leftover sends its pages to the printer.
+        Protected Overrides Sub OnBeginPrint(ByVal e As System.Drawing.Printing.PrintEventArgs)
+            Dim preview As Boolean = False
+            For Each frame As StackFrame In New StackTrace().GetFrames()
+                If frame.GetMethod().DeclaringType Is GetType(PrintPreviewControl) Then preview = True
+            Next
+            If preview AndAlso Not PrintController.IsPreview Then
+                For Each f As Form In Application.OpenForms
+                    If TypeOf f Is PrintPreviewDialog AndAlso CType(f, PrintPreviewDialog).Document Is Me Then
+                        PrintController = New PrintControllerWithStatusDialog(CType(GetType(PrintPreviewControl).GetField("controller", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(CType(f, PrintPreviewDialog).PrintPreviewControl), System.Drawing.Printing.PrintController))
+                    End If
+                Next
+            ElseIf Not preview AndAlso PrintController.IsPreview AndAlso TypeOf PrintController Is PrintControllerWithStatusDialog Then
+                PrintController = m_printer
+            End If
+            MyBase.OnBeginPrint(e)
         End Sub
     End Class
 

@@ -84,10 +84,10 @@ Public Class LedgerTests
         Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
         Post(cls전표종류.매입, #3/3/2026#, "S001", 30000, 30000)
         Dim f As SupplierBalanceForm = Open5300()
-        Dim pages As List(Of Integer) = MasterDataTests.PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Dim pages As List(Of String) = MasterDataTests.PagesDrawn(f, f.UltraPrintDocument1, "current_row")
         Ui.ClickTool(f, "미리보기")
         Ui.ClickTool(f, "인쇄")
-        Assert.Equal({f.spread거래처외상잔액.ActiveSheet.RowCount}, pages.Distinct())
+        Assert.Equal({"preview ", "printer "}.Select(Function(w) w & f.spread거래처외상잔액.ActiveSheet.RowCount), pages.Distinct())
         Assert.Equal({"", "Print"}, Ui.Shown)
         f.Close()
     End Sub
@@ -213,10 +213,10 @@ Public Class LedgerTests
         Application.DoEvents()
         f.ed거래처명.Text = "다라물산=S001"
         f.btn검색.PerformClick()
-        Dim pages As List(Of Integer) = MasterDataTests.PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Dim pages As List(Of String) = MasterDataTests.PagesDrawn(f, f.UltraPrintDocument1, "current_row")
         Ui.ClickTool(f, "미리보기")
         Ui.ClickTool(f, "인쇄")
-        Assert.Equal({f.spread거래처원장.ActiveSheet.RowCount}, pages.Distinct())
+        Assert.Equal({"preview ", "printer "}.Select(Function(w) w & f.spread거래처원장.ActiveSheet.RowCount), pages.Distinct())
         Assert.Equal({"", "Print"}, Ui.Shown)
         f.Close()
     End Sub

@@ -223,17 +223,19 @@ Public Class MasterDataTests
 
     ''' <summary>
     ''' Hooks PrintPage after the form's own handler: each page the document draws (printed, or drawn by
-    ''' the preview dialog, which is left open one tick more to paint) records the form's row cursor.
+    ''' the preview dialog, which is left open one tick more to paint) records where it goes, "preview" or
+    ''' "printer", and the form's row cursor. The print dialog is answered with its OK button, as a user does.
     ''' </summary>
-    Friend Shared Function PagesDrawn(ByVal f As Form, ByVal doc As Printing.PrintDocument, ByVal cursor As String) As List(Of Integer)
-        Dim rows As New List(Of Integer), before As Action(Of Form) = Ui.OnDialog, reply As DialogResult = Ui.Reply, waited As Boolean
+    Friend Shared Function PagesDrawn(ByVal f As Form, ByVal doc As Printing.PrintDocument, ByVal cursor As String) As List(Of String)
+        Dim rows As New List(Of String), before As Action(Of Form) = Ui.OnDialog, reply As DialogResult = Ui.Reply, waited As Boolean
         Dim keep As Printing.PrintController = doc.PrintController
         doc.PrintController = New Printing.PreviewPrintController
         doc.Print() ' a fault in the form's drawing fails the test here, not in the preview's own message box
         doc.PrintController = keep
-        AddHandler doc.PrintPage, Sub(s, e) rows.Add(Field(Of Integer)(f, cursor))
+        AddHandler doc.PrintPage, Sub(s, e) rows.Add(If(doc.PrintController.IsPreview, "preview ", "printer ") & Field(Of Integer)(f, cursor))
         Ui.OnDialog = Sub(d)
                           If before IsNot Nothing Then before(d)
+                          If d.Text = "Print" Then CType(d.AcceptButton, Button).PerformClick()
                           If Not TypeOf d Is PrintPreviewDialog Then Return
                           waited = Not waited
                           Ui.Reply = If(waited, DialogResult.None, reply)
@@ -250,10 +252,10 @@ Public Class MasterDataTests
         Answer(DialogResult.OK)
         Dim f As ClientInfoForm = Open5100()
         Search5100(f, "전체=0", "", "200", False)
-        Dim pages As List(Of Integer) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Dim pages As List(Of String) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
         Ui.ClickTool(f, "거래처정보인쇄")
         Ui.ClickTool(f, "사업자정보인쇄")
-        Assert.Equal({2}, pages.Distinct()) ' each page drawn (at least one a job) holds both rows
+        Assert.Equal({"preview 2"}, pages.Distinct()) ' the print dialog, then the preview of both rows
         f.Close()
         Assert.Equal({"Print", "", "Print", ""}, Ui.Shown) ' the print dialog, then the preview
     End Sub
@@ -494,10 +496,10 @@ Public Class MasterDataTests
         Answer(DialogResult.OK)
         Dim f As ProductMasterForm = Open6100()
         Search6100(f, "")
-        Dim pages As List(Of Integer) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Dim pages As List(Of String) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
         Ui.ClickTool(f, "미리보기")
         Ui.ClickTool(f, "인쇄")
-        Assert.Equal({2}, pages.Distinct())
+        Assert.Equal({"preview 2", "printer 2"}, pages.Distinct())
         f.Close()
         Assert.Equal({"", "Print"}, Ui.Shown)
     End Sub
@@ -593,10 +595,10 @@ Public Class MasterDataTests
         AddEmployee("E01", "김재직", "Y")
         Answer(DialogResult.OK)
         Dim f As EmployeeMasterForm = Open6500()
-        Dim pages As List(Of Integer) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
+        Dim pages As List(Of String) = PagesDrawn(f, f.UltraPrintDocument1, "current_row")
         Ui.ClickTool(f, "미리보기")
         Ui.ClickTool(f, "인쇄")
-        Assert.Equal({2}, pages.Distinct()) ' the administrator and E01
+        Assert.Equal({"preview 2", "printer 2"}, pages.Distinct()) ' the administrator and E01
         f.Close()
         Assert.Equal({"", "Print"}, Ui.Shown)
     End Sub

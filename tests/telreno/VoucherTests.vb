@@ -269,21 +269,24 @@ Public Class VoucherTests
         Dim f = Open2100()
         NewVoucher(f, "매출전표", "btn저장후닫기")
         g_작업환경.거래명세서_b미리보기여부 = True : g_작업환경.패치_전표_명세서출력여부 = True
-        Dim previewed As Printing.PrintDocument = Nothing, st As TradeStatementForm = Nothing, drawn As New List(Of Integer), start As Integer
+        Dim previewed As Printing.PrintDocument = Nothing, st As TradeStatementForm = Nothing, drawn As New List(Of String), start As Integer
         Dim cursor As FieldInfo = GetType(TradeStatementForm).GetField("m_nCurrentRow", BindingFlags.NonPublic Or BindingFlags.Instance)
-        ' Each page drawn records the item rows it drew; the document is drawn twice, as the preview and its print button do.
+        ' Each page drawn records where it went and the item rows it drew; the preview draws the document twice.
         Ui.OnDialog = Sub(d)
-                          If Not TypeOf d Is PrintPreviewDialog Then Return
+                          If Not TypeOf d Is PrintPreviewDialog OrElse previewed IsNot Nothing Then Return
                           previewed = CType(d, PrintPreviewDialog).Document
                           st = CType(GetType(SalesSlipForm).GetField("dlg2105", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), TradeStatementForm)
                           AddHandler previewed.QueryPageSettings, Sub(s, e) start = CInt(cursor.GetValue(st))
-                          AddHandler previewed.PrintPage, Sub(s, e) drawn.Add(CInt(cursor.GetValue(st)) - start)
-                          previewed.Print() : previewed.Print()
+                          AddHandler previewed.PrintPage, Sub(s, e) drawn.Add(If(previewed.PrintController.IsPreview, "preview ", "printer ") & (CInt(cursor.GetValue(st)) - start))
+                          For i = 1 To 2
+                              CType(d, PrintPreviewDialog).PrintPreviewControl.InvalidatePreview()
+                              Application.DoEvents()
+                          Next
                       End Sub
         Ui.ClickTool(f, "명세서")
         Assert.False(st.m_b오류발생)
         Assert.Same(st.UltraPrintDocument1, previewed)
-        Assert.Equal({2, 2}, drawn)
+        Assert.True(drawn.Count >= 2 AndAlso drawn.All(Function(p) p = "preview 2"), String.Join("|", drawn))
         Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(st, "spread거래명세서").ActiveSheet
         Assert.Equal("볼펜|공책", sh.Cells(0, 5).Text & "|" & sh.Cells(1, 5).Text)
         Assert.Equal("Y", CStr(TestDb.Scalar("SELECT 명세서출력여부 FROM " & cls전표.TBLNAME_전표)))
