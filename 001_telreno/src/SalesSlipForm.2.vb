@@ -486,12 +486,13 @@ Partial Public Class SalesSlipForm
                 If .RowCount > 0 Then
                     Me.spread전표리스트.Focus()
                     ' The row selected before the search is kept only if it still exists after
-                    ' reloading; otherwise the first row is chosen.
+                    ' reloading; otherwise the first row is chosen. That row's slip is loaded.
                     If f_n현재행 >= 0 And f_n현재행 < .RowCount Then
                         .ActiveRowIndex = f_n현재행
                     Else
                         .ActiveRowIndex = 0
                     End If
+                    If getValuespread전표리스트(.ActiveRowIndex) Then setValueDialogItems(m_전표) : displaySpread상품리스트()
                 End If
 
             End With

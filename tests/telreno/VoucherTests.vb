@@ -143,6 +143,16 @@ Public Class VoucherTests
         Ui.ClickTool(f, "조회")
         Assert.Equal(sp.ActiveSheet.Cells(1, 8).Text, Ctl(Of TextBox)(Last2120(), "ed전표번호").Text)
         Last2120().Close()
+        ' Opened again, the screen highlights a row and 조회 opens that row's voucher.
+        f.Dispose() : Dialog.Dialog2100 = Nothing
+        f = Open2100()
+        sp = Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "spread전표리스트")
+        grid = sp.Controls.OfType(Of DataGridView)().Single()
+        Dim row As Integer = grid.CurrentCellAddress.Y
+        Assert.Equal(sp.ActiveSheet.ActiveRowIndex, row)
+        Ui.ClickTool(f, "조회")
+        Assert.Equal(sp.ActiveSheet.Cells(row, 8).Text, Ctl(Of TextBox)(Last2120(), "ed전표번호").Text)
+        Last2120().Close()
     End Sub
 
     <Fact>
