@@ -365,6 +365,13 @@ Public Class QuotationSearchForm
     End Sub
 
     Private Sub process신규()
+        Try
+            Dim dlg1110 As New frm1110
+            dlg1110.m_strCallerID = getScrId(SCR_ID)
+            dlg1110.Show()
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 
     Private Sub process조회()
@@ -377,12 +384,25 @@ Public Class QuotationSearchForm
     End Sub
 
     Private Sub process견적유형()
+        Try
+            Dim dlg1120 As New EstimateTypeForm
+            dlg1120.m_strCallerID = getScrId(SCR_ID)
+            dlg1120.Show()
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 
     Private Sub process엑셀저장()
     End Sub
 
     Private Sub process견적서()
+        Try
+            Dim dlg1115 As New EstimatePrintForm
+            dlg1115.Show()
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 
     Private Sub process닫기()

@@ -400,4 +400,19 @@ Public Class frm1110
         m_bDoEvents = True
     End Sub
 
+    Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If Not m_bDoEvents Then Exit Sub
+
+        Select Case e.Tool.Key
+            Case "신규" : process신규()
+            Case "수정" : process수정()
+            Case "조회" : process조회()
+            Case "폐기" : process폐기()
+            Case "견적유형" : process견적유형()
+            Case "엑셀파일로저장" : process엑셀저장()
+            Case "견적서" : process견적서()
+            Case "닫기" : process닫기()
+        End Select
+    End Sub
+
 End Class

@@ -1,8 +1,8 @@
 Imports System.Data.Odbc
 
 ''' <summary>
-''' Issue 11: the quotation screens (1100, 1120, 1110), 1200, the plug-in launchers and the screens
-''' nothing opens (0094, 1115, 2113, 2115), reached as the program reaches them.
+''' Issue 11: the quotation screens (1100, and 1120, 1110, 1115 from its tools), 1200, the plug-in
+''' launchers and the screens nothing opens (0094, 2113, 2115), reached as the program reaches them.
 ''' </summary>
 <Collection("db")>
 Public Class QuotationTests
@@ -19,6 +19,7 @@ Public Class QuotationTests
             Exec("INSERT INTO " & cls사용권한.TBLNAME_사용권한 & " (사용자아이디, 화면번호, 모든권한) VALUES (?, ?, 'Y')", "tester", scr)
         Next
         Ui.AutoClose()
+        If Dialog1100 IsNot Nothing Then Dialog1100.Close() ' a screen a failed test left open would hold the next
         Dim main As New frmMain
         main.m_bDoEvents = True
         Return main
@@ -100,9 +101,10 @@ Public Class QuotationTests
         ClickCell(spread, 1, 3)
         Assert.Equal("프린터", Column(items, 4))
         Assert.Empty(Ui.Shown)
-        Ui.ClickTool(f, "신규")
         Ui.ClickTool(f, "견적서")
-        Assert.True(f.Visible)
+        Dim print As EstimatePrintForm = Application.OpenForms.OfType(Of EstimatePrintForm)().Single()
+        Assert.Equal("1115-견적서 출력", print.Text)
+        print.Close()
         Ui.ClickTool(f, "닫기")
         Assert.False(f.Visible)
     End Sub
@@ -158,34 +160,53 @@ Public Class QuotationTests
         f.Close()
     End Sub
 
-    <Fact>
-    Public Sub QuotationTypeScreensOpenAndSearchTypesAndTheirItems()
-        Start("t_q1120")
+    ' Two quotation types, each with one item row; 1100 opened from the main window's tool.
+    Private Function OpenTypes(ByVal main As frmMain) As QuotationSearchForm
         Exec("INSERT INTO " & cls상품분류.TBLNAME_상품분류 & " (상품분류코드, 상품분류명) VALUES ('A1', '모니터류')")
         Exec("INSERT INTO " & cls견적서유형.TBLNAME_견적서유형 & " (유형번호, 유형명칭, 사용여부) VALUES (1, '사무용 PC', 'Y'), (2, '게임용 PC', 'N')")
         Exec("INSERT INTO " & cls견적서유형항목.TBLNAME_견적서유형항목 & " (유형번호, 순서, 상품분류코드) VALUES (1, 1, 'A1'), (2, 1, 'B1')")
-
-        For Each f As Form In New Form() {New EstimateTypeForm, New frm1110}
-            f.Show()
-            Pump()
-            Dim types As FarPoint.Win.Spread.FpSpread = Field(Of FarPoint.Win.Spread.FpSpread)(f, "spread견적서유형")
-            Dim items As FarPoint.Win.Spread.FpSpread = Field(Of FarPoint.Win.Spread.FpSpread)(f, "spread견적서유형항목")
-            Assert.Equal("1,2", Column(types, 1))
-            Assert.Equal("모니터류", Column(items, 3))
-            f.Close()
-        Next
-
-        Dim t As New EstimateTypeForm
-        t.Show()
+        Ui.ClickTool(main, "1100")
         Pump()
+        Return Dialog1100
+    End Function
+
+    ' 1100's 견적유형 tool opens 1120, which lists the types with the items of the first and searches by use.
+    <Fact>
+    Public Sub Tool견적유형Opens1120WhichSearchesTypesAndTheirItems()
+        Dim q As QuotationSearchForm = OpenTypes(Start("t_q1120"))
+        Ui.ClickTool(q, "견적유형")
+        Pump()
+        Dim t As EstimateTypeForm = Application.OpenForms.OfType(Of EstimateTypeForm)().Single()
+        Dim types As FarPoint.Win.Spread.FpSpread = Field(Of FarPoint.Win.Spread.FpSpread)(t, "spread견적서유형")
+        Dim items As FarPoint.Win.Spread.FpSpread = Field(Of FarPoint.Win.Spread.FpSpread)(t, "spread견적서유형항목")
+        Assert.Equal("1100", t.m_strCallerID)
+        Assert.Equal("1,2", Column(types, 1))
+        Assert.Equal("모니터류", Column(items, 3))
         Field(Of CheckBox)(t, "schk사용안함").Checked = True
         Assert.False(Field(Of CheckBox)(t, "schk전체").Checked)
         Field(Of Button)(t, "btn검색").PerformClick()
-        Assert.Equal("게임용 PC", Column(Field(Of FarPoint.Win.Spread.FpSpread)(t, "spread견적서유형"), 2))
-        Assert.Equal("B1", Column(Field(Of FarPoint.Win.Spread.FpSpread)(t, "spread견적서유형항목"), 2))
+        Assert.Equal("게임용 PC", Column(types, 2))
+        Assert.Equal("B1", Column(items, 2))
         Assert.Empty(Ui.Shown)
         Ui.ClickTool(t, "닫기")
         Assert.False(t.Visible)
+        q.Close()
+    End Sub
+
+    ' 1100's 신규 tool opens 1110, which lists the types with the items of the first and closes from its tool.
+    <Fact>
+    Public Sub Tool신규Opens1110WhichListsTypesAndClosesFromItsTool()
+        Dim q As QuotationSearchForm = OpenTypes(Start("t_q1110"))
+        Ui.ClickTool(q, "신규")
+        Pump()
+        Dim r As frm1110 = Application.OpenForms.OfType(Of frm1110)().Single()
+        Assert.Equal("1100", r.m_strCallerID)
+        Assert.Equal("사무용 PC,게임용 PC", Column(Field(Of FarPoint.Win.Spread.FpSpread)(r, "spread견적서유형"), 2))
+        Assert.Equal("모니터류", Column(Field(Of FarPoint.Win.Spread.FpSpread)(r, "spread견적서유형항목"), 3))
+        Assert.Empty(Ui.Shown)
+        Ui.ClickTool(r, "닫기")
+        Assert.False(r.Visible)
+        q.Close()
     End Sub
 
     <Fact>
@@ -231,13 +252,12 @@ Public Class QuotationTests
     <Fact>
     Public Sub UnopenedScreensBuildAndDanawaOptionsAreSavedAndReadBack()
         Start("t_qdanawa")
-        For Each f As Form In New Form() {New EstimatePrintForm, New BillTransactionForm, New JournalEntryForm}
+        For Each f As Form In New Form() {New BillTransactionForm, New JournalEntryForm}
             f.Show()
             Pump()
             Assert.True(f.Visible)
             f.Close()
         Next
-        Assert.Equal("1115-견적서 출력", New EstimatePrintForm().Text)
 
         Dim d As New DanawaSalesImportForm
         d.Show()
