@@ -593,12 +593,7 @@ Partial Public Class SettlementReportForm
             Me.m_cls결산보고서.보고서종류 = Me.m_str작업종류
             Me.전일시재 = New 결산보고서.cls시재
             Me.전일실적 = New 결산보고서.cls결산실적
-            Me.dt시작일자.Value = Me.m_dt기준일
-            Me.dt종료일자.Value = Me.m_dt기준일
-            If Me.m_str작업종류 = "2" Then
-                Me.dt시작일자.Value = New Date(Me.m_dt기준일.Year, Me.m_dt기준일.Month, 1)
-                Me.dt종료일자.Value = Me.dt시작일자.Value.AddMonths(1).AddDays(-1)
-            End If
+            Call set기간(Me.m_dt기준일)
             Me.rb일.Checked = (Me.m_str작업종류 = "1")
             Me.rb월.Checked = (Me.m_str작업종류 = "2")
             Call 집계및표시()
@@ -608,6 +603,30 @@ Partial Public Class SettlementReportForm
             Me.Close()
         End Try
         Me.m_bDoEvents = True
+    End Sub
+
+    ''' <summary>
+    ''' The period of the report kind for a base date: that day, or for a monthly report ("2") its whole month.
+    ''' </summary>
+    Private Sub set기간(ByVal dt기준일 As Date)
+        Me.dt시작일자.Value = dt기준일
+        Me.dt종료일자.Value = dt기준일
+        If Me.m_str작업종류 = "2" Then
+            Me.dt시작일자.Value = New Date(dt기준일.Year, dt기준일.Month, 1)
+            Me.dt종료일자.Value = Me.dt시작일자.Value.AddMonths(1).AddDays(-1)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 검색, 일간 and 월간 run the report again for the date in dt시작일자, with the period set as the Load
+    ''' sets it for m_dt기준일: the day or the month, as the 일간/월간 choice says.
+    ''' </summary>
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click, rb일.CheckedChanged, rb월.CheckedChanged
+        If Not m_bDoEvents OrElse (TypeOf sender Is RadioButton AndAlso Not CType(sender, RadioButton).Checked) Then Exit Sub
+        Me.m_str작업종류 = If(Me.rb월.Checked, 결산보고서.cls결산보고서종류.월, 결산보고서.cls결산보고서종류.일)
+        Me.m_cls결산보고서.보고서종류 = Me.m_str작업종류
+        Call set기간(Me.dt시작일자.Value.Date)
+        Call 집계및표시()
     End Sub
 
     Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick

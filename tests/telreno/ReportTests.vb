@@ -142,4 +142,27 @@ Public Class ReportTests
         Assert.Empty(Ui.Shown)
         f.Close()
     End Sub
+
+    ''' <summary>검색 runs the report for the day picked; 월간 for that day's month against the month before, 일간 back to a day.</summary>
+    <Fact>
+    Public Sub SearchAndDayMonthChoicesRunTheReportForThePickedDate()
+        Dim main As frmMain = Start()
+        Sale(#2/20/2026#, 10000)
+        Sale(#3/2/2026#, 20000)
+        Sale(작업일, 50000)
+        Ui.ClickTool(main, "2510")
+        Dim f As SettlementReportForm = Dialog.Dialog2510
+        Dim shown As Func(Of String) = Function() f.dt시작일자.Value.ToString("yyyy-MM-dd") & "|" & f.dt종료일자.Value.ToString("yyyy-MM-dd") & "|" & Cells(f, 5, 1, 2) & "|" & Cells(f, 6, 1, 2)
+        f.dt시작일자.Value = #3/2/2026#
+        f.btn검색.PerformClick()
+        Assert.Equal("2026-03-02|2026-03-02|당일|전일|20,000|0", shown())
+        f.rb월.PerformClick()
+        Assert.Equal("2026-03-01|2026-03-31|당월|전월|70,000|10,000", shown())
+        f.dt시작일자.Value = #2/20/2026#
+        f.rb일.PerformClick()
+        Assert.Equal("2026-02-20|2026-02-20|당일|전일|10,000|0", shown())
+        Assert.Empty(Ui.Shown)
+        f.Close()
+    End Sub
+
 End Class
