@@ -161,7 +161,6 @@ Partial Public Class SalesPurchaseVoucherForm
             If initFirst() = False Then GoTo proc_exit
             If initDialogItems() = False Then GoTo proc_exit
 
-            setToolStatus()
             Me.btn저장후계속.Enabled = False
             Me.btn저장후닫기.Enabled = False
 
@@ -271,6 +270,7 @@ Partial Public Class SalesPurchaseVoucherForm
                     MsgBox("작업종류가 지정되지 않았습니다.", MsgBoxStyle.Information)
                     GoTo proc_exit
             End Select
+            setToolStatus()
 
             Me.cb거래처코드.Focus()
 

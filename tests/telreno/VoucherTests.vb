@@ -227,6 +227,12 @@ Public Class VoucherTests
         v = Last2120()
         Application.DoEvents()
         Assert.False(Ctl(Of Button)(v, "btn저장후닫기").Enabled)
+        ' The viewed voucher's own 수정전전표 tool shows the voucher as it was before the edit.
+        Dim 수정전 As String = ""
+        Ui.OnDialog = Sub(d) If TypeOf d Is SalesPurchaseVoucherForm Then 수정전 &= d.Text & "/" & Ctl(Of FarPoint.Win.Spread.FpSpread)(d, "spread매입매출장").ActiveSheet.Cells(0, 10).Text
+        Assert.True(v.ToolbarsManager.Tools("수정전전표").SharedProps.Enabled) ' Mono's PerformClick clicks a disabled tool all the same
+        Ui.ClickTool(v, "수정전전표")
+        Assert.Equal("2120-매출전표 조회 (한빛상사)/2", 수정전)
         v.Close()
         Ui.ClickTool(f, "수정전전표")
         v = Last2120()
