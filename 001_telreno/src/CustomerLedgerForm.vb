@@ -557,9 +557,26 @@ Partial Public Class CustomerLedgerForm
         If m_bDoEvents Then process전표수정()
     End Sub
 
-    ' Enter in the partner or keyword box searches; in the grid Space opens and Enter edits the voucher.
+    ' Enter in the partner box picks the partner in 5120, as 2120 does, and searches; Enter in the keyword
+    ' box searches; in the grid Space opens and Enter edits the voucher.
     Private Sub ed_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed거래처명.KeyDown, ed검색어.KeyDown
-        If m_bDoEvents AndAlso e.KeyCode = Keys.Enter Then process검색()
+        If Not m_bDoEvents OrElse e.KeyCode <> Keys.Enter Then Exit Sub
+        If sender Is ed거래처명 Then
+            Dim dlg As New frm5120("")
+            dlg.m_strCallerID = cls공통.getScrId(ScreenId)
+            dlg.m_str거래처명 = cls공통.getsplitvalue(Trim(ed거래처명.Text), 0)
+            dlg.ShowDialog()
+            dlg.Dispose()
+            If Not dlg.m_bSelected Then Exit Sub
+            ed거래처명.Text = dlg.m_str거래처명 & "=" & dlg.m_str거래처코드
+        End If
+        process검색()
+    End Sub
+
+    Private Sub spread거래처원장_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread거래처원장.LeaveCell
+        If Not m_bDoEvents Then Exit Sub
+        getValueSpread거래처원장(e.NewRow)
+        setValueDialogItems(m_cls거래처원장)
     End Sub
 
     Private Sub spread거래처원장_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread거래처원장.KeyDown

@@ -203,6 +203,45 @@ Public Class LedgerTests
         f.Close()
     End Sub
 
+    ' Calls a control's protected On... method, as the control does when the user acts on it.
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType.GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {e.GetType}, Nothing).Invoke(c, New Object() {e})
+    End Sub
+
+    ''' <summary>
+    ''' 5310 from the menu: Enter in 거래처명 lets the user choose among the matching partners in 5120 and
+    ''' searches the chosen one; the row moved to shows its 적요.
+    ''' </summary>
+    <Fact>
+    Public Sub LedgerFromTheMenuPicksThePartnerAndShowsTheNoteOfTheRow()
+        Setup("5310")
+        Partner("S002", "다라유통", "1")
+        Post(cls전표종류.매입, #3/3/2026#, "S001", 30000, 30000)
+        Dim main As New frmMain
+        main.m_bDoEvents = True
+        Ui.ClickTool(main, "5310")
+        Dim f As CustomerLedgerForm = Dialog.Dialog5310
+        Ui.OnDialog = Sub(d)
+                          If Not TypeOf d Is frm5120 Then Exit Sub
+                          Dim g As DataGridView = d.Controls.OfType(Of DataGridView)().Single()
+                          Ui.Shown.Add(String.Join(",", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("거래처명").Value)))
+                          Raise(g, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
+                      End Sub
+        f.ed거래처명.Text = "다라"
+        Raise(f.ed거래처명, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal({"5120-거래처 선택", "다라물산,다라유통"}, Ui.Shown)
+        Assert.Equal("다라물산=S001", f.ed거래처명.Text)
+        Assert.Equal("전일 이월잔액,매입,일계", String.Join(",", Rows(f.spread거래처원장.ActiveSheet, 4).Split(","c).Take(3)))
+        Assert.Equal("", f.ed적요.Text)
+        f.spread거래처원장.Refresh()
+        Dim grid As DataGridView = f.spread거래처원장.Controls.OfType(Of DataGridView)().First()
+        grid.CurrentCell = grid(4, 1)
+        Assert.Equal("매입", f.ed적요.Text)
+        grid.CurrentCell = grid(4, 2)
+        Assert.Equal("일계", f.ed적요.Text)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub LedgerPreviewAndPrintDrawItsLines()
         Setup("5310")
