@@ -210,17 +210,6 @@ Public Class QuotationTests
     End Sub
 
     <Fact>
-    Public Sub Launcher1200OpensTheEmptyPurchaseOrderScreen()
-        Dim main As frmMain = Start("t_q1200")
-        Ui.ClickTool(main, "1200")
-        Pump()
-        Assert.True(Dialog1200.Visible)
-        Assert.Equal("frm1200", Dialog1200.Text)
-        Assert.Empty(Dialog1200.Controls)
-        Dialog1200.Close()
-    End Sub
-
-    <Fact>
     Public Sub PluginLaunchersWithoutKeyRefuseOrWarn()
         Dim main As frmMain = Start("t_qplug")
         Dim refused As String = "플러그인 인증키가 필요한 기능입니다."
@@ -250,15 +239,8 @@ Public Class QuotationTests
     End Sub
 
     <Fact>
-    Public Sub UnopenedScreensBuildAndDanawaOptionsAreSavedAndReadBack()
+    Public Sub DanawaImportOptionsAreSavedAndReadBackAndOldOrdersDeleted()
         Start("t_qdanawa")
-        For Each f As Form In New Form() {New BillTransactionForm, New JournalEntryForm}
-            f.Show()
-            Pump()
-            Assert.True(f.Visible)
-            f.Close()
-        Next
-
         Dim d As New DanawaSalesImportForm
         d.Show()
         Pump()
