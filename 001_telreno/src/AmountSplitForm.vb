@@ -1,0 +1,83 @@
+''' <summary>
+''' What BankAmountForm and CardAmountForm share: a voucher's amount split over a list of "a=b=..." entries,
+''' one row per entry with its parts read-only and an amount column last. 확인 sums the amounts into
+''' m_d합계금액, offers each row with an amount to takeRow (after takeRow(Nothing) starts over), calls
+''' setWritten and closes.
+''' </summary>
+Public MustInherit Class AmountSplitForm
+    Inherits System.Windows.Forms.Form
+
+    Public m_str작업종류 As String
+    Public m_거래일자 As Date
+    Public m_전표번호 As Integer
+    Public m_전표종류 As String
+    Public m_전표종류명 As String
+    Public m_전표보조종류 As String
+    Public m_적요 As String
+    Public m_d합계금액 As Double = 0
+
+    Private grid As New DataGridView
+    Private btn확인 As New Button
+    Private m_str제목 As String
+
+    Protected Sub New(ByVal str제목 As String, ByVal nWidth As Integer, ByVal ParamArray str항목() As String)
+        Dim btn취소 As New Button, pnl As New Panel
+        m_str제목 = str제목
+        Me.Text = str제목
+        Me.StartPosition = FormStartPosition.CenterParent
+        Me.ClientSize = New Size(nWidth, 260)
+        grid.Dock = DockStyle.Fill
+        grid.AllowUserToAddRows = False
+        For Each str As String In str항목
+            grid.Columns.Add(str, str)
+        Next
+        grid.Columns.Add("금액", "금액")
+        For i As Integer = 0 To str항목.Length - 1
+            grid.Columns(i).ReadOnly = True
+        Next
+        grid.Columns("금액").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        pnl.Dock = DockStyle.Bottom : pnl.Height = 36
+        btn확인.Text = "확인" : btn확인.SetBounds(nWidth - 170, 6, 75, 25)
+        btn취소.Text = "취소" : btn취소.SetBounds(nWidth - 85, 6, 75, 25)
+        btn취소.DialogResult = DialogResult.Cancel
+        AddHandler btn확인.Click, AddressOf btn확인_Click
+        pnl.Controls.AddRange(New Control() {btn확인, btn취소})
+        Me.Controls.AddRange(New Control() {grid, pnl})
+        Me.CancelButton = btn취소
+    End Sub
+
+    ''' <summary>
+    ''' Titles the form with the voucher, lists the entries and puts the voucher's current amount on the first row.
+    ''' </summary>
+    Protected Sub loadRows(ByVal list As ArrayList, ByVal d금액 As Double)
+        Dim n As Integer = grid.Columns.Count - 1
+        Me.Text = m_str제목 & " [" & m_전표종류명 & " " & m_거래일자.ToShortDateString & " " & m_전표번호 & "]"
+        For Each str As String In list
+            Dim s() As String = (str & New String("="c, n - 1)).Split("="c)
+            Dim values(n) As Object
+            Array.Copy(s, values, n)
+            values(n) = ""
+            grid.Rows.Add(values)
+        Next
+        If grid.Rows.Count > 0 AndAlso d금액 <> 0 Then grid.Rows(0).Cells(n).Value = cls작업환경.format_internal(d금액)
+        grid.ReadOnly = (m_str작업종류 = DbManager.cls작업종류.조회)
+        btn확인.Enabled = Not grid.ReadOnly
+    End Sub
+
+    Protected MustOverride Sub takeRow(ByVal row As DataGridViewRow)
+    Protected MustOverride Sub setWritten()
+
+    Private Sub btn확인_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim d As Double
+        grid.EndEdit()
+        m_d합계금액 = 0
+        takeRow(Nothing)
+        For Each row As DataGridViewRow In grid.Rows
+            d = cls공통.checknull(row.Cells(grid.Columns.Count - 1).Value, "D")
+            If d <> 0 Then takeRow(row)
+            m_d합계금액 += d
+        Next
+        setWritten()
+        Me.Close()
+    End Sub
+End Class
