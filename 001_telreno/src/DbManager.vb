@@ -160,6 +160,42 @@ Public Module DbManager
     End Sub
 
     ''' <summary>
+    ''' Creates strTable with an ID column that numbers itself (AUTO_INCREMENT on MYSQL, IDENTITY
+    ''' elsewhere) followed by the given column and constraint texts. Any error, including a failed
+    ''' CREATE TABLE, is reported only as False.
+    ''' </summary>
+    Public Function create테이블(ByVal scrid As String, ByVal strTable As String, ByVal ParamArray str항목() As String) As Boolean
+        Dim cmd As OdbcCommand = Nothing
+        Dim dr As OdbcDataReader = Nothing
+        Dim bRtn As Boolean = True
+
+        Try
+            If g_canDoQuery(scrid) = False Then
+                MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
+                Return False
+            End If
+
+            Call setodbcCmd(cmd, dr)
+
+            Dim strSQL As String = "CREATE TABLE " & strTable & "("
+            If g_작업환경.DB종류 = "MYSQL" Then
+                strSQL = strSQL & "ID     INTEGER NOT NULL AUTO_INCREMENT,"
+            Else
+                strSQL = strSQL & "ID     INTEGER IDENTITY(1,1) NOT NULL,"
+            End If
+            cmd.CommandText = strSQL & String.Join("", str항목) & ")" & g_strCHARSET
+            cmd.ExecuteNonQuery()
+
+        Catch ex As Exception
+            bRtn = False
+        End Try
+
+        Call resetodbcCmd(cmd, dr)
+
+        Return bRtn
+    End Function
+
+    ''' <summary>
     ''' A transaction already under way is kept; commitTrans or rollbackTrans ends it.
     ''' </summary>
     Public Sub beginTrans()

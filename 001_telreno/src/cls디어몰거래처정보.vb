@@ -1,5 +1,3 @@
-Imports System.Data.Odbc
-
 Public Class cls디어몰거래처정보
 
     Public Shared TBLNAME_디어몰거래처정보 As String = "디어몰거래처정보"
@@ -8,48 +6,16 @@ Public Class cls디어몰거래처정보
     ''' Maps an online-shop customer to an internal (만상_) partner. Any error, including a failed CREATE TABLE, is reported only as False.
     ''' </summary>
     Public Shared Function createDB테이블(ByVal scrid As String) As Boolean
-
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Dim bRtn As Boolean = True
-
-        Try
-            If DbManager.g_canDoQuery(scrid) = False Then
-                MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
-                Return False
-            End If
-
-            Call DbManager.setodbcCmd(cmd, dr)
-
-            Dim strSQL As String
-
-            strSQL = "CREATE TABLE " & TBLNAME_디어몰거래처정보 & "("
-            If g_작업환경.DB종류 = "MYSQL" Then
-                strSQL = strSQL & "ID     INTEGER NOT NULL AUTO_INCREMENT,"
-            Else
-                strSQL = strSQL & "ID     INTEGER IDENTITY(1,1) NOT NULL,"
-            End If
-            strSQL = strSQL & "상점명          varchar(32) NOT NULL DEFAULT '',"
-            strSQL = strSQL & "고객아이디      varchar(32) NOT NULL DEFAULT '',"
-            strSQL = strSQL & "고객명          varchar(64) NULL,"
-            strSQL = strSQL & "전화            varchar(32) NULL,"
-            strSQL = strSQL & "주소            varchar(255) NULL,"
-            strSQL = strSQL & "매칭여부        char(1) NULL DEFAULT 'N',"
-            strSQL = strSQL & "만상_거래처코드 varchar(32) NULL,"
-            strSQL = strSQL & "CONSTRAINT 디어몰거래처정보_PK PRIMARY KEY (상점명, 고객아이디),"
-            strSQL = strSQL & "CONSTRAINT 디어몰거래처정보_U1 UNIQUE (ID)"
-            strSQL = strSQL & ")" & DbManager.g_strCHARSET
-
-            cmd.CommandText = strSQL
-            cmd.ExecuteNonQuery()
-
-        Catch ex As Exception
-            bRtn = False
-        End Try
-
-        Call DbManager.resetodbcCmd(cmd, dr)
-
-        Return bRtn
+        Return DbManager.create테이블(scrid, TBLNAME_디어몰거래처정보,
+                                   "상점명          varchar(32) NOT NULL DEFAULT '',",
+                                   "고객아이디      varchar(32) NOT NULL DEFAULT '',",
+                                   "고객명          varchar(64) NULL,",
+                                   "전화            varchar(32) NULL,",
+                                   "주소            varchar(255) NULL,",
+                                   "매칭여부        char(1) NULL DEFAULT 'N',",
+                                   "만상_거래처코드 varchar(32) NULL,",
+                                   "CONSTRAINT 디어몰거래처정보_PK PRIMARY KEY (상점명, 고객아이디),",
+                                   "CONSTRAINT 디어몰거래처정보_U1 UNIQUE (ID)")
     End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.Odbc
-
 Public Class cls디어몰매출주문상품
 
     Public Shared TBLNAME_디어몰매출주문상품 As String = "디어몰매출주문상품"
@@ -8,49 +6,17 @@ Public Class cls디어몰매출주문상품
     ''' The ordered items of an online-shop order. Any error, including a failed CREATE TABLE, is reported only as False.
     ''' </summary>
     Public Shared Function createDB테이블(ByVal scrid As String) As Boolean
-
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Dim bRtn As Boolean = True
-
-        Try
-            If DbManager.g_canDoQuery(scrid) = False Then
-                MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
-                Return False
-            End If
-
-            Call DbManager.setodbcCmd(cmd, dr)
-
-            Dim strSQL As String
-
-            strSQL = "CREATE TABLE " & TBLNAME_디어몰매출주문상품 & "("
-            If g_작업환경.DB종류 = "MYSQL" Then
-                strSQL = strSQL & "ID     INTEGER NOT NULL AUTO_INCREMENT,"
-            Else
-                strSQL = strSQL & "ID     INTEGER IDENTITY(1,1) NOT NULL,"
-            End If
-            strSQL = strSQL & "상점명          varchar(32) NOT NULL DEFAULT '',"
-            strSQL = strSQL & "주문번호        varchar(32) NOT NULL DEFAULT '',"
-            strSQL = strSQL & "주문순서        INTEGER NOT NULL DEFAULT 0,"
-            strSQL = strSQL & "상품코드        varchar(128) NULL,"
-            strSQL = strSQL & "상품명          varchar(255) NULL,"
-            strSQL = strSQL & "수량           " & DbManager.g_strFloatQty
-            strSQL = strSQL & "단가           " & DbManager.g_strFloat
-            strSQL = strSQL & "금액           " & DbManager.g_strFloat
-            strSQL = strSQL & "CONSTRAINT 디어몰매출주문상품_PK PRIMARY KEY (상점명, 주문번호, 주문순서),"
-            strSQL = strSQL & "CONSTRAINT 디어몰매출주문상품_U1 UNIQUE (ID)"
-            strSQL = strSQL & ")" & DbManager.g_strCHARSET
-
-            cmd.CommandText = strSQL
-            cmd.ExecuteNonQuery()
-
-        Catch ex As Exception
-            bRtn = False
-        End Try
-
-        Call DbManager.resetodbcCmd(cmd, dr)
-
-        Return bRtn
+        Return DbManager.create테이블(scrid, TBLNAME_디어몰매출주문상품,
+                                   "상점명          varchar(32) NOT NULL DEFAULT '',",
+                                   "주문번호        varchar(32) NOT NULL DEFAULT '',",
+                                   "주문순서        INTEGER NOT NULL DEFAULT 0,",
+                                   "상품코드        varchar(128) NULL,",
+                                   "상품명          varchar(255) NULL,",
+                                   "수량           " & DbManager.g_strFloatQty,
+                                   "단가           " & DbManager.g_strFloat,
+                                   "금액           " & DbManager.g_strFloat,
+                                   "CONSTRAINT 디어몰매출주문상품_PK PRIMARY KEY (상점명, 주문번호, 주문순서),",
+                                   "CONSTRAINT 디어몰매출주문상품_U1 UNIQUE (ID)")
     End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Data.Odbc
-
 Public Class cls디어몰상품정보
 
     Public Shared TBLNAME_디어몰상품정보 As String = "디어몰상품정보"
@@ -8,48 +6,16 @@ Public Class cls디어몰상품정보
     ''' Maps an online-shop product to an internal (만상_) product. Any error, including a failed CREATE TABLE, is reported only as False.
     ''' </summary>
     Public Shared Function createDB테이블(ByVal scrid As String) As Boolean
-
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Dim bRtn As Boolean = True
-
-        Try
-            If DbManager.g_canDoQuery(scrid) = False Then
-                MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
-                Return False
-            End If
-
-            Call DbManager.setodbcCmd(cmd, dr)
-
-            Dim strSQL As String
-
-            strSQL = "CREATE TABLE " & TBLNAME_디어몰상품정보 & "("
-            If g_작업환경.DB종류 = "MYSQL" Then
-                strSQL = strSQL & "ID     INTEGER NOT NULL AUTO_INCREMENT,"
-            Else
-                strSQL = strSQL & "ID     INTEGER IDENTITY(1,1) NOT NULL,"
-            End If
-            strSQL = strSQL & "상점명          varchar(32) NOT NULL DEFAULT '',"
-            strSQL = strSQL & "상품코드        varchar(128) NOT NULL DEFAULT '',"
-            strSQL = strSQL & "상품명          varchar(255) NULL,"
-            strSQL = strSQL & "상품분류코드    varchar(32) NULL,"
-            strSQL = strSQL & "소매가격        " & DbManager.g_strFloat
-            strSQL = strSQL & "매칭여부        char(1) NULL DEFAULT 'N',"
-            strSQL = strSQL & "만상_상품코드   varchar(128) NULL,"
-            strSQL = strSQL & "CONSTRAINT 디어몰상품정보_PK PRIMARY KEY (상점명, 상품코드),"
-            strSQL = strSQL & "CONSTRAINT 디어몰상품정보_U1 UNIQUE (ID)"
-            strSQL = strSQL & ")" & DbManager.g_strCHARSET
-
-            cmd.CommandText = strSQL
-            cmd.ExecuteNonQuery()
-
-        Catch ex As Exception
-            bRtn = False
-        End Try
-
-        Call DbManager.resetodbcCmd(cmd, dr)
-
-        Return bRtn
+        Return DbManager.create테이블(scrid, TBLNAME_디어몰상품정보,
+                                   "상점명          varchar(32) NOT NULL DEFAULT '',",
+                                   "상품코드        varchar(128) NOT NULL DEFAULT '',",
+                                   "상품명          varchar(255) NULL,",
+                                   "상품분류코드    varchar(32) NULL,",
+                                   "소매가격        " & DbManager.g_strFloat,
+                                   "매칭여부        char(1) NULL DEFAULT 'N',",
+                                   "만상_상품코드   varchar(128) NULL,",
+                                   "CONSTRAINT 디어몰상품정보_PK PRIMARY KEY (상점명, 상품코드),",
+                                   "CONSTRAINT 디어몰상품정보_U1 UNIQUE (ID)")
     End Function
 
 End Class

@@ -80,53 +80,25 @@ Public Class cls사내게시판
     ''' Any error, including a failed CREATE TABLE, is reported only as False.
     ''' </summary>
     Public Shared Function create사내게시판(ByVal scrid As String) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Dim bRtn As Boolean = True
-
-        Try
-            If DbManager.g_canDoQuery(scrid) = False Then
-                MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
-                Return False
-            End If
-
-            Call DbManager.setodbcCmd(cmd, dr)
-
-            Dim strSQL As String
-            strSQL = "CREATE TABLE " & TBLNAME_사내게시판 & "("
-            If g_작업환경.DB종류 = "MYSQL" Then
-                strSQL = strSQL & "ID     INTEGER NOT NULL AUTO_INCREMENT,"
-            Else
-                strSQL = strSQL & "ID     INTEGER IDENTITY(1,1) NOT NULL,"
-            End If
-            strSQL = strSQL & "자료종류        CHAR(1)         NULL DEFAULT '1',"
-            strSQL = strSQL & "등록일자        DATETIME        NULL,"
-            strSQL = strSQL & "등록일시        DATETIME        NULL,"
-            strSQL = strSQL & "등록자          VARCHAR(32)     NULL,"
-            strSQL = strSQL & "대상자          VARCHAR(255)    NULL,"
-            strSQL = strSQL & "참조자          VARCHAR(255)    NULL,"
-            strSQL = strSQL & "제목            VARCHAR(255)    NULL,"
-            strSQL = strSQL & "내용            VARCHAR(4000)   NULL,"
-            strSQL = strSQL & "예정일시        DATETIME        NULL,"
-            strSQL = strSQL & "항상표시        CHAR(1)         NULL DEFAULT '0',"
-            strSQL = strSQL & "완료여부        CHAR(1)         NULL DEFAULT '0',"
-            strSQL = strSQL & "완료일시        DATETIME        NULL,"
-            strSQL = strSQL & "보류여부        CHAR(1)         NULL DEFAULT '0',"
-            strSQL = strSQL & "취소여부        CHAR(1)         NULL DEFAULT '0',"
-            strSQL = strSQL & "폐기여부        CHAR(1)         NULL DEFAULT '0',"
-            strSQL = strSQL & "폐기자          VARCHAR(32)     NULL,"
-            strSQL = strSQL & "폐기일시        DATETIME        NULL,"
-            strSQL = strSQL & "CONSTRAINT 사내게시판_PK PRIMARY KEY (ID)"
-            strSQL = strSQL & ")" & DbManager.g_strCHARSET
-
-            cmd.CommandText = strSQL
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            bRtn = False
-        End Try
-
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return bRtn
+        Return DbManager.create테이블(scrid, TBLNAME_사내게시판,
+                                   "자료종류        CHAR(1)         NULL DEFAULT '1',",
+                                   "등록일자        DATETIME        NULL,",
+                                   "등록일시        DATETIME        NULL,",
+                                   "등록자          VARCHAR(32)     NULL,",
+                                   "대상자          VARCHAR(255)    NULL,",
+                                   "참조자          VARCHAR(255)    NULL,",
+                                   "제목            VARCHAR(255)    NULL,",
+                                   "내용            VARCHAR(4000)   NULL,",
+                                   "예정일시        DATETIME        NULL,",
+                                   "항상표시        CHAR(1)         NULL DEFAULT '0',",
+                                   "완료여부        CHAR(1)         NULL DEFAULT '0',",
+                                   "완료일시        DATETIME        NULL,",
+                                   "보류여부        CHAR(1)         NULL DEFAULT '0',",
+                                   "취소여부        CHAR(1)         NULL DEFAULT '0',",
+                                   "폐기여부        CHAR(1)         NULL DEFAULT '0',",
+                                   "폐기자          VARCHAR(32)     NULL,",
+                                   "폐기일시        DATETIME        NULL,",
+                                   "CONSTRAINT 사내게시판_PK PRIMARY KEY (ID)")
     End Function
 
     ''' <summary>

@@ -17,47 +17,15 @@ Public Class cls상품매출가격
     ''' Extra sale prices per product: 자료순서 1..3 are the third to fifth prices cls상품마스터 joins. Any error, including a failed CREATE TABLE, is reported only as False.
     ''' </summary>
     Public Shared Function createTable(ByVal scrid As String) As Boolean
-
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Dim bRtn As Boolean = True
-
-        Try
-            If DbManager.g_canDoQuery(scrid) = False Then
-                MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
-                Return False
-            End If
-
-            Call DbManager.setodbcCmd(cmd, dr)
-
-            Dim strSQL As String
-
-            strSQL = "CREATE TABLE " & TBLNAME_품목매출가격 & "("
-            If g_작업환경.DB종류 = "MYSQL" Then
-                strSQL = strSQL & "ID     INTEGER NOT NULL AUTO_INCREMENT,"
-            Else
-                strSQL = strSQL & "ID     INTEGER IDENTITY(1,1) NOT NULL,"
-            End If
-            strSQL = strSQL & "사업장코드      varchar(10) NULL,"
-            strSQL = strSQL & "품번            varchar(128) NOT NULL DEFAULT '',"
-            strSQL = strSQL & "자료순서        INTEGER NOT NULL DEFAULT 0,"
-            strSQL = strSQL & "매출가격        " & DbManager.g_strFloat
-            strSQL = strSQL & "사용여부        char(1) NULL DEFAULT 'Y',"
-            strSQL = strSQL & "비고            varchar(255) NULL,"
-            strSQL = strSQL & "CONSTRAINT 품목매출가격_PK PRIMARY KEY (품번, 자료순서),"
-            strSQL = strSQL & "CONSTRAINT 품목매출가격_U1 UNIQUE (ID)"
-            strSQL = strSQL & ")" & DbManager.g_strCHARSET
-
-            cmd.CommandText = strSQL
-            cmd.ExecuteNonQuery()
-
-        Catch ex As Exception
-            bRtn = False
-        End Try
-
-        Call DbManager.resetodbcCmd(cmd, dr)
-
-        Return bRtn
+        Return DbManager.create테이블(scrid, TBLNAME_품목매출가격,
+                                   "사업장코드      varchar(10) NULL,",
+                                   "품번            varchar(128) NOT NULL DEFAULT '',",
+                                   "자료순서        INTEGER NOT NULL DEFAULT 0,",
+                                   "매출가격        " & DbManager.g_strFloat,
+                                   "사용여부        char(1) NULL DEFAULT 'Y',",
+                                   "비고            varchar(255) NULL,",
+                                   "CONSTRAINT 품목매출가격_PK PRIMARY KEY (품번, 자료순서),",
+                                   "CONSTRAINT 품목매출가격_U1 UNIQUE (ID)")
     End Function
 
     ''' <summary>
