@@ -160,6 +160,28 @@ Public Module DbManager
     End Sub
 
     ''' <summary>
+    ''' Runs one statement with its "?" values in order (Nothing goes as ""). A failure is thrown on as
+    ''' an Exception that carries the whole error text.
+    ''' </summary>
+    Public Function executeSQL(ByVal strSQL As String, ByVal ParamArray values() As Object) As Boolean
+        Dim cmd As OdbcCommand = Nothing
+        Dim dr As OdbcDataReader = Nothing
+        Try
+            Call setodbcCmd(cmd, dr)
+            cmd.CommandText = strSQL
+            For Each value As Object In values
+                cmd.Parameters.AddWithValue("?", If(value, ""))
+            Next
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            Call resetodbcCmd(cmd, dr)
+            Throw New Exception(ex.ToString)
+        End Try
+        Call resetodbcCmd(cmd, dr)
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Creates strTable with an ID column that numbers itself (AUTO_INCREMENT on MYSQL, IDENTITY
     ''' elsewhere) followed by the given column and constraint texts. Any error, including a failed
     ''' CREATE TABLE, is reported only as False.

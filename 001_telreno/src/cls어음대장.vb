@@ -1,5 +1,3 @@
-Imports System.Data.Odbc
-
 Namespace 어음관련
 
     ''' <summary>
@@ -14,25 +12,8 @@ Namespace 어음관련
         Public 전표번호 As Integer
         Public 전표종류 As String = ""
 
-        Private Shared Sub addParam(ByVal cmd As OdbcCommand, ByVal value As Object)
-            cmd.Parameters.AddWithValue("?", value)
-        End Sub
-
         Private Shared Function deleteRows(ByVal strTable As String, ByVal dt전표일자 As Date, ByVal n전표번호 As Integer) As Boolean
-            Dim cmd As OdbcCommand
-            Dim dr As OdbcDataReader
-            Try
-                Call DbManager.setodbcCmd(cmd, dr)
-                cmd.CommandText = "DELETE FROM " & strTable & " WHERE 거래일자=? AND 전표번호=?"
-                addParam(cmd, dt전표일자.Date)
-                addParam(cmd, n전표번호)
-                cmd.ExecuteNonQuery()
-            Catch ex As Exception
-                Call DbManager.resetodbcCmd(cmd, dr)
-                Throw New Exception(ex.ToString)
-            End Try
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Return True
+            Return DbManager.executeSQL("DELETE FROM " & strTable & " WHERE 거래일자=? AND 전표번호=?", dt전표일자.Date, n전표번호)
         End Function
 
         Public Function delete어음대장레코드(ByVal dt전표일자 As Date, ByVal n전표번호 As Integer) As Boolean
@@ -47,23 +28,10 @@ Namespace 어음관련
         ''' Posts the temporary bill lines of obj's voucher, stamped with its 전표종류.
         ''' </summary>
         Public Function copy어음대장임시레코드(ByVal obj As cls어음대장) As Boolean
-            Dim cmd As OdbcCommand
-            Dim dr As OdbcDataReader
-            Try
-                Call DbManager.setodbcCmd(cmd, dr)
-                cmd.CommandText = "INSERT INTO " & DbManager.TBLNAME_어음대장 & " (" & 필드목록 & ")" _
-                                & " SELECT 거래일자, 자료종류, 전표번호, ?, 거래처코드, 어음구분, 어음번호, 어음금액, 발행일자, 만기일자, 발행인, 지급은행, 처리상태, 처리일자, 적요, 비고, 폐기여부" _
-                                & " FROM " & DbManager.TBLNAME_어음대장임시 & " WHERE 거래일자=? AND 전표번호=?"
-                addParam(cmd, If(obj.전표종류, ""))
-                addParam(cmd, obj.전표일자.Date)
-                addParam(cmd, obj.전표번호)
-                cmd.ExecuteNonQuery()
-            Catch ex As Exception
-                Call DbManager.resetodbcCmd(cmd, dr)
-                Throw New Exception(ex.ToString)
-            End Try
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Return True
+            Return DbManager.executeSQL("INSERT INTO " & DbManager.TBLNAME_어음대장 & " (" & 필드목록 & ")" _
+                                      & " SELECT 거래일자, 자료종류, 전표번호, ?, 거래처코드, 어음구분, 어음번호, 어음금액, 발행일자, 만기일자, 발행인, 지급은행, 처리상태, 처리일자, 적요, 비고, 폐기여부" _
+                                      & " FROM " & DbManager.TBLNAME_어음대장임시 & " WHERE 거래일자=? AND 전표번호=?",
+                                        obj.전표종류, obj.전표일자.Date, obj.전표번호)
         End Function
 
     End Class

@@ -33,29 +33,14 @@ Public Class cls은행계좌내역
         Return "INSERT INTO " & strTable & " (" & 필드목록 & ") VALUES (?,?,?,?,?,?,?,?,?,?,?)"
     End Function
 
-    Private Shared Sub addParams(ByVal cmd As OdbcCommand, ByVal o As cls은행계좌내역)
-        cmd.Parameters.Clear()
-        addParam(cmd, o.거래일자.Date) : addParam(cmd, o.자료종류) : addParam(cmd, o.전표번호)
-        addParam(cmd, o.전표종류) : addParam(cmd, o.거래처코드) : addParam(cmd, o.계좌번호)
-        addParam(cmd, o.적요) : addParam(cmd, o.입금액) : addParam(cmd, o.출금액)
-        addParam(cmd, o.비고) : addParam(cmd, o.폐기여부)
-    End Sub
+    ' The insertSQL values of o, in order.
+    Private Shared Function values(ByVal o As cls은행계좌내역) As Object()
+        Return New Object() {o.거래일자.Date, o.자료종류, o.전표번호, o.전표종류, o.거래처코드, o.계좌번호,
+                             o.적요, o.입금액, o.출금액, o.비고, o.폐기여부}
+    End Function
 
     Private Shared Function deleteRows(ByVal strTable As String, ByVal dt거래일자 As Date, ByVal n전표번호 As Integer) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            cmd.CommandText = "DELETE FROM " & strTable & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'"
-            addParam(cmd, dt거래일자.Date)
-            addParam(cmd, n전표번호)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        Return DbManager.executeSQL("DELETE FROM " & strTable & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'", dt거래일자.Date, n전표번호)
     End Function
 
     ''' <summary>
@@ -63,23 +48,10 @@ Public Class cls은행계좌내역
     ''' </summary>
     Private Shared Function copyRows(ByVal strFrom As String, ByVal strTo As String, ByVal dt거래일자 As Date, _
                                      ByVal n원본전표번호 As Integer, ByVal n대상전표번호 As Integer) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            cmd.CommandText = "INSERT INTO " & strTo & " (" & 필드목록 & ")" _
-                            & " SELECT 거래일자, 자료종류, ?, 전표종류, 거래처코드, 계좌번호, 적요, 입금액, 출금액, 비고, 폐기여부" _
-                            & " FROM " & strFrom & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'"
-            addParam(cmd, n대상전표번호)
-            addParam(cmd, dt거래일자.Date)
-            addParam(cmd, n원본전표번호)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        Return DbManager.executeSQL("INSERT INTO " & strTo & " (" & 필드목록 & ")" _
+                                  & " SELECT 거래일자, 자료종류, ?, 전표종류, 거래처코드, 계좌번호, 적요, 입금액, 출금액, 비고, 폐기여부" _
+                                  & " FROM " & strFrom & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'",
+                                    n대상전표번호, dt거래일자.Date, n원본전표번호)
     End Function
 
     Public Function delete계좌내역레코드(ByVal dt거래일자 As Date, ByVal n전표번호 As Integer) As Boolean
@@ -109,25 +81,11 @@ Public Class cls은행계좌내역
     ''' Writes one posted line. 추가 always inserts; 갱신 replaces the voucher's lines for the account.
     ''' </summary>
     Public Function write계좌내역레코드(ByVal obj As cls은행계좌내역, ByVal str기록방법 As String) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            If str기록방법 <> DbManager.cls기록종류.추가 Then
-                cmd.CommandText = "DELETE FROM " & TBLNAME_계좌내역 & " WHERE 거래일자=? AND 전표번호=? AND 자료종류=? AND 계좌번호=?"
-                addParam(cmd, obj.거래일자.Date) : addParam(cmd, obj.전표번호)
-                addParam(cmd, obj.자료종류) : addParam(cmd, obj.계좌번호)
-                cmd.ExecuteNonQuery()
-            End If
-            cmd.CommandText = insertSQL(TBLNAME_계좌내역)
-            addParams(cmd, obj)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        If str기록방법 <> DbManager.cls기록종류.추가 Then
+            DbManager.executeSQL("DELETE FROM " & TBLNAME_계좌내역 & " WHERE 거래일자=? AND 전표번호=? AND 자료종류=? AND 계좌번호=?",
+                                 obj.거래일자.Date, obj.전표번호, obj.자료종류, obj.계좌번호)
+        End If
+        Return DbManager.executeSQL(insertSQL(TBLNAME_계좌내역), values(obj))
     End Function
 
     ''' <summary>
@@ -135,8 +93,6 @@ Public Class cls은행계좌내역
     ''' and purchases withdraw it.
     ''' </summary>
     Public Shared Function write계좌내역임시레코드_일괄처리(ByVal 전표 As cls전표, ByVal str기록방법 As String) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
         Dim o As New cls은행계좌내역
 
         If 전표.은행금액 = 0 Or 전표.계좌번호 = "" Then Return True
@@ -154,22 +110,10 @@ Public Class cls은행계좌내역
             o.입금액 = 전표.은행금액
         End If
 
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            If str기록방법 <> DbManager.cls기록종류.추가 Then
-                cmd.CommandText = "DELETE FROM " & TBLNAME_계좌내역임시 & " WHERE 거래일자=? AND 전표번호=?"
-                addParam(cmd, o.거래일자.Date) : addParam(cmd, o.전표번호)
-                cmd.ExecuteNonQuery()
-            End If
-            cmd.CommandText = insertSQL(TBLNAME_계좌내역임시)
-            addParams(cmd, o)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        If str기록방법 <> DbManager.cls기록종류.추가 Then
+            DbManager.executeSQL("DELETE FROM " & TBLNAME_계좌내역임시 & " WHERE 거래일자=? AND 전표번호=?", o.거래일자.Date, o.전표번호)
+        End If
+        Return DbManager.executeSQL(insertSQL(TBLNAME_계좌내역임시), values(o))
     End Function
 
     ''' <summary>

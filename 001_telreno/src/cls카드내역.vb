@@ -54,66 +54,33 @@ Public Class cls카드내역
     ''' <summary>
     ''' A date of year 1 means "none" and is stored as NULL.
     ''' </summary>
-    Private Shared Sub addDateParam(ByVal cmd As OdbcCommand, ByVal d As Date)
-        If d.Year = 1 Then
-            cmd.Parameters.AddWithValue("?", DBNull.Value)
-        Else
-            cmd.Parameters.AddWithValue("?", d.Date)
-        End If
-    End Sub
+    Private Shared Function dateValue(ByVal d As Date) As Object
+        If d.Year = 1 Then Return DBNull.Value
+        Return d.Date
+    End Function
 
     Private Shared Function insertSQL(ByVal strTable As String) As String
         Return "INSERT INTO " & strTable & " (" & 필드목록 & ") VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
     End Function
 
-    Private Shared Sub addParams(ByVal cmd As OdbcCommand, ByVal o As cls카드내역)
-        cmd.Parameters.Clear()
-        addParam(cmd, o.거래일자.Date) : addParam(cmd, o.자료종류) : addParam(cmd, o.전표번호)
-        addParam(cmd, o.전표종류) : addParam(cmd, o.거래처코드) : addParam(cmd, o.카드구분)
-        addParam(cmd, o.카드번호) : addParam(cmd, o.카드거래종류) : addParam(cmd, o.적요)
-        addParam(cmd, o.거래금액) : addParam(cmd, o.입출금액) : addParam(cmd, o.카드수수료율)
-        addParam(cmd, o.카드수수료) : addParam(cmd, o.입출금여부) : addDateParam(cmd, o.관련일자)
-        addParam(cmd, o.관련전표번호) : addParam(cmd, o.비고)
-        addParam(cmd, o.폐기여부)
-    End Sub
+    ' The insertSQL values of o, in order.
+    Private Shared Function values(ByVal o As cls카드내역) As Object()
+        Return New Object() {o.거래일자.Date, o.자료종류, o.전표번호, o.전표종류, o.거래처코드, o.카드구분,
+                             o.카드번호, o.카드거래종류, o.적요, o.거래금액, o.입출금액, o.카드수수료율,
+                             o.카드수수료, o.입출금여부, dateValue(o.관련일자), o.관련전표번호, o.비고, o.폐기여부}
+    End Function
 
     Private Shared Function deleteRows(ByVal strTable As String, ByVal dt거래일자 As Date, ByVal n전표번호 As Integer) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            cmd.CommandText = "DELETE FROM " & strTable & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'"
-            addParam(cmd, dt거래일자.Date)
-            addParam(cmd, n전표번호)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        Return DbManager.executeSQL("DELETE FROM " & strTable & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'", dt거래일자.Date, n전표번호)
     End Function
 
     Private Shared Function copyRows(ByVal strFrom As String, ByVal strTo As String, ByVal dt거래일자 As Date, _
                                      ByVal n원본전표번호 As Integer, ByVal n대상전표번호 As Integer) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            cmd.CommandText = "INSERT INTO " & strTo & " (" & 필드목록 & ")" _
-                            & " SELECT 거래일자, 자료종류, ?, 전표종류, 거래처코드, 카드구분, 카드번호, 카드거래종류, 적요" _
-                            & ", 거래금액, 입출금액, 카드수수료율, 카드수수료, 입출금여부, 관련일자, 관련전표번호, 비고, 폐기여부" _
-                            & " FROM " & strFrom & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'"
-            addParam(cmd, n대상전표번호)
-            addParam(cmd, dt거래일자.Date)
-            addParam(cmd, n원본전표번호)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        Return DbManager.executeSQL("INSERT INTO " & strTo & " (" & 필드목록 & ")" _
+                                  & " SELECT 거래일자, 자료종류, ?, 전표종류, 거래처코드, 카드구분, 카드번호, 카드거래종류, 적요" _
+                                  & ", 거래금액, 입출금액, 카드수수료율, 카드수수료, 입출금여부, 관련일자, 관련전표번호, 비고, 폐기여부" _
+                                  & " FROM " & strFrom & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0'",
+                                    n대상전표번호, dt거래일자.Date, n원본전표번호)
     End Function
 
     Public Function delete카드내역레코드(ByVal dt거래일자 As Date, ByVal n전표번호 As Integer) As Boolean
@@ -143,25 +110,11 @@ Public Class cls카드내역
     ''' Writes one posted line. 추가 always inserts; 갱신 replaces the voucher's line for the card.
     ''' </summary>
     Public Function write카드내역레코드(ByVal obj As cls카드내역, ByVal str기록방법 As String) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            If str기록방법 <> DbManager.cls기록종류.추가 Then
-                cmd.CommandText = "DELETE FROM " & TBLNAME_카드내역 & " WHERE 거래일자=? AND 전표번호=? AND 자료종류=? AND 카드구분=? AND 카드번호=?"
-                addParam(cmd, obj.거래일자.Date) : addParam(cmd, obj.전표번호) : addParam(cmd, obj.자료종류)
-                addParam(cmd, obj.카드구분) : addParam(cmd, obj.카드번호)
-                cmd.ExecuteNonQuery()
-            End If
-            cmd.CommandText = insertSQL(TBLNAME_카드내역)
-            addParams(cmd, obj)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        If str기록방법 <> DbManager.cls기록종류.추가 Then
+            DbManager.executeSQL("DELETE FROM " & TBLNAME_카드내역 & " WHERE 거래일자=? AND 전표번호=? AND 자료종류=? AND 카드구분=? AND 카드번호=?",
+                                 obj.거래일자.Date, obj.전표번호, obj.자료종류, obj.카드구분, obj.카드번호)
+        End If
+        Return DbManager.executeSQL(insertSQL(TBLNAME_카드내역), values(obj))
     End Function
 
     ''' <summary>
@@ -171,8 +124,6 @@ Public Class cls카드내역
     Public Shared Function write전표2카드내역임시레코드(ByVal 전표 As cls전표, ByVal str기록방법 As String, _
                                                   ByVal dt관련일자 As Date, ByVal n관련전표번호 As Integer, _
                                                   ByVal str관련전표종류 As String, ByVal str입출금여부 As String) As Boolean
-        Dim cmd As OdbcCommand
-        Dim dr As OdbcDataReader
         Dim o As New cls카드내역("")
 
         o.거래일자 = 전표.거래일자
@@ -192,22 +143,10 @@ Public Class cls카드내역
         o.관련전표종류 = str관련전표종류
         o.비고 = 전표.비고
 
-        Try
-            Call DbManager.setodbcCmd(cmd, dr)
-            If str기록방법 <> DbManager.cls기록종류.추가 Then
-                cmd.CommandText = "DELETE FROM " & TBLNAME_카드내역임시 & " WHERE 거래일자=? AND 전표번호=?"
-                addParam(cmd, o.거래일자.Date) : addParam(cmd, o.전표번호)
-                cmd.ExecuteNonQuery()
-            End If
-            cmd.CommandText = insertSQL(TBLNAME_카드내역임시)
-            addParams(cmd, o)
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Call DbManager.resetodbcCmd(cmd, dr)
-            Throw New Exception(ex.ToString)
-        End Try
-        Call DbManager.resetodbcCmd(cmd, dr)
-        Return True
+        If str기록방법 <> DbManager.cls기록종류.추가 Then
+            DbManager.executeSQL("DELETE FROM " & TBLNAME_카드내역임시 & " WHERE 거래일자=? AND 전표번호=?", o.거래일자.Date, o.전표번호)
+        End If
+        Return DbManager.executeSQL(insertSQL(TBLNAME_카드내역임시), values(o))
     End Function
 
     ''' <summary>
@@ -299,7 +238,7 @@ Public Class cls카드내역
             Call DbManager.setodbcCmd(cmd, dr)
             cmd.CommandText = "UPDATE " & TBLNAME_카드내역 & " SET 관련일자=?, 관련전표번호=?, 입출금여부=?" _
                             & ", 입출금액=?, 카드수수료율=?, 카드수수료=? WHERE ID=?"
-            addDateParam(cmd, dt관련일자)
+            addParam(cmd, dateValue(dt관련일자))
             addParam(cmd, n관련전표번호)
             addParam(cmd, str입출금여부)
             addParam(cmd, 입출금액)
