@@ -85,9 +85,11 @@ Public Class TaxInvoiceForm
         Me.Close()
     End Sub
 
-    ' Draws the same text from the tax invoice margins, in millimetres.
+    ' Draws the same text from the tax invoice margins (millimetres) in the printer's unit, 1/100 inch. Mono's
+    ' printer graphics (libgdiplus) places and sizes DrawString's text in points whatever the page unit:
+    ' in points at a 0.72 transform the text comes out in 1/100 inch.
     Private Sub m_인쇄문서_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles m_인쇄문서.PrintPage
-        e.Graphics.PageUnit = GraphicsUnit.Millimeter
-        e.Graphics.DrawString(계산서내용(), lb계산서.Font, Brushes.Black, CSng(10 + g_작업환경.세금계산서_여백_왼쪽), CSng(10 + g_작업환경.세금계산서_여백_위쪽))
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
+        e.Graphics.DrawString(계산서내용(), lb계산서.Font, Brushes.Black, cls작업환경.mm2punit(10 + g_작업환경.세금계산서_여백_왼쪽), cls작업환경.mm2punit(10 + g_작업환경.세금계산서_여백_위쪽))
     End Sub
 End Class

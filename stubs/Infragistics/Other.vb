@@ -161,16 +161,36 @@ Namespace Infragistics.Win.Printing
             For Each frame As StackFrame In New StackTrace().GetFrames()
                 If frame.GetMethod().DeclaringType Is GetType(PrintPreviewControl) Then preview = True
             Next
-            If preview AndAlso Not PrintController.IsPreview Then
+            If preview Then
                 For Each f As Form In Application.OpenForms
                     If TypeOf f Is PrintPreviewDialog AndAlso CType(f, PrintPreviewDialog).Document Is Me Then
-                        PrintController = New PrintControllerWithStatusDialog(CType(GetType(PrintPreviewControl).GetField("controller", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(CType(f, PrintPreviewDialog).PrintPreviewControl), System.Drawing.Printing.PrintController))
+                        RemoveHandler CType(f.Controls(0), ToolBar).ButtonClick, AddressOf PreviewButtonClick
+                        AddHandler CType(f.Controls(0), ToolBar).ButtonClick, AddressOf PreviewButtonClick
+                        If Not PrintController.IsPreview Then PrintController = New PrintControllerWithStatusDialog(CType(GetType(PrintPreviewControl).GetField("controller", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(CType(f, PrintPreviewDialog).PrintPreviewControl), System.Drawing.Printing.PrintController))
                     End If
                 Next
             ElseIf Not preview AndAlso PrintController.IsPreview AndAlso TypeOf PrintController Is PrintControllerWithStatusDialog Then
                 PrintController = m_printer
             End If
             MyBase.OnBeginPrint(e)
+        End Sub
+
+        ' Mono's preview print button (the first of its tool bar) only writes "do print here": it prints the
+        ' preview's document, as on .NET.
+        Private Shared Sub PreviewButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+            If e.Button Is CType(sender, ToolBar).Buttons(0) Then CType(CType(sender, ToolBar).Parent, PrintPreviewDialog).Document.Print()
+        End Sub
+
+        ' Mono's printer graphics (libgdiplus, page unit Display: 1/100 inch) draws lines in the page unit but
+        ' DrawString in points, its text at 100/72 of its size; both follow the world transform (neither the
+        ' page scale). In points at a 0.72 transform, lines and text alike come out in 1/100 inch. The same
+        ' graphics serves every page, so the transform is set, not multiplied.
+        Protected Overrides Sub OnPrintPage(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+            If Not PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
+            End If
+            MyBase.OnPrintPage(e)
         End Sub
     End Class
 

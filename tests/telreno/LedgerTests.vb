@@ -92,6 +92,18 @@ Public Class LedgerTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub BalancesPrintPutsTheRightColumnWhereTheCodeDraws()
+        Setup("5300")
+        Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
+        Dim f As SupplierBalanceForm = Open5300()
+        Dim words As String = MasterDataTests.Printed(Sub() Ui.ClickTool(f, "인쇄"), "수금예정액")
+        ' the last column's title ends at the column's right edge, 194 mm from the left margin
+        Dim right As Double = Val(Text.RegularExpressions.Regex.Match(words, "xMax=""([\d.]+)""[^>]*>수금예정액<").Groups(1).Value) * 25.4 / 72
+        Assert.InRange(right, g_작업환경.일반보고서_여백_왼쪽 + 192, g_작업환경.일반보고서_여백_왼쪽 + 196)
+        f.Close()
+    End Sub
+
     ''' <summary>기초잔액수정 (frm5301) saves the opening row; 현잔액집계 and 기초잔액집계 rebuild from it.</summary>
     <Fact>
     Public Sub OpeningBalanceEditAndRebuilds()

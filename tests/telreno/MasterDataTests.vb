@@ -244,6 +244,44 @@ Public Class MasterDataTests
         Return rows
     End Function
 
+    ''' <summary>
+    ''' Runs print and returns the words (pdftotext -bbox, positions in points) of the first new PDF holding word
+    ''' that the CUPS PDF printer of .ci/setup writes into ~/PDF, and removes the PDF; "" if none comes in 30 s.
+    ''' </summary>
+    Friend Shared Function Printed(ByVal print As Action, ByVal word As String) As String
+        Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        IO.Directory.CreateDirectory(folder)
+        Dim before() As String = IO.Directory.GetFiles(folder)
+        print()
+        For i As Integer = 1 To 60
+            For Each pdf As String In IO.Directory.GetFiles(folder, "*.pdf").Except(before)
+                Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-q -bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = System.Text.Encoding.UTF8})
+                Dim words As String = p.StandardOutput.ReadToEnd()
+                If words.Contains(">" & word & "<") Then IO.File.Delete(pdf) : Return words
+            Next
+            Threading.Thread.Sleep(500)
+        Next
+        Return ""
+    End Function
+
+    <Fact>
+    Public Sub Client_PreviewPrintButtonPrintsThePartners()
+        Login("t5100q", "5100")
+        AddPartner("C001", "호랑이상사", "1")
+        AddPartner("C002", "사자상회", "2")
+        Answer(DialogResult.OK, Sub(d)
+                                    If Not TypeOf d Is PrintPreviewDialog Then Return
+                                    CType(d, PrintPreviewDialog).PrintPreviewControl.Refresh() ' the preview draws its pages
+                                    Dim bar As ToolBar = d.Controls.OfType(Of ToolBar)().Single()
+                                    GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))})
+                                End Sub)
+        Dim f As ClientInfoForm = Open5100()
+        Search5100(f, "전체=0", "", "200", False)
+        Dim words As String = Printed(Sub() Ui.ClickTool(f, "거래처정보인쇄"), "C001")
+        Assert.Contains(">C002<", words)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub Client_PrintPreviewsPartnersAndBusinessInfo()
         Login("t5100r", "5100")
