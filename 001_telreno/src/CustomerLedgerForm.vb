@@ -253,7 +253,7 @@ Partial Public Class CustomerLedgerForm
 
     End Sub
 
-    Private Function initDialogItems() As Boolean
+    Private Function initDialogItems(Optional ByVal b거래처만 As Boolean = False) As Boolean
 
         Try
             m_cls거래처마스터.거래처코드 = m_str거래처코드
@@ -285,6 +285,8 @@ Partial Public Class CustomerLedgerForm
                 lb여신한도액.Text = cls작업환경.format_internal(m_여신.여신한도액)
 
             End If
+            ' A partner picked in 거래처명 stops here, so the dates and conditions the user set stay.
+            If b거래처만 Then Return True
 
             ' Both dates start from the working date rather than the system date.
             dt종료일자.Value = Common.g_작업환경.작업일자
@@ -568,7 +570,8 @@ Partial Public Class CustomerLedgerForm
             dlg.ShowDialog()
             dlg.Dispose()
             If Not dlg.m_bSelected Then Exit Sub
-            ed거래처명.Text = dlg.m_str거래처명 & "=" & dlg.m_str거래처코드
+            m_str거래처코드 = dlg.m_str거래처코드
+            initDialogItems(True)
         End If
         process검색()
     End Sub

@@ -254,6 +254,27 @@ Public Class LedgerTests
         f.Close()
     End Sub
 
+    ''' <summary>5310 from the menu: the partner picked in 5120 gets its title and credit terms, which the amount due uses; the dates set stay.</summary>
+    <Fact>
+    Public Sub LedgerFromTheMenuShowsThePickedPartnersCreditTerms()
+        Setup("5310")
+        TestDb.Scalar("UPDATE " & cls거래처마스터.TBLNAME_거래처마스터 & " SET 전화='02-123-4567' WHERE 거래처코드='C001'")
+        TestDb.Scalar("INSERT INTO " & cls거래처여신한도.TBLNAME_거래처여신한도 & " (거래처코드, 여신한도액, 여신일수) VALUES ('C001', 1000000, 10)")
+        Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
+        Post(cls전표종류.입금, #3/10/2026#, "C001", 20000, 0, cls계정코드.외상매출금)
+        Dim main As New frmMain With {.m_bDoEvents = True}
+        Ui.ClickTool(main, "5310")
+        Dim f As CustomerLedgerForm = Dialog.Dialog5310
+        Ui.OnDialog = Sub(d) Raise(d.Controls.OfType(Of DataGridView)().Single(), "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
+        f.dt시작일자.Value = #2/1/2026#
+        f.ed거래처명.Text = "가나"
+        Raise(f.ed거래처명, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal("5310-거래처원장 - (가나상사 - 02-123-4567)|10|1,000,000", f.Text & "|" & f.lb여신일수.Text & "|" & f.lb여신한도액.Text)
+        ' 10 credit days: the 20,000 paid after 3-05 is taken off the 50,000 owed then.
+        Assert.Equal("30,000|2026-02-01", f.lb수금예정액.Text & "|" & f.dt시작일자.Value.ToString("yyyy-MM-dd"))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub LedgerPreviewAndPrintDrawItsLines()
         Setup("5310")
