@@ -455,6 +455,10 @@ Public Class EstimateTypeForm
         If Not m_bDoEvents Then Exit Sub
         Call process검색()
     End Sub
+    Private Sub spread견적서유형_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread견적서유형.LeaveCell
+        If Not m_bDoEvents Then Exit Sub
+        Call display항목(e.NewRow)
+    End Sub
     Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If Not m_bDoEvents Then Exit Sub
 

@@ -48,9 +48,7 @@ Public Class cls견적서유형항목
                     For c As Integer = 0 To Math.Min(m_열필드.Length, .ColumnCount) - 1
                         Dim v As Object = dt.Rows(r)(m_열필드(c))
                         If IsDBNull(v) Then Continue For
-                        If c = 0 Then
-                            .Cells(r, c).Value = (Trim(CStr(v)) = "Y")
-                        ElseIf TypeOf v Is Date Then
+                        If TypeOf v Is Date Then
                             .Cells(r, c).Text = CDate(v).ToString("yyyy-MM-dd")
                         Else
                             .Cells(r, c).Text = Trim(CStr(v))

@@ -164,15 +164,15 @@ Public Class QuotationTests
     Private Function OpenTypes(ByVal main As frmMain) As QuotationSearchForm
         Exec("INSERT INTO " & cls상품분류.TBLNAME_상품분류 & " (상품분류코드, 상품분류명) VALUES ('A1', '모니터류')")
         Exec("INSERT INTO " & cls견적서유형.TBLNAME_견적서유형 & " (유형번호, 유형명칭, 사용여부) VALUES (1, '사무용 PC', 'Y'), (2, '게임용 PC', 'N')")
-        Exec("INSERT INTO " & cls견적서유형항목.TBLNAME_견적서유형항목 & " (유형번호, 순서, 상품분류코드) VALUES (1, 1, 'A1'), (2, 1, 'B1')")
+        Exec("INSERT INTO " & cls견적서유형항목.TBLNAME_견적서유형항목 & " (유형번호, 순서, 상품분류코드, 사용여부) VALUES (1, 1, 'A1', 'Y'), (2, 1, 'B1', 'N')")
         Ui.ClickTool(main, "1100")
         Pump()
         Return Dialog1100
     End Function
 
-    ' 1100's 견적유형 tool opens 1120, which lists the types with the items of the first and searches by use.
+    ' 1100's 견적유형 tool opens 1120, which lists the types with the items (사용 as stored) of the row moved to and searches by use.
     <Fact>
-    Public Sub Tool견적유형Opens1120WhichSearchesTypesAndTheirItems()
+    Public Sub Tool견적유형Opens1120WhichSearchesTypesAndShowsTheItemsOfTheRowMovedTo()
         Dim q As QuotationSearchForm = OpenTypes(Start("t_q1120"))
         Ui.ClickTool(q, "견적유형")
         Pump()
@@ -181,7 +181,9 @@ Public Class QuotationTests
         Dim items As FarPoint.Win.Spread.FpSpread = Field(Of FarPoint.Win.Spread.FpSpread)(t, "spread견적서유형항목")
         Assert.Equal("1100", t.m_strCallerID)
         Assert.Equal("1,2", Column(types, 1))
-        Assert.Equal("모니터류", Column(items, 3))
+        Assert.Equal("모니터류|Y", Column(items, 3) & "|" & Column(items, 0))
+        ClickCell(types, 1, 2)
+        Assert.Equal("B1|N", Column(items, 2) & "|" & Column(items, 0))
         Field(Of CheckBox)(t, "schk사용안함").Checked = True
         Assert.False(Field(Of CheckBox)(t, "schk전체").Checked)
         Field(Of Button)(t, "btn검색").PerformClick()
