@@ -413,6 +413,6 @@ Partial Public Class DatabaseSettingsForm
     Private Sub llb인증키요청_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb인증키요청.LinkClicked
         If m_bDoEvents = False Then Exit Sub
 
-        System.Diagnostics.Process.Start("http://www.vendor.example/MyPage/code_preinsert.asp")
+        openWebPage("http://www.vendor.example/MyPage/code_preinsert.asp")
     End Sub
 End Class

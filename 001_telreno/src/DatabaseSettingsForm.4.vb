@@ -472,7 +472,7 @@ goExit:
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         If Not m_bDoEvents Then Exit Sub
-        System.Diagnostics.Process.Start("http://www.vendor.example/Join/Provision.asp")
+        openWebPage("http://www.vendor.example/Join/Provision.asp")
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)

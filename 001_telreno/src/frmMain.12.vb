@@ -216,16 +216,6 @@ Partial Public Class frmMain
         openWebPage("http://www.vendor-site.example/")
     End Sub
 
-    ' Opens a web address in the browser. Mono's shell execute of an address finds xdg-open but
-    ' never starts it, so on Linux xdg-open (xdg-utils) is started by name.
-    Private Sub openWebPage(ByVal url As String)
-        If Environment.OSVersion.Platform = PlatformID.Unix Then
-            System.Diagnostics.Process.Start("xdg-open", url)
-        Else
-            System.Diagnostics.Process.Start(url)
-        End If
-    End Sub
-
     ' Checks the key again (after it was entered in 7010-환경설정) and shows the result.
     Private Sub btn인증키확인_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn인증키확인.Click
         If m_bDoEvents = False Then Return

@@ -387,7 +387,7 @@ END_UPDATE:
 
     Private Sub llb만상자료실에가기_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb만상자료실에가기.LinkClicked
         If Not m_bDoEvents Then Exit Sub
-        System.Diagnostics.Process.Start("http://www.homepage.example/Notice/List.asp")
+        openWebPage("http://www.homepage.example/Notice/List.asp")
     End Sub
 
     Private Sub timerSend_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerSend.Tick

@@ -86,6 +86,10 @@ Friend Class UpdaterRun
         m_form.BeginInvoke(New MethodInvoker(Sub() CType(ctl(strName), Button).PerformClick()))
     End Sub
 
+    Public Sub link(ByVal strName As String)
+        m_form.BeginInvoke(New MethodInvoker(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl(strName), New Object() {New LinkLabelLinkClickedEventArgs(CType(ctl(strName), LinkLabel).Links(0))})))
+    End Sub
+
     ' Waits up to 30 s until the control's text contains s
     Public Function waitText(ByVal strName As String, ByVal s As String) As Boolean
         For i As Integer = 1 To 300
@@ -195,12 +199,14 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Public Sub Close_DuringSession_LogsOut()
+    Public Sub NoticeLinkStartsTheOpenerAndKeepsRunning_Close_DuringSession_LogsOut()
         install()
         startServer()
         Dim r As New UpdaterRun
         r.activate()
         Assert.True(r.waitText("lbMsg", "사용가능한 업데이트가 있습니다."), r.allMessages())
+        Assert.Equal("http://www.homepage.example/Notice/List.asp", Ui.Opened(Sub() r.link("llb만상자료실에가기")))
+        Assert.False(r.ended, r.allMessages())
         r.click("btn종료")
         Assert.True(r.waitEnd())
         Thread.Sleep(300)

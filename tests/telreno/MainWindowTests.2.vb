@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 18: the main window's web links, the three login tries and the layout at the default size.
+''' Issue 18: the main window's (and issue 22: 7010's) web links, the three login tries and the layout at the default size.
 ''' </summary>
 Partial Public Class MainWindowTests
 
@@ -7,30 +7,21 @@ Partial Public Class MainWindowTests
     Public Sub WebLinksStartTheUrlOpenerAndTheErpKeepsRunning()
         Prepare("t_m7")
         Dim main As frmMain = Run(Admin())
-        ' xdg-open runs the command that BROWSER names: here one that only writes down the address.
-        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "t_m7_" & Guid.NewGuid.ToString("N").Substring(0, 8))
-        IO.Directory.CreateDirectory(dir)
-        Dim opened As String = IO.Path.Combine(dir, "opened")
-        IO.File.WriteAllText(IO.Path.Combine(dir, "browser"), "echo ""$1"" >> " & opened & vbLf)
-        Dim before As String = Environment.GetEnvironmentVariable("BROWSER")
-        Environment.SetEnvironmentVariable("BROWSER", "sh " & IO.Path.Combine(dir, "browser"))
-        Try
-            Dim seen As New List(Of String)
-            For Each l As LinkLabel In {main.llb만상웹사이트, main.llb만상고객지원, main.llb만상공지사항보기, main.llb인증키요청}
-                If l Is main.llb인증키요청 Then Tab(main, "인증키")
-                Link(l)
-                Dim until As Date = Now.AddSeconds(20)
-                Do While (Not IO.File.Exists(opened) OrElse IO.File.ReadAllLines(opened).Length = seen.Count) AndAlso Now < until
-                    Pump(5)
-                Loop
-                seen.Add(l.Name)
-                Assert.True(main.Visible AndAlso Not main.IsDisposed)
-            Next
-            Assert.Equal({"http://www.vendor-site.example/", "http://www.vendor-site.example/Help/", "http://www.vendor-site.example/Notice/List.asp", "http://www.vendor-site.example/MyPage/code_preinsert.asp"}, IO.File.ReadAllLines(opened))
-        Finally
-            Environment.SetEnvironmentVariable("BROWSER", before)
-            IO.Directory.Delete(dir, True)
-        End Try
+        Dim seen As New List(Of String)
+        For Each l As LinkLabel In {main.llb만상웹사이트, main.llb만상고객지원, main.llb만상공지사항보기, main.llb인증키요청}
+            If l Is main.llb인증키요청 Then Tab(main, "인증키")
+            seen.Add(Ui.Opened(Sub() Link(l)))
+            Assert.True(main.Visible AndAlso Not main.IsDisposed)
+        Next
+        ' Issue 22: 7010's links (tab 사용자인증), 7010 opened by the main window's 환경설정 link.
+        Link(main.llb환경설정)
+        Dialog7010.SettingsTabControl.SelectedTab = Dialog7010.SettingsTabControl.Tabs("사용자인증")
+        For Each l As LinkLabel In {Dialog7010.LinkLabel1, Dialog7010.llb인증키요청}
+            seen.Add(Ui.Opened(Sub() Link(l)))
+            Assert.True(Dialog7010.Visible AndAlso main.Visible)
+        Next
+        Assert.Equal({"http://www.vendor-site.example/", "http://www.vendor-site.example/Help/", "http://www.vendor-site.example/Notice/List.asp", "http://www.vendor-site.example/MyPage/code_preinsert.asp",
+                      "http://www.vendor.example/Join/Provision.asp", "http://www.vendor.example/MyPage/code_preinsert.asp"}, seen)
         main.Close()
     End Sub
 

@@ -51,6 +51,31 @@ Public Module Ui
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Runs click with BROWSER naming a script that only writes down the address it gets (xdg-open runs that
+    ''' command) and returns the address once written ("" after 20 s).
+    ''' </summary>
+    Public Function Opened(ByVal click As Action) As String
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "opened_" & Guid.NewGuid.ToString("N").Substring(0, 8))
+        IO.Directory.CreateDirectory(dir)
+        Dim file As String = IO.Path.Combine(dir, "opened")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "browser"), "echo ""$1"" > " & file & vbLf)
+        Dim before As String = Environment.GetEnvironmentVariable("BROWSER")
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & IO.Path.Combine(dir, "browser"))
+        Try
+            click()
+            Dim until As Date = Now.AddSeconds(20)
+            Do While (Not IO.File.Exists(file) OrElse IO.File.ReadAllText(file) = "") AndAlso Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+            Return If(IO.File.Exists(file), IO.File.ReadAllText(file).Trim(), "")
+        Finally
+            Environment.SetEnvironmentVariable("BROWSER", before)
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Function
+
     Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.Visible Then
