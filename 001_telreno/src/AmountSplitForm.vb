@@ -1,8 +1,8 @@
 ''' <summary>
 ''' What BankAmountForm and CardAmountForm share: a voucher's amount split over a list of "a=b=..." entries,
 ''' one row per entry with its parts read-only and an amount column last. 확인 sums the amounts into
-''' m_d합계금액, offers each row with an amount to takeRow (after takeRow(Nothing) starts over), calls
-''' setWritten and closes.
+''' m_d합계금액, offers each row with an amount to takeRow with its amount (after takeRow(Nothing) starts
+''' over), calls setWritten and closes.
 ''' </summary>
 Public MustInherit Class AmountSplitForm
     Inherits System.Windows.Forms.Form
@@ -13,6 +13,7 @@ Public MustInherit Class AmountSplitForm
     Public m_전표종류 As String
     Public m_전표종류명 As String
     Public m_전표보조종류 As String
+    Public m_거래처코드 As String
     Public m_적요 As String
     Public m_d합계금액 As Double = 0
 
@@ -64,17 +65,27 @@ Public MustInherit Class AmountSplitForm
         btn확인.Enabled = Not grid.ReadOnly
     End Sub
 
-    Protected MustOverride Sub takeRow(ByVal row As DataGridViewRow)
+    ''' <summary>
+    ''' The voucher as the temporary-line writers take it: its date, number, kinds, partner and 적요.
+    ''' </summary>
+    Protected Function get전표() As cls전표
+        Dim o As New cls전표
+        o.거래일자 = m_거래일자 : o.전표번호 = m_전표번호 : o.전표종류 = m_전표종류 : o.전표보조종류 = m_전표보조종류
+        o.거래처코드 = m_거래처코드 : o.적요 = m_적요
+        Return o
+    End Function
+
+    Protected MustOverride Sub takeRow(ByVal row As DataGridViewRow, ByVal d금액 As Double)
     Protected MustOverride Sub setWritten()
 
     Private Sub btn확인_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim d As Double
         grid.EndEdit()
         m_d합계금액 = 0
-        takeRow(Nothing)
+        takeRow(Nothing, 0)
         For Each row As DataGridViewRow In grid.Rows
             d = cls공통.checknull(row.Cells(grid.Columns.Count - 1).Value, "D")
-            If d <> 0 Then takeRow(row)
+            If d <> 0 Then takeRow(row, d)
             m_d합계금액 += d
         Next
         setWritten()

@@ -1,12 +1,12 @@
 ''' <summary>
 ''' Card amount of a voucher split over the company's cards: one row per card with an amount
-''' column. 확인 returns the total in m_d합계금액 and the first card that got an amount (the voucher
-''' shows it in its card combo); m_bModified tells the voucher to take them.
+''' column. 확인 writes each card that got an amount as the voucher's temporary line (카드내역_임시,
+''' replacing the voucher's earlier lines) and returns the total in m_d합계금액 and the first card that got
+''' an amount (the voucher shows it in its card combo); m_bModified tells the voucher to take them.
 ''' </summary>
 Public Class CardAmountForm
     Inherits AmountSplitForm
 
-    Public m_거래처코드 As String
     Public m_카드거래종류 As String
     Public m_d카드금액 As Double
 
@@ -25,11 +25,17 @@ Public Class CardAmountForm
         loadRows(g_작업환경.str카드리스트, m_d카드금액)
     End Sub
 
-    ' Keeps the first card that got an amount; Nothing starts over.
-    Protected Overrides Sub takeRow(ByVal row As DataGridViewRow)
+    ' Writes the row and keeps the first card that got an amount; Nothing starts over.
+    Protected Overrides Sub takeRow(ByVal row As DataGridViewRow, ByVal d금액 As Double)
         If row Is Nothing Then
             m_str첫번째카드번호 = ""
-        ElseIf m_str첫번째카드번호 = "" Then
+            Call cls카드내역.delete카드내역임시레코드(m_거래일자, m_전표번호)
+            Exit Sub
+        End If
+        Dim o As cls전표 = get전표()
+        o.카드거래종류 = m_카드거래종류 : o.카드구분 = row.Cells(0).Value : o.카드번호 = row.Cells(1).Value : o.카드금액 = d금액
+        Call cls카드내역.write전표2카드내역임시레코드(o, DbManager.cls기록종류.추가, Nothing, 0, "", "N")
+        If m_str첫번째카드번호 = "" Then
             m_str첫번째카드구분 = row.Cells(0).Value
             m_str첫번째카드번호 = row.Cells(1).Value
             m_str첫번째카드명 = row.Cells(2).Value

@@ -548,6 +548,7 @@ error_exit:
             frm.m_전표종류명 = m_전표.전표종류명
             frm.m_전표보조종류 = m_전표.전표보조종류
             frm.m_n입출금구분 = m_전표.get입출금구분
+            frm.m_거래처코드 = m_전표.거래처코드
             frm.m_적요 = m_전표.적요
             frm.m_d은행금액 = m_전표.은행금액
             frm.ShowDialog()
@@ -612,8 +613,8 @@ error_exit:
             '*** POST PROCESSING   ********************************************************************************
             If frm.m_bModified Then
                 Me.ed카드금액.Text = cls작업환경.format_internal(frm.m_d합계금액)
-                ' The combo text is built as kind=number=name.
-                Me.cb카드번호.Text = frm.m_str첫번째카드구분 & "=" & frm.m_str첫번째카드번호 & "=" & frm.m_str첫번째카드명
+                ' The combo text is built as kind=number=name=bank, as its entries are.
+                Me.cb카드번호.Text = frm.m_str첫번째카드구분 & "=" & frm.m_str첫번째카드번호 & "=" & frm.m_str첫번째카드명 & "=" & frm.m_str첫번째카드은행명
                 Me.lb카드은행명.Text = frm.m_str첫번째카드은행명
             End If
             m_bFinished = False

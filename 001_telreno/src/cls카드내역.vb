@@ -118,8 +118,9 @@ Public Class cls카드내역
     End Function
 
     ''' <summary>
-    ''' Writes the settling line of a card receipt voucher as a temporary line: the voucher total
-    ''' (deposit plus fee) as 입출금액, linked to the card sale it settles.
+    ''' Writes the voucher's card line as a temporary line: a card sale or purchase (거래) its card
+    ''' amount as 거래금액; the settling line of a card receipt voucher the voucher total (deposit plus
+    ''' fee) as 입출금액, linked to the card sale it settles.
     ''' </summary>
     Public Shared Function write전표2카드내역임시레코드(ByVal 전표 As cls전표, ByVal str기록방법 As String, _
                                                   ByVal dt관련일자 As Date, ByVal n관련전표번호 As Integer, _
@@ -134,7 +135,7 @@ Public Class cls카드내역
         o.카드번호 = 전표.카드번호
         o.카드거래종류 = 전표.카드거래종류
         o.적요 = 전표.적요
-        o.입출금액 = 전표.합계금액
+        If 전표.카드거래종류 = cls카드거래종류.거래 Then o.거래금액 = 전표.카드금액 Else o.입출금액 = 전표.합계금액
         o.카드수수료율 = 전표.카드수수료율
         o.카드수수료 = 전표.카드수수료
         o.입출금여부 = str입출금여부

@@ -75,7 +75,7 @@ Public Class VoucherTests
     End Function
 
     ' From 2100's 신규 tool: a partner, two items, and the payment split; then the save button.
-    Private Function NewVoucher(ByVal f As SalesSlipForm, ByVal 종류 As String, ByVal 저장 As String, Optional ByVal 은행 As Boolean = True) As SalesPurchaseVoucherForm
+    Private Function NewVoucher(ByVal f As SalesSlipForm, ByVal 종류 As String, ByVal 저장 As String, Optional ByVal 은행 As Boolean = True, Optional ByVal 결제 As Action(Of SalesPurchaseVoucherForm) = Nothing) As SalesPurchaseVoucherForm
         Ui.OnDialog = Sub(d)
                           If d.Text.Contains("오류") Then Ui.Shown.Add(String.Join("/", d.Controls.OfType(Of TextBox)().Select(Function(t) t.Text)))
                           If TypeOf d Is ProductSearchForm Then Raise(d.Controls.OfType(Of DataGridView)().First(), "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
@@ -90,7 +90,9 @@ Public Class VoucherTests
         EditCell(sp, 0, 5, "볼펜") : EditCell(sp, 0, 10, "2") : EditCell(sp, 0, 11, "1000")
         If sp.ActiveSheet.RowCount < 2 Then sp.ActiveSheet.AddRows(1, 1)
         EditCell(sp, 1, 5, "공책") : EditCell(sp, 1, 10, "3") : EditCell(sp, 1, 11, "2000")
-        If 은행 Then
+        If 결제 IsNot Nothing Then
+            결제(v)
+        ElseIf 은행 Then
             Ctl(Of ComboBox)(v, "cb계좌번호").SelectedIndex = 1
             Ctl(Of TextBox)(v, "ed은행금액").Text = "2000"
             Ctl(Of ComboBox)(v, "cb카드번호").SelectedIndex = 1
@@ -346,5 +348,60 @@ Public Class VoucherTests
         Assert.Contains(Ui.Shown, Function(m) m.StartsWith("거래처 [" & 거래처 & "]의 여신한도액이 초과되었습니다."))
         Assert.Equal(0, CInt(TestDb.Scalar("SELECT COUNT(*) FROM " & cls전표.TBLNAME_전표)))
         v.Close()
+    End Sub
+
+    ' Several accounts and cards: a second account and a second sales card.
+    Private Sub SetupSplit()
+        Setup()
+        g_작업환경.b단일계좌사용 = False : g_작업환경.b단일카드사용 = False
+        TestDb.Scalar("INSERT INTO " & cls은행계좌.TBLNAME_은행계좌 & " (은행코드, 계좌번호, 계좌명) VALUES ('01', '333-444', '적금')")
+        TestDb.Scalar("INSERT INTO " & cls신용카드.TBLNAME_신용카드 & " (카드구분, 카드번호, 카드명, 거래은행코드, 카드수수료율) VALUES ('2', '7777', '제휴', '01', 2)")
+        g_작업환경.load계좌리스트fromServer("test")
+        g_작업환경.load카드리스트fromServer("test")
+    End Sub
+
+    ' Clicks the voucher's 은행금액/카드금액 link, types the amounts into the dialog's rows and clicks 확인 or 취소.
+    Private Shared Sub SplitAmount(ByVal v As Form, ByVal link As String, ByVal 버튼 As String, ByVal ParamArray 금액() As String)
+        Dim prev = Ui.OnDialog
+        Ui.OnDialog = Sub(d)
+                          Dim g = d.Controls.OfType(Of DataGridView)().First()
+                          For r = 0 To 금액.Length - 1 : g(g.ColumnCount - 1, r).Value = 금액(r) : Next
+                          d.Controls.OfType(Of Panel)().First().Controls.OfType(Of Button)().First(Function(b) b.Text = 버튼).PerformClick()
+                      End Sub
+        Dim l = Ctl(Of LinkLabel)(v, link)
+        Raise(l, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(l.Links(0)))
+        Ui.OnDialog = prev
+    End Sub
+
+    Private Shared Function Rows(ByVal sql As String) As String
+        Dim t As New DataTable
+        Using a As New Odbc.OdbcDataAdapter(sql, g_odbcConnection) : a.Fill(t) : End Using
+        Return String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) r(0) & ":" & CDbl(r(1))))
+    End Function
+
+    <Fact>
+    Public Sub SaleSplitOverTwoAccountsAndTwoCardsReachesBankAndCardBooks()
+        SetupSplit()
+        NewVoucher(Open2100(), "매출전표", "btn저장후닫기", 결제:=Sub(v)
+                                                               SplitAmount(v, "llb은행금액", "확인", "1000", "2000")
+                                                               SplitAmount(v, "llb카드금액", "확인", "", "1500", "2500") ' the first row is the 구매 card
+                                                           End Sub)
+        Assert.DoesNotContain(Ui.Shown, Function(m) m.Contains("선택하지 않았습니다") Or m.Contains("오류"))
+        Assert.Equal(1, Count(cls전표.TBLNAME_전표, cls전표종류.매출))
+        Assert.Equal("111-222:1000|333-444:2000", Rows("SELECT 계좌번호, 입금액 FROM " & cls은행계좌내역.TBLNAME_계좌내역 & " ORDER BY 계좌번호"))
+        Assert.Equal("7777:1500|9999:2500", Rows("SELECT 카드번호, 거래금액 FROM " & cls카드내역.TBLNAME_카드내역 & " ORDER BY 카드번호"))
+        Assert.Equal(0, CInt(TestDb.Scalar("SELECT (SELECT COUNT(*) FROM " & cls은행계좌내역.TBLNAME_계좌내역임시 & ") + (SELECT COUNT(*) FROM " & cls카드내역.TBLNAME_카드내역임시 & ")")))
+    End Sub
+
+    <Fact>
+    Public Sub ASecond확인ReplacesTheFirstSplitAnd취소WritesNothing()
+        SetupSplit()
+        NewVoucher(Open2100(), "매출전표", "btn저장후닫기", 결제:=Sub(v)
+                                                               SplitAmount(v, "llb은행금액", "확인", "1000", "2000")
+                                                               SplitAmount(v, "llb은행금액", "확인", "", "3000")
+                                                               SplitAmount(v, "llb카드금액", "취소", "", "1500")
+                                                               Assert.Equal("333-444:3000", Rows("SELECT 계좌번호, 입금액 FROM " & cls은행계좌내역.TBLNAME_계좌내역임시))
+                                                               Assert.Equal("", Rows("SELECT 카드번호, 거래금액 FROM " & cls카드내역.TBLNAME_카드내역임시))
+                                                           End Sub)
     End Sub
 End Class
