@@ -618,14 +618,14 @@ Partial Public Class SettlementReportForm
     End Sub
 
     ''' <summary>
-    ''' 검색, 일간 and 월간 run the report again for the date in dt시작일자, with the period set as the Load
-    ''' sets it for m_dt기준일: the day or the month, as the 일간/월간 choice says.
+    ''' 검색, 일간, 월간 and 기간 run the report again: 일간/월간 for the date in dt시작일자, with the period set as the
+    ''' Load sets it for m_dt기준일 (the day or the month); 기간 from dt시작일자 to dt종료일자 as the user set them.
     ''' </summary>
-    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click, rb일.CheckedChanged, rb월.CheckedChanged
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click, rb일.CheckedChanged, rb월.CheckedChanged, rb기간.CheckedChanged
         If Not m_bDoEvents OrElse (TypeOf sender Is RadioButton AndAlso Not CType(sender, RadioButton).Checked) Then Exit Sub
-        Me.m_str작업종류 = If(Me.rb월.Checked, 결산보고서.cls결산보고서종류.월, 결산보고서.cls결산보고서종류.일)
+        Me.m_str작업종류 = If(Me.rb월.Checked, 결산보고서.cls결산보고서종류.월, If(Me.rb기간.Checked, 결산보고서.cls결산보고서종류.기간, 결산보고서.cls결산보고서종류.일))
         Me.m_cls결산보고서.보고서종류 = Me.m_str작업종류
-        Call set기간(Me.dt시작일자.Value.Date)
+        If Not Me.rb기간.Checked Then Call set기간(Me.dt시작일자.Value.Date)
         Call 집계및표시()
     End Sub
 

@@ -165,4 +165,22 @@ Public Class ReportTests
         f.Close()
     End Sub
 
+    ''' <summary>Issue 25: 기간 runs the report from the start to the end date set, against the period before.</summary>
+    <Fact>
+    Public Sub PeriodChoiceSumsTheDaysFromStartToEnd()
+        Dim main As frmMain = Start()
+        Sale(#2/14/2026#, 10000)
+        Sale(#3/14/2026#, 30000)
+        Sale(작업일, 50000)
+        Sale(#3/16/2026#, 70000)
+        Ui.ClickTool(main, "2510")
+        Dim f As SettlementReportForm = Dialog.Dialog2510
+        f.rb기간.PerformClick()
+        f.dt시작일자.Value = #3/14/2026#
+        f.btn검색.PerformClick()
+        Assert.Equal("2026-03-14|2026-03-15|당기|전기|80,000|10,000", f.dt시작일자.Value.ToString("yyyy-MM-dd") & "|" & f.dt종료일자.Value.ToString("yyyy-MM-dd") & "|" & Cells(f, 5, 1, 2) & "|" & Cells(f, 6, 1, 2))
+        Assert.Empty(Ui.Shown)
+        f.Close()
+    End Sub
+
 End Class
