@@ -337,7 +337,7 @@ Partial Class SettlementReportForm
         Me.ed명칭.Name = "ed명칭"
         Me.ed명칭.Size = New System.Drawing.Size(64, 21)
         Me.ed명칭.TabIndex = 7
-        Me.ed명칭.Text = "기"
+        Me.ed명칭.Text = "TextBox1"
         '
         'btn검색
         '

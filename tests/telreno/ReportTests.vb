@@ -177,6 +177,7 @@ Public Class ReportTests
         Dim f As SettlementReportForm = Dialog.Dialog2510
         f.rb기간.PerformClick()
         f.dt시작일자.Value = #3/14/2026#
+        f.ed명칭.Text = "기"
         f.btn검색.PerformClick()
         Assert.Equal("2026-03-14|2026-03-15|당기|전기|80,000|10,000", f.dt시작일자.Value.ToString("yyyy-MM-dd") & "|" & f.dt종료일자.Value.ToString("yyyy-MM-dd") & "|" & Cells(f, 5, 1, 2) & "|" & Cells(f, 6, 1, 2))
         Assert.Empty(Ui.Shown)
