@@ -1,8 +1,8 @@
 ''' <summary>
 ''' What BankAmountForm and CardAmountForm share: a voucher's amount split over a list of "a=b=..." entries,
-''' one row per entry with its parts read-only and an amount column last. 확인 sums the amounts into
-''' m_d합계금액, offers each row with an amount to takeRow with its amount (after takeRow(Nothing) starts
-''' over), calls setWritten and closes.
+''' one row per entry with its parts read-only and an amount column last, showing the voucher's lines. 확인
+''' sums the amounts into m_d합계금액, offers each row with an amount to takeRow with its amount (after
+''' takeRow(Nothing) starts over), calls setWritten and closes.
 ''' </summary>
 Public MustInherit Class AmountSplitForm
     Inherits System.Windows.Forms.Form
@@ -48,22 +48,58 @@ Public MustInherit Class AmountSplitForm
     End Sub
 
     ''' <summary>
-    ''' Titles the form with the voucher, lists the entries and puts the voucher's current amount on the first row.
+    ''' Titles the form with the voucher and lists the entries, each with the amount of the voucher's lines for it:
+    ''' its temporary lines (strTables(0)), else its posted lines (strTables(1)); with neither, the voucher's
+    ''' current amount goes on the first row. The lines' columns strKeys name an entry as its first parts do.
     ''' </summary>
-    Protected Sub loadRows(ByVal list As ArrayList, ByVal d금액 As Double)
+    Protected Sub loadRows(ByVal list As ArrayList, ByVal d금액 As Double, ByVal strKeys As String, ByVal str금액 As String, _
+                           ByVal ParamArray strTables() As String)
         Dim n As Integer = grid.Columns.Count - 1
+        Dim nKeys As Integer = strKeys.Split(","c).Length
+        Dim h As Hashtable = read금액(strTables(0), strKeys, nKeys, str금액)
+        If h.Count = 0 Then h = read금액(strTables(1), strKeys, nKeys, str금액)
         Me.Text = m_str제목 & " [" & m_전표종류명 & " " & m_거래일자.ToShortDateString & " " & m_전표번호 & "]"
         For Each str As String In list
             Dim s() As String = (str & New String("="c, n - 1)).Split("="c)
             Dim values(n) As Object
             Array.Copy(s, values, n)
             values(n) = ""
+            Dim key As String = String.Join("=", s, 0, nKeys)
+            If h.ContainsKey(key) Then values(n) = cls작업환경.format_internal(h(key))
             grid.Rows.Add(values)
         Next
-        If grid.Rows.Count > 0 AndAlso d금액 <> 0 Then grid.Rows(0).Cells(n).Value = cls작업환경.format_internal(d금액)
+        If h.Count = 0 AndAlso grid.Rows.Count > 0 AndAlso d금액 <> 0 Then grid.Rows(0).Cells(n).Value = cls작업환경.format_internal(d금액)
         grid.ReadOnly = (m_str작업종류 = DbManager.cls작업종류.조회)
         btn확인.Enabled = Not grid.ReadOnly
     End Sub
+
+    ' The voucher's amount (str금액 summed) per entry key ("a=b" of the nKeys columns strKeys) in strTable's lines.
+    Private Function read금액(ByVal strTable As String, ByVal strKeys As String, ByVal nKeys As Integer, ByVal str금액 As String) As Hashtable
+        Dim cmd As Odbc.OdbcCommand
+        Dim dr As Odbc.OdbcDataReader
+        Dim h As New Hashtable
+
+        Try
+            Call DbManager.setodbcCmd(cmd, dr)
+            cmd.CommandText = "SELECT " & strKeys & ", SUM(" & str금액 & ") FROM " & strTable _
+                            & " WHERE 거래일자=? AND 전표번호=? AND 자료종류='0' GROUP BY " & strKeys
+            cmd.Parameters.AddWithValue("p0", m_거래일자.Date)
+            cmd.Parameters.AddWithValue("p1", m_전표번호)
+            dr = cmd.ExecuteReader()
+            Do While dr.Read()
+                Dim str() As String = New String(nKeys - 1) {}
+                For i As Integer = 0 To nKeys - 1 : str(i) = Trim(cls공통.checknull(dr(i), "S")) : Next
+                h(String.Join("=", str)) = cls공통.checknull(dr(nKeys), "D")
+            Loop
+            dr.Close()
+        Catch ex As Exception
+            Call DbManager.resetodbcCmd(cmd, dr)
+            Call disErrMsg("", "오류가 발생되었습니다.", ex, 0)
+        End Try
+
+        Call DbManager.resetodbcCmd(cmd, dr)
+        Return h
+    End Function
 
     ''' <summary>
     ''' The voucher as the temporary-line writers take it: its date, number, kinds, partner and 적요.

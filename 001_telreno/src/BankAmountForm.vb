@@ -20,8 +20,9 @@ Public Class BankAmountForm
     End Sub
 
     Private Sub BankAmountForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        ' The voucher's current bank amount starts on the first account.
-        loadRows(g_작업환경.str계좌리스트, m_d은행금액)
+        ' Each account shows the voucher's lines for it; without lines its current bank amount starts on the first.
+        loadRows(g_작업환경.str계좌리스트, m_d은행금액, "계좌번호", "입금액+출금액", _
+                 cls은행계좌내역.TBLNAME_계좌내역임시, cls은행계좌내역.TBLNAME_계좌내역)
     End Sub
 
     ' Writes the row and keeps the first account that got an amount; Nothing starts over.

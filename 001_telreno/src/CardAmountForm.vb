@@ -21,8 +21,9 @@ Public Class CardAmountForm
     End Sub
 
     Private Sub CardAmountForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        ' The voucher's current card amount starts on the first card.
-        loadRows(g_작업환경.str카드리스트, m_d카드금액)
+        ' Each card shows the voucher's lines for it; without lines its current card amount starts on the first.
+        loadRows(g_작업환경.str카드리스트, m_d카드금액, "카드구분, 카드번호", "거래금액", _
+                 cls카드내역.TBLNAME_카드내역임시, cls카드내역.TBLNAME_카드내역)
     End Sub
 
     ' Writes the row and keeps the first card that got an amount; Nothing starts over.
@@ -34,6 +35,10 @@ Public Class CardAmountForm
         End If
         Dim o As cls전표 = get전표()
         o.카드거래종류 = m_카드거래종류 : o.카드구분 = row.Cells(0).Value : o.카드번호 = row.Cells(1).Value : o.카드금액 = d금액
+        ' Each line carries its own card's fee rate, as the voucher's single card does.
+        Dim card As New cls신용카드
+        card.카드구분 = o.카드구분 : card.카드번호 = o.카드번호 : card.get신용카드레코드()
+        o.카드수수료율 = card.카드수수료율
         Call cls카드내역.write전표2카드내역임시레코드(o, DbManager.cls기록종류.추가, Nothing, 0, "", "N")
         If m_str첫번째카드번호 = "" Then
             m_str첫번째카드구분 = row.Cells(0).Value
