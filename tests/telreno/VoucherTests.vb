@@ -360,18 +360,21 @@ Public Class VoucherTests
         g_작업환경.load카드리스트fromServer("test")
     End Sub
 
-    ' Clicks the voucher's 은행금액/카드금액 link, types the amounts into the dialog's rows and clicks 확인 or 취소.
-    Private Shared Sub SplitAmount(ByVal v As Form, ByVal link As String, ByVal 버튼 As String, ByVal ParamArray 금액() As String)
-        Dim prev = Ui.OnDialog
+    ' Clicks the voucher's 은행금액/카드금액 link, types the amounts into the dialog's rows and clicks 확인 or 취소;
+    ' returns the amounts the rows showed on opening.
+    Private Shared Function SplitAmount(ByVal v As Form, ByVal link As String, ByVal 버튼 As String, ByVal ParamArray 금액() As String) As String
+        Dim prev = Ui.OnDialog, shown = ""
         Ui.OnDialog = Sub(d)
                           Dim g = d.Controls.OfType(Of DataGridView)().First()
+                          shown = String.Join("|", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(g.ColumnCount - 1).Value))
                           For r = 0 To 금액.Length - 1 : g(g.ColumnCount - 1, r).Value = 금액(r) : Next
                           d.Controls.OfType(Of Panel)().First().Controls.OfType(Of Button)().First(Function(b) b.Text = 버튼).PerformClick()
                       End Sub
         Dim l = Ctl(Of LinkLabel)(v, link)
         Raise(l, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(l.Links(0)))
         Ui.OnDialog = prev
-    End Sub
+        Return shown
+    End Function
 
     Private Shared Function Rows(ByVal sql As String) As String
         Dim t As New DataTable
@@ -385,12 +388,24 @@ Public Class VoucherTests
         NewVoucher(Open2100(), "매출전표", "btn저장후닫기", 결제:=Sub(v)
                                                                SplitAmount(v, "llb은행금액", "확인", "1000", "2000")
                                                                SplitAmount(v, "llb카드금액", "확인", "", "1500", "2500") ' the first row is the 구매 card
+                                                               ' Reopened, the dialogs show the lines per account and card, and 확인 keeps them.
+                                                               Assert.Equal("1,000|2,000", SplitAmount(v, "llb은행금액", "확인"))
+                                                               Assert.Equal("|1,500|2,500", SplitAmount(v, "llb카드금액", "확인"))
                                                            End Sub)
         Assert.DoesNotContain(Ui.Shown, Function(m) m.Contains("선택하지 않았습니다") Or m.Contains("오류"))
         Assert.Equal(1, Count(cls전표.TBLNAME_전표, cls전표종류.매출))
         Assert.Equal("111-222:1000|333-444:2000", Rows("SELECT 계좌번호, 입금액 FROM " & cls은행계좌내역.TBLNAME_계좌내역 & " ORDER BY 계좌번호"))
         Assert.Equal("7777:1500|9999:2500", Rows("SELECT 카드번호, 거래금액 FROM " & cls카드내역.TBLNAME_카드내역 & " ORDER BY 카드번호"))
         Assert.Equal(0, CInt(TestDb.Scalar("SELECT (SELECT COUNT(*) FROM " & cls은행계좌내역.TBLNAME_계좌내역임시 & ") + (SELECT COUNT(*) FROM " & cls카드내역.TBLNAME_카드내역임시 & ")")))
+        ' Each card line has its card's fee rate, and 2030 expects its fee at that rate.
+        Assert.Equal("7777:2|9999:3", Rows("SELECT 카드번호, 카드수수료율 FROM " & cls카드내역.TBLNAME_카드내역 & " ORDER BY 카드번호"))
+        GetType(frmMain).GetMethod("launch2030", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlgMain, Nothing)
+        Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(Dialog.Dialog2030, "spread카드매출리스트").ActiveSheet
+        Assert.Equal("30|75", sh.Cells(0, Dialog2030Form.COL_LIST.예정수수료).Text & "|" & sh.Cells(1, Dialog2030Form.COL_LIST.예정수수료).Text)
+        ' 수정 of the saved voucher shows its split in both dialogs.
+        Ui.ClickTool(Open2100(), "수정")
+        Assert.Equal("1,000|2,000", SplitAmount(Last2120(), "llb은행금액", "취소"))
+        Assert.Equal("|1,500|2,500", SplitAmount(Last2120(), "llb카드금액", "취소"))
     End Sub
 
     <Fact>
