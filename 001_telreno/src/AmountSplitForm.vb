@@ -49,15 +49,15 @@ Public MustInherit Class AmountSplitForm
 
     ''' <summary>
     ''' Titles the form with the voucher and lists the entries, each with the amount of the voucher's lines for it:
-    ''' its temporary lines (strTables(0)), else its posted lines (strTables(1)); with neither, the voucher's
+    ''' its temporary lines (strTemp), else its posted lines (strTable); with neither, the voucher's
     ''' current amount goes on the first row. The lines' columns strKeys name an entry as its first parts do.
     ''' </summary>
     Protected Sub loadRows(ByVal list As ArrayList, ByVal d금액 As Double, ByVal strKeys As String, ByVal str금액 As String, _
-                           ByVal ParamArray strTables() As String)
+                           ByVal strTemp As String, ByVal strTable As String)
         Dim n As Integer = grid.Columns.Count - 1
         Dim nKeys As Integer = strKeys.Split(","c).Length
-        Dim h As Hashtable = read금액(strTables(0), strKeys, nKeys, str금액)
-        If h.Count = 0 Then h = read금액(strTables(1), strKeys, nKeys, str금액)
+        Dim h As Hashtable = read금액(strTemp, strKeys, nKeys, str금액)
+        If h.Count = 0 Then h = read금액(strTable, strKeys, nKeys, str금액)
         Me.Text = m_str제목 & " [" & m_전표종류명 & " " & m_거래일자.ToShortDateString & " " & m_전표번호 & "]"
         For Each str As String In list
             Dim s() As String = (str & New String("="c, n - 1)).Split("="c)
