@@ -114,17 +114,24 @@ Public MustInherit Class AmountSplitForm
     Protected MustOverride Sub takeRow(ByVal row As DataGridViewRow, ByVal d금액 As Double)
     Protected MustOverride Sub setWritten()
 
+    ' Every amount is read before anything is written, so a typing error leaves the voucher's lines as they were.
     Private Sub btn확인_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim d As Double
-        grid.EndEdit()
-        m_d합계금액 = 0
-        takeRow(Nothing, 0)
-        For Each row As DataGridViewRow In grid.Rows
-            d = cls공통.checknull(row.Cells(grid.Columns.Count - 1).Value, "D")
-            If d <> 0 Then takeRow(row, d)
-            m_d합계금액 += d
-        Next
-        setWritten()
-        Me.Close()
+        Dim d(grid.Rows.Count - 1) As Double
+        Try
+            grid.EndEdit()
+            For Each row As DataGridViewRow In grid.Rows
+                d(row.Index) = cls공통.checknull(row.Cells(grid.Columns.Count - 1).Value, "D")
+            Next
+            m_d합계금액 = 0
+            takeRow(Nothing, 0)
+            For Each row As DataGridViewRow In grid.Rows
+                If d(row.Index) <> 0 Then takeRow(row, d(row.Index))
+                m_d합계금액 += d(row.Index)
+            Next
+            setWritten()
+            Me.Close()
+        Catch ex As Exception
+            disErrMsg("", "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 End Class

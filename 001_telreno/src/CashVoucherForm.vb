@@ -101,7 +101,11 @@ Public Class CashVoucherForm
 
     ' Cash is what the bank amount leaves of the amount.
     Private Sub ed금액_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ed금액.TextChanged, ed은행금액.TextChanged
-        ed현금금액.Text = cls작업환경.format_internal(CDbl(cls공통.checknull(ed금액.Text, "D")) - CDbl(cls공통.checknull(ed은행금액.Text, "D")))
+        Try
+            ed현금금액.Text = cls작업환경.format_internal(CDbl(cls공통.checknull(ed금액.Text, "D")) - CDbl(cls공통.checknull(ed은행금액.Text, "D")))
+        Catch ex As Exception
+            disErrMsg(m_strCallerID, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 
     ' Enter looks the typed name up in 5120 and puts "name=code" in the box.

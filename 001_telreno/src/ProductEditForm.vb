@@ -110,20 +110,20 @@ Public Class ProductEditForm
             MsgBox("상품분류와 상품명을 입력하여 주십시오.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-        With m_상품
-            .상품분류명 = Trim(s(0))
-            .상품분류코드 = Trim(s(1))
-            .상품코드 = Trim(ed("상품코드").Text)
-            .상품명 = Trim(ed("상품명").Text)
-            .상품제조사 = Trim(ed("상품제조사").Text)
-            .상품모델명 = Trim(ed("상품모델명").Text)
-            .상품규격 = Trim(ed("상품규격").Text)
-            .상품단위 = Trim(ed("상품단위").Text)
-            .상품도매출가격 = cls공통.checknull(ed("상품도매출가격").Text, "D")
-            .상품소매출가격 = cls공통.checknull(ed("상품소매출가격").Text, "D")
-            .상품설명 = Trim(ed("상품설명").Text)
-        End With
         Try
+            With m_상품
+                .상품분류명 = Trim(s(0))
+                .상품분류코드 = Trim(s(1))
+                .상품코드 = Trim(ed("상품코드").Text)
+                .상품명 = Trim(ed("상품명").Text)
+                .상품제조사 = Trim(ed("상품제조사").Text)
+                .상품모델명 = Trim(ed("상품모델명").Text)
+                .상품규격 = Trim(ed("상품규격").Text)
+                .상품단위 = Trim(ed("상품단위").Text)
+                .상품도매출가격 = cls공통.checknull(ed("상품도매출가격").Text, "D")
+                .상품소매출가격 = cls공통.checknull(ed("상품소매출가격").Text, "D")
+                .상품설명 = Trim(ed("상품설명").Text)
+            End With
             If m_str작업종류 = cls작업종류.추가 AndAlso m_상품.상품코드 = "" Then
                 m_상품.상품코드 = m_상품.get신규상품코드(m_상품.상품분류코드)
             End If
