@@ -298,7 +298,7 @@ Public Class MasterDataTests
         Assert.Equal({"Print", "", "Print", ""}, Ui.Shown) ' the print dialog, then the preview
     End Sub
 
-    Private Shared Function Open6100() As ProductMasterForm
+    Friend Shared Function Open6100() As ProductMasterForm
         Dialog.EnsureDialog6100()
         Dialog.Dialog6100.m_strCallerID = "0000"
         Dialog.Dialog6100.Show()

@@ -21,7 +21,7 @@ Public Class VoucherTests
         g_작업환경.b단일계좌사용 = True : g_작업환경.b단일카드사용 = True
         g_작업환경.작업자아이디 = "tester"
         g_작업환경.set작업일자(Date.Today)
-        For Each scr As String In New String() {"2100", "2120", "2030", "2101", "2105", "5310"}
+        For Each scr As String In New String() {"2100", "2120", "2030", "2101", "2105", "5310", "6100"}
             TestDb.Scalar("INSERT INTO " & cls사용권한.TBLNAME_사용권한 & " (사용자아이디, 화면번호, 모든권한) VALUES (?, ?, 'Y')", "tester", scr)
         Next
         Dim c As New cls거래처마스터("")
@@ -418,5 +418,71 @@ Public Class VoucherTests
                                                                Assert.Equal("333-444:3000", Rows("SELECT 계좌번호, 입금액 FROM " & cls은행계좌내역.TBLNAME_계좌내역임시))
                                                                Assert.Equal("", Rows("SELECT 카드번호, 거래금액 FROM " & cls카드내역.TBLNAME_카드내역임시))
                                                            End Sub)
+    End Sub
+
+    ' Issue 31: a non-number typed in 2110's 금액, in the 은행금액 dialog before 확인 and in a 6100 price before 저장
+    ' opens the error window; the screen or dialog stays open with what was typed, and nothing is written or deleted.
+    <Fact>
+    Public Sub ANonNumberTypedInAnAmountShowsTheErrorAndTheScreenStaysAsItWas()
+        SetupSplit()
+        Dim f = Open2100()
+        Ui.ClickTool(f, "입금전표")
+        Dim c = Application.OpenForms.OfType(Of CashVoucherForm)().Last()
+        Application.DoEvents()
+        For Each typed In {"5a", "-"}
+            Ui.Shown.Clear()
+            Ctl(Of TextBox)(c, "ed금액").Text = typed
+            Assert.Equal({"0099-오류 [2100]"}, Ui.Shown)
+            Assert.Equal(typed & " True", Ctl(Of TextBox)(c, "ed금액").Text & " " & c.Visible)
+        Next
+        c.Close()
+        Assert.Equal(0, Count(cls전표.TBLNAME_전표, cls전표종류.입금))
+        ' A dialog is typed into after the tick that shows it, so that the error window can be closed meanwhile;
+        ' what it holds then is noted, and it is closed on the next tick.
+        Dim typeIn As Func(Of Form, String) = Nothing, held As String = "", open As Form = Nothing
+        Dim keepOpen As Action(Of Form) = Sub(d)
+                                              If typeIn IsNot Nothing AndAlso Not TypeOf d Is frm0099 Then
+                                                  Dim t = typeIn
+                                                  typeIn = Nothing : open = d
+                                                  d.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      Try
+                                                                                          held = t(d) & " " & d.Visible
+                                                                                      Finally
+                                                                                          open = Nothing
+                                                                                      End Try
+                                                                                  End Sub))
+                                              End If
+                                              Ui.Reply = If(d Is open, DialogResult.None, DialogResult.OK)
+                                          End Sub
+        NewVoucher(f, "매출전표", "btn저장후닫기", 결제:=Sub(v)
+                                                               SplitAmount(v, "llb은행금액", "확인", "1000", "2000")
+                                                               Ui.Shown.Clear()
+                                                               Ui.OnDialog = keepOpen
+                                                               typeIn = Function(d)
+                                                                            Dim g = d.Controls.OfType(Of DataGridView)().First()
+                                                                            g(g.ColumnCount - 1, 1).Value = "abc"
+                                                                            d.Controls.OfType(Of Panel)().First().Controls.OfType(Of Button)().First(Function(b) b.Text = "확인").PerformClick()
+                                                                            Return CStr(g(g.ColumnCount - 1, 1).Value)
+                                                                        End Function
+                                                               Dim l = Ctl(Of LinkLabel)(v, "llb은행금액")
+                                                               Raise(l, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(l.Links(0)))
+                                                               Assert.Contains("0099-오류", Ui.Shown)
+                                                               Assert.Equal("abc True", held)
+                                                               Assert.Equal("111-222:1000|333-444:2000", Rows("SELECT 계좌번호, 입금액 FROM " & cls은행계좌내역.TBLNAME_계좌내역임시 & " ORDER BY 계좌번호"))
+                                                           End Sub)
+        TestDb.Scalar("INSERT INTO " & cls상품분류.TBLNAME_상품분류 & " (상품분류코드, 상품분류명, 상품분류단계, 상품분류폐기여부) VALUES ('01', '문구', 1, 'N')")
+        Ui.Shown.Clear()
+        Ui.OnDialog = keepOpen
+        typeIn = Function(d)
+                     Dim ed = CType(d.GetType.GetField("ed", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Hashtable)
+                     d.Controls.OfType(Of ComboBox)().Single().SelectedIndex = 0
+                     ed("상품명").Text = "연필" : ed("상품도매출가격").Text = "5a"
+                     d.Controls.OfType(Of Button)().First(Function(b) b.Text = "저장").PerformClick()
+                     Return ed("상품도매출가격").Text
+                 End Function
+        Ui.ClickTool(MasterDataTests.Open6100(), "추가")
+        Assert.Contains("0099-오류 [6100]", Ui.Shown)
+        Assert.Equal("5a True", held)
+        Assert.Equal(2, CInt(TestDb.Scalar("SELECT COUNT(*) FROM " & cls상품마스터.TBLNAME_상품마스터)))
     End Sub
 End Class
