@@ -111,6 +111,7 @@ Partial Public Class DatabaseSettingsForm
 
             End If
         Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
         End Try
 
         Me.Cursor = Cursors.Default
@@ -189,7 +190,7 @@ Partial Public Class DatabaseSettingsForm
             End With
 
         Catch ex As Exception
-
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -232,44 +233,52 @@ Partial Public Class DatabaseSettingsForm
                 fMsg.Visible = True
                 System.Windows.Forms.Application.DoEvents()
 
-                Dim msdeService As New ServiceController("MSSQL$" + MSDE기본인스턴스(), "127.0.0.1")
-                msdeService.Refresh()
+                Using msdeService As New ServiceController("MSSQL$" + MSDE기본인스턴스(), "127.0.0.1")
+                    msdeService.Refresh()
 
-                If (msdeService.CanStop) Then
-                    If (msdeService.Status <> ServiceControllerStatus.Stopped) Then
-                        msdeService.Stop()
+                    If (msdeService.CanStop) Then
+                        If (msdeService.Status <> ServiceControllerStatus.Stopped) Then
+                            msdeService.Stop()
+                        End If
+                    ElseIf msdeService.Status <> ServiceControllerStatus.Stopped AndAlso msdeService.Status <> ServiceControllerStatus.StopPending Then
+                        Throw New InvalidOperationException("MSDE 서비스를 중지할 수 없습니다.")
                     End If
-                End If
 
-                Me.Cursor = Cursors.WaitCursor
-                ' ServiceController caches Status until Refresh is called, so each pass refreshes
-                ' it. DoEvents keeps the progress dialog painting while the stop completes.
-                Do While msdeService.Status <> ServiceControllerStatus.Stopped
+                    Me.Cursor = Cursors.WaitCursor
+                    ' ServiceController caches Status until Refresh is called, so each pass refreshes
+                    ' it. DoEvents keeps the progress dialog painting while the stop completes. A stop
+                    ' or start still pending after two minutes ends the wait with an error.
+                    Dim t대기한도 As Date = Now.AddMinutes(2)
+                    Do While msdeService.Status <> ServiceControllerStatus.Stopped
+                        System.Windows.Forms.Application.DoEvents()
+                        msdeService.Refresh()
+                        If Now > t대기한도 Then Throw New InvalidOperationException("MSDE 서비스를 중지할 수 없습니다.")
+                    Loop
+
+                    fMsg.setMsg("MSDE 포트를 변경하고 있습니다...", False, False)
                     System.Windows.Forms.Application.DoEvents()
-                    msdeService.Refresh()
-                Loop
 
-                fMsg.setMsg("MSDE 포트를 변경하고 있습니다...", False, False)
-                System.Windows.Forms.Application.DoEvents()
+                    ' The new port is written to the config only when the server-side change succeeds.
+                    ' The service is restarted either way, so a failed change leaves the old port
+                    ' running and recorded.
+                    If cls시스템환경.changeMSDEPort(str포트) Then
+                        cls환경설정.setConfigString만상폴더("DB포트", str포트, "")
+                    End If
 
-                ' The new port is written to the config only when the server-side change succeeds.
-                ' The service is restarted either way, so a failed change leaves the old port
-                ' running and recorded.
-                If cls시스템환경.changeMSDEPort(str포트) Then
-                    cls환경설정.setConfigString만상폴더("DB포트", str포트, "")
-                End If
-
-                fMsg.setMsg("MSDE 서비스 시작 중...", False, False)
-                System.Windows.Forms.Application.DoEvents()
-                msdeService.Start()
-                Do While msdeService.Status <> ServiceControllerStatus.Running
+                    fMsg.setMsg("MSDE 서비스 시작 중...", False, False)
                     System.Windows.Forms.Application.DoEvents()
-                    msdeService.Refresh()
-                Loop
+                    msdeService.Start()
+                    t대기한도 = Now.AddMinutes(2)
+                    Do While msdeService.Status <> ServiceControllerStatus.Running
+                        System.Windows.Forms.Application.DoEvents()
+                        msdeService.Refresh()
+                        If msdeService.Status = ServiceControllerStatus.Stopped OrElse Now > t대기한도 Then Throw New InvalidOperationException("MSDE 서비스를 시작하지 못하였습니다.")
+                    Loop
 
-                fMsg.setMsg("MSDE가 시작되었습니다.", False, False)
+                    fMsg.setMsg("MSDE가 시작되었습니다.", False, False)
 
-                edDB_포트.Text = str포트
+                    edDB_포트.Text = str포트
+                End Using
             End If
 
         Catch ex As Exception
