@@ -202,13 +202,25 @@ Partial Public Class ClientInfoForm
         ed자료개수.Text = Format(cntData, "#,##0")
 
         ' After a search, the first row is loaded into the dialog. With no rows, the master
-        ' object is reset so the dialog shows blanks rather than the previous partner.
+        ' object is reset and the credit-limit fields are cleared so the dialog shows blanks
+        ' rather than the previous partner.
         If Me.spread거래처마스터.ActiveSheet.RowCount > 0 Then
             getValueSpread거래처마스터(0)
         Else
             m_거래처마스터.initAll()
         End If
         setValueDialogItems(m_거래처마스터, m_거래처여신한도)
+        If Me.spread거래처마스터.ActiveSheet.RowCount = 0 Then
+            Me.ed여신한도액.Text = ""
+            Me.ed여신일수.Text = ""
+            Me.ucb결제은행.SelectedIndex = 0
+            Me.ed결제계좌.Text = ""
+            Me.ed예금주.Text = ""
+            Me.cb고객담당자.Text = ""
+            Me.chk계산서발행여부.Checked = True
+            Me.ed여신한도수정자.Text = ""
+            Me.ed여신한도수정일시.Text = ""
+        End If
 
     End Function
 
