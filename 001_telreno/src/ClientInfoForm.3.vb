@@ -57,6 +57,8 @@ Partial Public Class ClientInfoForm
                     s = 거래처마스터.거래처명
                 Case 3
                     s = 거래처마스터.사업자번호
+                Case 4
+                    s = 거래처마스터.상호
                 Case 5
                     s = 거래처마스터.대표자명
                 Case 6
@@ -75,8 +77,18 @@ Partial Public Class ClientInfoForm
                     s = 거래처마스터.상가명_동
                 Case 14
                     s = 거래처마스터.주소
+                Case 15
+                    s = 거래처마스터.사업장우편번호
+                Case 16
+                    s = 거래처마스터.사업장주소
+                Case 17
+                    s = 거래처마스터.업태
+                Case 18
+                    s = 거래처마스터.업종
                 Case 19
                     s = CStr(거래처마스터.ID)
+                Case Else
+                    Continue For
             End Select
             ' Column 1 must hold 거래처코드 and column 19 the ID. process폐기 and process영구삭제 read the
             ' code back from column 1.
@@ -134,6 +146,8 @@ Partial Public Class ClientInfoForm
                 If Not m_거래처여신한도.write레코드() Then
                     GoTo sub_exit
                 End If
+            Else
+                GoTo sub_exit
             End If
 
             If bTransaction Then
