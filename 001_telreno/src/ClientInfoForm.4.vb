@@ -85,6 +85,9 @@ Partial Public Class ClientInfoForm
 		iPrintRange = e.PageSettings.PrinterSettings.PrintRange
 		fromPageNum = e.PageSettings.PrinterSettings.FromPage
 		toPageNum = e.PageSettings.PrinterSettings.ToPage
+		' Pages before FromPage are laid out with nothing drawn so the rows still advance.
+		Dim bSkipPage As Boolean = (iPrintRange = PrintRange.SomePages And page_no < fromPageNum)
+		If bSkipPage Then e.Graphics.SetClip(New Rectangle(0, 0, 0, 0))
 
 		'흑백인쇄일 경우
 		If Not e.PageSettings.Color Then demoBrush = New System.Drawing.SolidBrush(Color.LightGray)
@@ -99,7 +102,7 @@ Partial Public Class ClientInfoForm
 		spd대상 = spread거래처마스터.ActiveSheet
 
 		'출력할 데이터가 존재하면
-		If ((iPrintRange = PrintRange.AllPages) Or (iPrintRange = PrintRange.SomePages And page_no >= fromPageNum And page_no <= toPageNum)) _
+		If ((iPrintRange = PrintRange.AllPages) Or (iPrintRange = PrintRange.SomePages And page_no <= toPageNum)) _
 			And ii_대상row < spd대상.RowCount Then
 
 			' w and h are millimetres: 195 is the full line width and 263 the lowest point of the
@@ -346,6 +349,11 @@ endOfLine:
 		page_no = page_no + 1
 
 		spd대상 = Nothing
+
+		If bSkipPage And e.HasMorePages Then
+			e.Graphics.ResetClip()
+			pd1_PrintPage(Sender, e)
+		End If
 
 	End Sub
 
