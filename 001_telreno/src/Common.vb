@@ -292,6 +292,7 @@ Module Common
     Public Sub disErrMsg(ByVal scrid As String, ByVal strMsg As String, ByVal ex0 As OdbcException, Optional ByVal nMsgKind As Integer = 0)
         Try
             Dim dlg As frm0099 = New frm0099
+            dlg.m_SCR_ID = scrid
             dlg.m_strMsg = strMsg
             If Not ex0 Is Nothing Then
                 ' The shown text puts the first ODBC error's SQLState ahead of the message, as
@@ -324,6 +325,7 @@ Module Common
     Public Sub disErrMsg(ByVal scrid As String, ByVal strMsg As String, ByVal ex0 As DataException, Optional ByVal nMsgKind As Integer = 0)
         Try
             Dim dlg As frm0099 = New frm0099
+            dlg.m_SCR_ID = scrid
             dlg.m_strMsg = strMsg
             If Not ex0 Is Nothing Then
                 dlg.m_strMsg = ex0.Message
