@@ -44,8 +44,8 @@ Partial Public Class CustomerLedgerForm
 
 
     ''' <summary>
-    ''' Copies the given grid row into m_cls거래처원장. On error it shows a message box and returns with
-    ''' only part of the fields updated.
+    ''' Copies the given grid row into m_cls거래처원장. On error it shows a message box and clears the
+    ''' voucher number, so call전표작업 opens nothing for the row.
     ''' </summary>
     Private Sub getValueSpread거래처원장(ByVal row As Integer)
 
@@ -96,6 +96,7 @@ Partial Public Class CustomerLedgerForm
             m_cls거래처원장.ID = CInt(cls공통.checknull(spread거래처원장.ActiveSheet.GetValue(row, 24), "N"))
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical)
+            m_cls거래처원장.전표번호 = 0
         End Try
     End Sub
 
@@ -517,7 +518,7 @@ Partial Public Class CustomerLedgerForm
             End If
 
             ' The file name combines the screen id, the partner text and today's short date.
-            str파일명 = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & ed거래처명.Text & "_" & Date.Now.ToShortDateString & ".xls"
+            str파일명 = cls작업환경.출력문서폴더 & "\" & safe파일명(ScreenId & "_" & ed거래처명.Text & "_" & Date.Now.ToShortDateString) & ".xls"
 
             Call spread거래처원장.SaveExcel(str파일명, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
 
@@ -525,6 +526,13 @@ Partial Public Class CustomerLedgerForm
             disErrMsg(ScreenId, "엑셀파일로 저장중 오류가 발생하였습니다.", ex, 0)
         End Try
     End Sub
+
+    Private Function safe파일명(ByVal str As String) As String
+        For Each c As Char In System.IO.Path.GetInvalidFileNameChars()
+            str = str.Replace(c, "_"c)
+        Next
+        Return str
+    End Function
 
     ''' <summary>
     ''' CInt rounds to whole print units, so sub-unit fractions are lost.
@@ -547,6 +555,7 @@ Partial Public Class CustomerLedgerForm
         current_row = 0
 
         FSIZE_자료 = CSng(g_작업환경.일반보고서_자료글꼴_크기)
+        If font자료 IsNot Nothing Then font자료.Dispose()
         ' The font size is given in millimetres, so the configured size is a physical height, not
         ' points.
         font자료 = New Font(g_작업환경.일반보고서_자료글꼴_이름, FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
