@@ -85,12 +85,17 @@ Partial Public Class CustomerLedgerForm
             ' Rows continue from current_row and pages are counted in page_no, both fields kept
             ' between calls. Both must be reset before each print or preview, or the job starts
             ' mid-sheet.
+NextPage:
+            If (PrintAction) = PrintRange.SomePages And page_no < PrintFrom Then
+                e.Graphics.SetClip(New System.Drawing.RectangleF(0, 0, 0, 0))
+            End If
             l = current_row
 
             With spread거래처원장.ActiveSheet
-                ' Nothing is drawn and no rows are consumed unless the whole job is printing or
-                ' page_no falls inside the From/To range chosen in the print dialog.
-                If (((PrintAction) = PrintRange.AllPages Or ((PrintAction) = PrintRange.SomePages And page_no >= PrintFrom And page_no <= PrintTo))) And l < .RowCount Then
+                ' Nothing is drawn unless the whole job is printing or page_no falls inside the
+                ' From/To range chosen in the print dialog. Pages before the range are laid out
+                ' with an empty clip, so they consume their rows without drawing.
+                If (((PrintAction) = PrintRange.AllPages Or ((PrintAction) = PrintRange.SomePages And page_no <= PrintTo))) And l < .RowCount Then
 
                     ' This is the drawing area in mm from base_x/base_y. Everything below is laid
                     ' out inside these bounds.
@@ -342,6 +347,7 @@ Partial Public Class CustomerLedgerForm
                                                 ' above the next row's top.
                                                 line_pen = New System.Drawing.Pen(System.Drawing.Color.Black, mm2unit(0.1))
                                                 e.Graphics.DrawLine(line_pen, ll, tt, rr, bb)
+                                                line_pen.Dispose()
                                             End If
                                         Else
                                             wrapped_text = Trim(cls공통.checknull(.Cells(l, item_index(j)).Text, "S"))
@@ -358,6 +364,7 @@ Partial Public Class CustomerLedgerForm
                                                     tt = bk_rect.Y - mm2unit(0.1)
                                                     bb = tt
                                                     If l <> 0 Then e.Graphics.DrawLine(gray_pen, ll, tt, rr, bb)
+                                                    gray_pen.Dispose()
 
                                                     Select Case wrapped_text
                                                         Case "전월 이월잔액", "전일 이월잔액", "누계"
@@ -366,6 +373,7 @@ Partial Public Class CustomerLedgerForm
                                                             bk100_brush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(&HF0, &HF0, &HF0))
                                                             bk100_rect = New RectangleF(ll, tt, rr - ll, bb - tt)
                                                             e.Graphics.FillRectangle(bk100_brush, bk100_rect)
+                                                            bk100_brush.Dispose()
                                                     End Select
 
                                                 Case Else
@@ -381,6 +389,7 @@ Partial Public Class CustomerLedgerForm
                                                         If Mid(cls공통.checknull(.Cells(l, 4).Text, "S"), 1, 3) = "(외상" Then
                                                             e.Graphics.FillRectangle(bk100_brush, bk100_rect)
                                                         End If
+                                                        bk100_brush.Dispose()
                                                     Else
                                                         left = Me.base_x + mm2unit(item_wx(j - 2))
                                                     End If
@@ -524,6 +533,7 @@ Partial Public Class CustomerLedgerForm
                             End If
                             ' Empty text, including blanked zeros, is skipped rather than drawn.
                             If wrapped_text <> "" Then e.Graphics.DrawString(wrapped_text, item_font, CType(item_brush, System.Drawing.Brush), left, bk_rect.Y)
+                            If item_brush IsNot Me.brush Then item_brush.Dispose()
 
                             If bk_rect.Y > max_item Then max_item = bk_rect.Y
                         Next j
@@ -549,11 +559,17 @@ Partial Public Class CustomerLedgerForm
                     End If
 
                 End If
-                ' page_no advances on every call, including pages skipped by the range check.
+                ' page_no advances on every page, including pages skipped before the range.
                 page_no = page_no + 1
+                If e.HasMorePages And (PrintAction) = PrintRange.SomePages And page_no <= PrintFrom Then
+                    e.Graphics.ResetClip()
+                    GoTo NextPage
+                End If
             End With
 
         Catch ex As System.Exception
+            e.HasMorePages = False
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
     End Sub
@@ -609,7 +625,7 @@ Partial Public Class CustomerLedgerForm
 
         Catch ex As System.Exception
             ' Errors while setting up or showing print or preview are reported here. Errors inside
-            ' page drawing are caught separately and not shown.
+            ' page drawing are caught and reported separately.
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
