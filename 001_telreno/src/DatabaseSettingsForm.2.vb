@@ -276,6 +276,7 @@ Partial Public Class DatabaseSettingsForm
             bRet = True
         Catch ex As Exception
             bRet = False
+            Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
         ' This restores DB명 only when the box is still checked and a name was saved above.
@@ -416,6 +417,13 @@ Partial Public Class DatabaseSettingsForm
             ' The whole report fits on one page. current_row is written back unchanged.
             e.HasMorePages = False
         End With
+
+        fntSmall.Dispose()
+        fntData.Dispose()
+        fntTitle.Dispose()
+        fntMedium.Dispose()
+        brush.Dispose()
+        pen.Dispose()
     End Sub
 
     Private Sub process사용자정보출력()
@@ -430,7 +438,7 @@ Partial Public Class DatabaseSettingsForm
                     .Landscape = False
                     ' PaperSize takes hundredths of an inch, so 1169 means 11.69 in high. All
                     ' margins are zero, so drawing starts at the page edge.
-                    .PaperSize = New PaperSize("A4", 807, 1169)
+                    .PaperSize = New PaperSize("A4", 827, 1169)
                     .Margins.Left = 0
                     .Margins.Top = 0
                     .Margins.Right = 0
@@ -438,8 +446,11 @@ Partial Public Class DatabaseSettingsForm
                 End With
 
                 .DocumentName = "사용자정보"
+                RemoveHandler .BeginPrint, AddressOf pd1_BeginPrint
                 AddHandler .BeginPrint, AddressOf pd1_BeginPrint
+                RemoveHandler .EndPrint, AddressOf pd1_EndPrint
                 AddHandler .EndPrint, AddressOf pd1_EndPrint
+                RemoveHandler .PrintPage, AddressOf pd1_PrintPage
                 AddHandler .PrintPage, AddressOf pd1_PrintPage
             End With
 
