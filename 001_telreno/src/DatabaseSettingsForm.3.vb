@@ -429,13 +429,13 @@ Partial Public Class DatabaseSettingsForm
                     s_포트 = ""
                     ' The default port depends on the type. MSSQL uses 1433, but with a
                     ' non-empty backslash piece 1 in the server name it uses the stored DB포트,
-                    ' falling back to 1435 when that is empty. MySQL uses 3306.
+                    ' then the local MSDE port, then 1435. MySQL uses 3306.
                     Select Case s_값으후
                         Case "MSSQL"
                             s_포트 = "1433"
                             If cls공통.getsplitvalue(Common.g_작업환경.DB서버, "\", 1) <> "" Then
                                 s_포트 = VB.Trim(cls환경설정.getConfigString만상폴더("DB포트", ""))
-                                If s_값으후 = "" Then s_값으후 = VB.Trim(cls시스템환경.getMSDEPort)
+                                If s_포트 = "" Then s_포트 = VB.Trim(cls시스템환경.getMSDEPort)
                                 If s_포트 = "" Then s_포트 = "1435"
                             End If
                         Case "MYSQL"
