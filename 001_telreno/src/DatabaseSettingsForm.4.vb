@@ -234,7 +234,7 @@ Partial Public Class DatabaseSettingsForm
     ''' <summary>
     ''' Pushes the three table-location values into the field map before loadSpread, so the sheet
     ''' reflects g_작업환경. The first failed step skips the rest, including loadSpread. Exceptions are
-    ''' swallowed and nothing is returned to the caller.
+    ''' shown to the user and nothing is returned to the caller.
     ''' </summary>
     Private Sub set상품마스터필드정보()
         Dim result As Boolean = True
@@ -255,6 +255,7 @@ Partial Public Class DatabaseSettingsForm
             End If
         Catch ex As Exception
             result = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Private Sub set상품마스터필드정보_가져오기()
