@@ -576,7 +576,7 @@ Partial Public Class EmployeeMasterForm
             End If
 
             Dim str파일명 As String
-            str파일명 = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & DateTime.Now.ToShortDateString & ".xls"
+            str파일명 = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & DateTime.Now.ToString("yyyy-MM-dd") & ".xls"
             spread직원마스터.SaveExcel(str파일명, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
         Catch ex As Exception
             disErrMsg(ScreenId, "엑셀파일로 저장중 오류가 발생하였습니다.", ex, 0)
