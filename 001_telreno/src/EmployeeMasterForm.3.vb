@@ -26,6 +26,7 @@ Partial Public Class EmployeeMasterForm
 
         FSIZE_자료 = g_작업환경.일반보고서_자료글꼴_크기
         ' The font is in millimetres. FSIZE_자료 also sets the line pitch in PrintPage.
+        If font자료 IsNot Nothing Then font자료.Dispose()
         font자료 = New System.Drawing.Font(g_작업환경.일반보고서_자료글꼴_이름, FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
 
         ' Both Print and preview start a new print job, so the page and row counters restart here.
@@ -48,17 +49,22 @@ Partial Public Class EmployeeMasterForm
 
         ' Monochrome output cannot show the pink watermark brush, so light gray is used instead.
         If Not e.PageSettings.Color Then
+            If demoBrush IsNot Nothing Then demoBrush.Dispose()
             demoBrush = New SolidBrush(Color.LightGray)
         End If
 
+NextPage:
+        e.Graphics.ResetClip()
         e.Graphics.Clear(Color.White)
+        ' Pages before the chosen range are laid out with nothing drawn.
+        If print_option = 2 And page_no < from_page Then e.Graphics.SetClip(Rectangle.Empty)
 
         ' Works on a local copy. current_row is written back only when this page was actually laid
         ' out.
         Dim row As Integer = current_row
 
         With spread직원마스터.ActiveSheet
-            If (print_option = 0 Or print_option = 2 And page_no >= from_page And page_no <= to_page) And row < .RowCount Then
+            If (print_option = 0 Or print_option = 2 And page_no <= to_page) And row < .RowCount Then
 
                 Dim a, b As Single
                 Dim nn_a, nn_b As Single
@@ -402,10 +408,12 @@ NextColumn:
                 e.HasMorePages = True
             End If
 
-            ' page_no advances on every call, including pages outside the range that were not
-            ' drawn, so later pages keep their true numbers.
+            ' page_no advances for every page laid out, including pages before the range that
+            ' were not drawn, so later pages keep their true numbers.
             page_no = page_no + 1
         End With
+
+        If print_option = 2 And page_no <= from_page And e.HasMorePages Then GoTo NextPage
 
     End Sub
 
