@@ -649,6 +649,7 @@ Partial Public Class ProductMasterForm
             With (frm)
                 .m_strCallerID = cls공통.getScrId(SCR_ID)
                 .ShowDialog()
+                .Dispose()
             End With
         Catch ex As System.Exception
             Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex.ToString, 0)
