@@ -205,9 +205,12 @@ Partial Public Class ProductMasterForm
         ' On monochrome pages the demo brush is replaced by light gray. The replacement stays
         ' on the form for later print jobs.
         If e.PageSettings.Color = False Then
+            demoBrush.Dispose()
             demoBrush = New SolidBrush(Color.LightGray)
         End If
         e.Graphics.Clear(Color.White)
+        ' Pages before FromPage are laid out with nothing drawn, so the rows still advance.
+        If (n_print_mode = 2) And (Me.page_no < n_from_page) Then e.Graphics.SetClip(Rectangle.Empty)
 
 
         ' Local copy of the next grid row to print. It is written back to current_row only
@@ -215,7 +218,7 @@ Partial Public Class ProductMasterForm
         Dim n_상품마스터의User_row As Integer = Me.current_row
         Dim spd As SheetView = Me.spread상품마스터.ActiveSheet
         '출력영역에 따라서 출력하는 경우
-        If (((n_print_mode = 0) Or ((n_print_mode = 2) And (Me.page_no >= n_from_page) And (Me.page_no <= n_to_page))) And _
+        If (((n_print_mode = 0) Or ((n_print_mode = 2) And (Me.page_no <= n_to_page))) And _
                      (n_상품마스터의User_row < spd.RowCount)) Then
 
             '----------------------------------------------------------------------------------
@@ -531,6 +534,14 @@ FLAG_BREAK_C:
 
         Me.page_no = Me.page_no + 1
         spd = Nothing
+
+        ' After a page before FromPage the next page is laid out on the same sheet.
+        If (n_print_mode = 2) And (Me.page_no <= n_from_page) Then
+            e.Graphics.ResetClip()
+            If e.HasMorePages Then
+                pd1_PrintPage(Sender, e)
+            End If
+        End If
     End Sub
     Private Sub process인쇄(Optional ByVal b미리보기 As Boolean = False)
         Dim b As Boolean 'TRUE:출력버튼, FALSE:출력취소버튼
@@ -618,6 +629,7 @@ FLAG_BREAK_C:
             '같은화면을 재참조하지 않도록 한다.
             With New CategoryStepForm
                 .ShowDialog()
+                .Dispose()
             End With
 
         Catch ex As Exception
