@@ -193,6 +193,7 @@ Partial Class ProductMasterForm
                 End With
             Else
                 '상품마스터내의 FIELD리스트....
+                strColumnList.Clear()
                 With strFieldsList
                     .Clear()
                     ' Runs for i = 0 through 20, which is 21 entries, so strArrayFields needs
