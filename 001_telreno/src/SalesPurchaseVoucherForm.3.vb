@@ -251,12 +251,6 @@ Partial Public Class SalesPurchaseVoucherForm
                                                                   d총금액AS, _
                                                                   True) = False Then GoTo proc_exit
                     End If
-                    If g_작업환경.b단일계좌사용 = False Then
-                        If cls은행계좌내역.copy계좌내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) = False Then GoTo proc_exit
-                    End If
-                    If g_작업환경.b단일카드사용 = False Then
-                        If cls카드내역.copy카드내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) = False Then GoTo proc_exit
-                    End If
                     Me.ucb전표종류.Enabled = False
                     Me.dt거래일자.Enabled = False
                     Me.cb거래처코드.Enabled = False
