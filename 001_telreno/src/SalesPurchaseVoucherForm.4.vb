@@ -73,7 +73,7 @@ Partial Public Class SalesPurchaseVoucherForm
             End If
 
             '*** COMMIT *******************************************************************************************
-            Call DbManager.commitTrans()
+            If Not DbManager.commitTrans() Then GoTo error_exit
             ' Cleared right after commit so error_exit and the Catch never roll back a committed
             ' transaction.
             b_tran = False
@@ -323,7 +323,7 @@ error_exit:
 
     ''' <summary>
     ''' Returns True unless a sale or AS pre-release puts the customer over the credit limit. Any
-    ''' exception also returns False, which blocks the save without a message.
+    ''' exception also returns False, which reports the error and blocks the save.
     ''' </summary>
     Private Function check거래처여신한도액() As Boolean
         Dim n미수금 As Double
@@ -367,6 +367,7 @@ error_exit:
             End Select
         Catch err
             check거래처여신한도액 = False
+            Call Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", err, 0)
         End Try
     End Function
 
