@@ -313,6 +313,7 @@ Partial Public Class SalesPurchaseVoucherForm
                     End If
                 End If
             End With
+            spread매입매출장.ActiveSheet.Cells(row, 11).BackColor = Color.Empty
             Select Case m_전표.전표종류
                 Case cls전표종류.매입, cls전표종류.재고조정, cls전표종류.데모수탁, cls전표종류.판매수탁
                     dbl매입단가 = 상품.매입가격
@@ -399,7 +400,7 @@ Partial Public Class SalesPurchaseVoucherForm
 
     Private Function 상품선택(ByVal str검색어 As String) As Boolean
         상품선택 = False
-        Dim dlg As ProductSearchForm
+        Dim dlg As ProductSearchForm = Nothing
         Dim str현재행의조립품코드 As String
 
 
@@ -435,10 +436,10 @@ Partial Public Class SalesPurchaseVoucherForm
                     ' when the line was empty, so reselecting on a filled line does not add them
                     ' again.
                     str현재행의조립품코드 = cls공통.checknull(.GetValue(.ActiveRowIndex, 4), "S")
-                    updateRowSpread매입매출장(.ActiveRowIndex, m_상품) '현재 선택된 행으로 업데이트
                     ' A blank quantity defaults to 1, which is also the multiplier for the
                     ' components.
                     If Trim(.GetValue(.ActiveRowIndex, 10)) = "" Then .SetValue(.ActiveRowIndex, 10, 1)
+                    updateRowSpread매입매출장(.ActiveRowIndex, m_상품) '현재 선택된 행으로 업데이트
 
                     '조립품정보 조립품 처리...
 
@@ -492,6 +493,7 @@ Partial Public Class SalesPurchaseVoucherForm
             dlg.Dispose()
         Catch ex As Exception
             상품선택 = False
+            If dlg IsNot Nothing Then dlg.Dispose()
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
         m_bDoEvents = True
