@@ -77,7 +77,8 @@ Partial Public Class SettlementReportForm
                         iMonths = 12 - Me.dt시작일자.Value.Month + 1 + Me.dt종료일자.Value.Month
                     End If
 
-                    ' The previous period starts iMonths months earlier on the same day. Example:
+                    ' The previous period starts iMonths months earlier on the same day, or on the
+                    ' last day of that month when it is shorter. Example:
                     ' start month 3 with iMonths 4 gives 3 - 4 = -1, so month 12 + (-1) = 11 of
                     ' the previous year.
                     If iMm - iMonths >= 1 Then
@@ -87,7 +88,7 @@ Partial Public Class SettlementReportForm
                         mm = 12 + (iMm - iMonths)
                         yy = iYy - 1
                     End If
-                    전월시작일자 = DateTime.Parse(Format(yy, "0000") & "-" & Format(mm, "00") & "-" & Format(iDd, "00"))
+                    전월시작일자 = DateTime.Parse(Format(yy, "0000") & "-" & Format(mm, "00") & "-" & Format(Math.Min(iDd, DateTime.DaysInMonth(yy, mm)), "00"))
                     전월종료일자 = Me.dt시작일자.Value.Subtract(New TimeSpan(1, 0, 0, 0))
                     b기초잔 = True
             End Select
@@ -378,9 +379,9 @@ Partial Public Class SettlementReportForm
 
                 .Cells(16, 5).Text = cls작업환경.format_internal(Me.m_cls결산보고서.시재.부채.외상매입금)
                 .Cells(17, 5).Text = cls작업환경.format_internal(Me.m_cls결산보고서.시재.부채.지급어음)
-                ' Liability rows 18 to 27 of the current column follow the same full-rights rule.
+                .Cells(18, 5).Text = cls작업환경.format_internal(Me.m_cls결산보고서.시재.부채.미지급금)
+                ' Liability rows 19 to 27 of the current column follow the same full-rights rule.
                 If Me.m_사용권한.have모든권한() Then
-                    .Cells(18, 5).Text = cls작업환경.format_internal(Me.m_cls결산보고서.시재.부채.미지급금)
                     .Cells(19, 5).Text = cls작업환경.format_internal(Me.m_cls결산보고서.시재.부채.차입금)
                     .Cells(20, 5).Text = cls작업환경.format_internal(Me.m_cls결산보고서.시재.부채.선수금)
 
