@@ -294,15 +294,15 @@ Public Class cls업데이트이력
                 Try
                     ' Without an open connection the check stops at once without querying.
                     If (g_odbcConnection Is Nothing) Then
-                        canUpdate = False
+                        canUpdate = ""
                         Exit Function
                     End If
                     Select Case g_odbcConnection.State
                         Case ConnectionState.Broken
-                            canUpdate = False
+                            canUpdate = ""
                             Exit Function
                         Case ConnectionState.Closed
-                            canUpdate = False
+                            canUpdate = ""
                             Exit Function
                     End Select
                     setodbcCmd(cmd, dr)
