@@ -135,6 +135,11 @@ Partial Public Class TradeStatementForm
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        If disposing Then
+            For Each f As Drawing.Font In New Drawing.Font() {font제목, font출력일시, font상단주석, font전표종류, font거래일자, font결제방법, font거래처명, font거래처전화, font거래처주소, font상호, font주소, font대표자, font전화팩스, font합계금액, font상품제목, font공급가액, font영수청구, font외상잔액, font하단전달사항, font하단주석, font하단내부전달, font고객담당자, font작업자, font만상, font품명, font수량, font단가, font금액}
+                If f IsNot Nothing Then f.Dispose()
+            Next
+        End If
         MyBase.Dispose(disposing)
     End Sub
 
@@ -365,7 +370,7 @@ Partial Public Class TradeStatementForm
     End Function
 
     Private Function unit2mm(ByVal mm As Single) As Single
-        Return cls작업환경.mm2punit(mm)
+        Return cls작업환경.punit2mm(mm)
     End Function
 
     Private Sub drawFooter(ByVal page_no As Integer)
