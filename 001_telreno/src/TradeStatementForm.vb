@@ -183,7 +183,7 @@ Partial Public Class TradeStatementForm
                         End If
                         s50 = "(" & .거래일자 & ", " & .전표번호 & ", " & cls전표.get전표종류명(.전표종류) & ")"
                         s = s & ", " & s50
-                        SizeF1 = e.Graphics.MeasureString(s, font상단주석)
+                        SizeF1 = e.Graphics.MeasureString(s, font출력일시)
                         If line_x_Start + SizeF1.Width >= line_x_Base4 Then
                             s = s0 & ", " & s50
                         End If
@@ -1100,8 +1100,11 @@ Partial Public Class TradeStatementForm
                                 ' The font size is 4mm in millimetre units. The text uses
                                 ' color_sBlue, so it prints black on printers without colour.
                                 Dim s_font_word As New Font("굴림", 4, FontStyle.Bold, GraphicsUnit.Millimeter)
+                                Dim brush_word As New SolidBrush(color_sBlue)
 
-                                e.Graphics.DrawString(s, s_font_word, New SolidBrush(color_sBlue), line_x_Start, line_y_Start)
+                                e.Graphics.DrawString(s, s_font_word, brush_word, line_x_Start, line_y_Start)
+                                brush_word.Dispose()
+                                s_font_word.Dispose()
                                 Exit Do
                             End If
                         Loop
@@ -1126,6 +1129,7 @@ Partial Public Class TradeStatementForm
                             line_y_end = line_y
                             Dim pen_수량합계 As New Pen(Color.Black, mm2unit(0.1))
                             e.Graphics.DrawLine(pen_수량합계, line_x, line_y, line_x_end, line_y_end)
+                            pen_수량합계.Dispose()
                         End If
 
                         '★ 결제내역 출력
@@ -1142,6 +1146,7 @@ Partial Public Class TradeStatementForm
                                     line_y_end = line_y
                                     Dim pen_카드출력 As New Pen(Color.Black, mm2unit(0.2))
                                     e.Graphics.DrawLine(pen_카드출력, line_x, line_y, line_x_end, line_y_end)
+                                    pen_카드출력.Dispose()
 
                                     line_y_Start += mm2unit(aFSIZE_주소)
 
@@ -1206,6 +1211,7 @@ Partial Public Class TradeStatementForm
                             line_y_end = line_y
                             Dim pen_전달사항 As New Pen(Color.Black, mm2unit(0.2))
                             e.Graphics.DrawLine(pen_전달사항, line_x, line_y, line_x_end, line_y_end)
+                            pen_전달사항.Dispose()
 
                             line_y_Start += mm2unit(aFSIZE_주소)
 
@@ -1221,7 +1227,7 @@ Partial Public Class TradeStatementForm
                                 ' Explicit breaks take priority over width wrapping. Only text
                                 ' without breaks is cut at the widest prefix that fits.
                                 If i_Enter <> 0 Or i_Enter2 <> 0 Or SizeF1.Width > mm2unit(attack_width) Then
-                                    If i_Enter <> 0 Then
+                                    If i_Enter <> 0 And (i_Enter2 = 0 Or i_Enter < i_Enter2) Then
                                         s0 = Mid(s, 1, i_Enter - 1)
                                         If s.Length > i_Enter Then
                                             If Mid(s, i_Enter + 1, 1) = vbLf Then
@@ -1275,7 +1281,9 @@ Partial Public Class TradeStatementForm
                         line_x_end = line_x_Base1 + mm2unit(attack_width)
                         line_y = line_y_Start
                         line_y_end = line_y
-                        e.Graphics.DrawLine(New Pen(Color.Black, mm2unit(0.2)), line_x, line_y, line_x_end, line_y_end)
+                        Dim pen_하단구분 As New Pen(Color.Black, mm2unit(0.2))
+                        e.Graphics.DrawLine(pen_하단구분, line_x, line_y, line_x_end, line_y_end)
+                        pen_하단구분.Dispose()
 
                         line_y_Start += mm2unit(aFSIZE_주소)
 
@@ -1582,6 +1590,15 @@ Partial Public Class TradeStatementForm
             ' page number still advance.
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
+
+        brushPrint.Dispose()
+        pen_Normal.Dispose()
+        brushForm.Dispose()
+        pen_Bold.Dispose()
+        pen_Semi2Bold.Dispose()
+        pen_Bold2.Dispose()
+        pen_Red_Bold2.Dispose()
+        pen_Blue_Bold2.Dispose()
 
         ' The row cursor and page number carry over to the next PrintPage call. HasMorePages
         ' is forced False once all rows are consumed, even if the break flag was set.
