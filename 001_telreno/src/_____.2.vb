@@ -940,6 +940,7 @@ Partial Public Class cls거래처원장
             End With
             If percent_progressbar Is Nothing = False Then
                 percent_progressbar.Visible = False
+                percent_progressbar.Dispose()
             End If
             ' Rethrown as a plain Exception carrying the original text, after the grid is shown
             ' and the progress bar hidden. Callers cannot catch by the original type.
@@ -953,6 +954,7 @@ Partial Public Class cls거래처원장
         End With
         If percent_progressbar Is Nothing = False Then
             percent_progressbar.Visible = False
+            percent_progressbar.Dispose()
         End If
         loadspread거래처외상잔액 = bSuccess
     End Function
