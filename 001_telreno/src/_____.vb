@@ -362,7 +362,7 @@ Module 결산보고서
         ''' </summary>
         Public Function get이익(ByVal dt시작일자 As Date, ByVal dt종료일자 As Date) As Boolean
             Dim bRet As Boolean = True
-            Dim odbcCmd As System.Data.Odbc.OdbcCommand
+            Dim odbcCmd As System.Data.Odbc.OdbcCommand = Nothing
             Dim odbcReader As System.Data.Odbc.OdbcDataReader = Nothing
             Dim strSql As String
             Dim strField As String = Nothing
@@ -419,6 +419,7 @@ Module 결산보고서
                 odbcReader.Close()
             End If
             odbcReader = Nothing
+            If Not odbcCmd Is Nothing Then odbcCmd.Dispose()
             odbcCmd = Nothing
 
             Return bRet
@@ -426,7 +427,7 @@ Module 결산보고서
 
         Public Function get입출금계(ByVal dt시작일자 As Date, ByVal dt종료일자 As Date) As Boolean
             Dim bRet As Boolean = True
-            Dim odbcCmd As System.Data.Odbc.OdbcCommand
+            Dim odbcCmd As System.Data.Odbc.OdbcCommand = Nothing
             Dim odbcReader As System.Data.Odbc.OdbcDataReader = Nothing
             Dim strSql As String
             Dim strField As String = Nothing
@@ -488,6 +489,7 @@ Module 결산보고서
                 odbcReader.Close()
             End If
             odbcReader = Nothing
+            If Not odbcCmd Is Nothing Then odbcCmd.Dispose()
             odbcCmd = Nothing
 
             Return bRet
@@ -692,7 +694,7 @@ Module 결산보고서
 
         Public Function get부채(ByVal dt기준일자 As Date) As Boolean
             Dim bRet As Boolean = True
-            Dim odbcCmd As System.Data.Odbc.OdbcCommand
+            Dim odbcCmd As System.Data.Odbc.OdbcCommand = Nothing
             Dim odbcReader As System.Data.Odbc.OdbcDataReader = Nothing
             Dim strSql As String
             Dim str연초일자 As String = DbManager.DATE_QT & Format(dt기준일자.Year, "0000") & "-01-01" & DbManager.DATE_QT
@@ -712,7 +714,9 @@ Module 결산보고서
                         ", sum(iif(계정.그룹식별자='선수금', 일계.대변금액-일계.차변금액, 0)) as 선수금" &
                         ", sum(iif(계정.그룹식별자='예수금', 일계.대변금액-일계.차변금액, 0)) as 예수금" &
                         ", sum(iif(계정.그룹식별자='가수금', 일계.대변금액-일계.차변금액, 0)) as 가수금" &
-                        ", sum(iif(분류.식별자='부채' and 계정.그룹식별자<>'매입채무'           and 계정.그룹식별자<>'미지급금'           and 계정.그룹식별자<>'단기차입금' and 계정.그룹식별자<>'선수금'           and 계정.그룹식별자<>'예수금' and 계정.그룹식별자<>'가수금'       , 일계.대변금액-일계.차변금액, 0)) as 기타부채"
+                        ", sum(iif(분류.식별자='유동부채' and 계정.그룹식별자<>'매입채무'           and 계정.그룹식별자<>'미지급금'           and 계정.그룹식별자<>'단기차입금' and 계정.그룹식별자<>'선수금'           and 계정.그룹식별자<>'예수금' and 계정.그룹식별자<>'가수금'       , 일계.대변금액-일계.차변금액, 0)) as 기타유동부채" &
+                        ", sum(iif(분류.식별자='고정부채', 일계.대변금액-일계.차변금액, 0)) as 고정부채" &
+                        ", sum(iif(분류.식별자='이연부채', 일계.대변금액-일계.차변금액, 0)) as 이연부채"
                 Else
                     ' Liabilities take credit minus debit, so normal balances come out positive.
                     ' 외상매입금 and 지급어음 share the group 매입채무 and are told apart by 계정명. 기타유동부채
@@ -771,6 +775,7 @@ Module 결산보고서
                 odbcReader.Close()
             End If
             odbcReader = Nothing
+            If Not odbcCmd Is Nothing Then odbcCmd.Dispose()
             odbcCmd = Nothing
 
             Return bRet
@@ -799,7 +804,7 @@ Module 결산보고서
 
         Public Function get자본(ByVal dt기준일자 As Date) As Boolean
             Dim bRet As Boolean = True
-            Dim odbcCmd As System.Data.Odbc.OdbcCommand
+            Dim odbcCmd As System.Data.Odbc.OdbcCommand = Nothing
             Dim odbcReader As System.Data.Odbc.OdbcDataReader = Nothing
             Dim strSql As String
             Dim str연초일자 As String = DbManager.DATE_QT & Format(dt기준일자.Year, "0000") & "-01-01" & DbManager.DATE_QT
@@ -850,6 +855,7 @@ Module 결산보고서
                 odbcReader.Close()
             End If
             odbcReader = Nothing
+            If Not odbcCmd Is Nothing Then odbcCmd.Dispose()
             odbcCmd = Nothing
 
             Return bRet
