@@ -372,10 +372,11 @@ Public Class cls만상Client
 
         Dim ep As EndPoint
         Dim sockAddr As New SocketAddress(AddressFamily.InterNetwork, 1024)
-        Dim sock As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Using sock As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
 
-        ep = ep.Create(sockAddr)
-        sock.Connect(ep)
+            ep = ep.Create(sockAddr)
+            sock.Connect(ep)
+        End Using
 
     End Sub
 
