@@ -454,6 +454,7 @@ Public Class cls전표
             Case cls전표종류.출금 : Return cls전표종류명.출금
             Case cls전표종류.매입 : Return cls전표종류명.매입
             Case cls전표종류.매출 : Return cls전표종류명.매출
+            Case cls전표종류.대체 : Return cls전표종류명.대체
             Case cls전표종류.AS입고 : Return cls전표종류명.AS입고
             Case cls전표종류.AS출고 : Return cls전표종류명.AS출고
             Case cls전표종류.AS교체 : Return cls전표종류명.AS교체
@@ -2432,7 +2433,6 @@ abort:
 
                 전표.매출이익 = 전표.공급가액 - 전표.매출원가
                 전표.매출이익2 = 전표.합계금액 - 전표.매출원가
-                전표.매출이익3 = 전표.매출이익2 - 전표.카드금액 * 전표.카드수수료율 / 100
                 전표.외상금액 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("외상금액")), "D")
                 전표.현금금액 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("현금금액")), "D")
                 전표.은행금액 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("은행금액")), "D")
@@ -2449,6 +2449,7 @@ abort:
                 전표.카드은행명 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("카드은행명")), "S")
                 전표.카드수수료율 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("카드수수료율")), "D")
                 전표.카드수수료 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("카드수수료")), "D")
+                전표.매출이익3 = 전표.매출이익2 - 전표.카드금액 * 전표.카드수수료율 / 100
 
                 전표.어음금액 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("어음금액")), "D")
                 전표.어음번호 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("어음번호")), "S")
@@ -2579,7 +2580,6 @@ abort:
 
             .매출이익 = .공급가액 - .매출원가
             .매출이익2 = .합계금액 - .매출원가
-            .매출이익3 = .매출이익2 - .카드금액 * .카드수수료율 / 100
             .외상금액 = cls공통.checknull(drow("외상금액"), "D")
             .현금금액 = cls공통.checknull(drow("현금금액"), "D")
             .은행금액 = cls공통.checknull(drow("은행금액"), "D")
@@ -2596,6 +2596,7 @@ abort:
             .카드은행명 = ""
             .카드수수료율 = cls공통.checknull(drow("카드수수료율"), "D")
             .카드수수료 = cls공통.checknull(drow("카드수수료"), "D")
+            .매출이익3 = .매출이익2 - .카드금액 * .카드수수료율 / 100
 
             .어음금액 = cls공통.checknull(drow("어음금액"), "D")
             .어음번호 = cls공통.checknull(drow("어음번호"), "S")
@@ -2767,7 +2768,7 @@ do_updatecreate:
             If (strMethod = DbManager.cls기록종류.추가) And (isAdd = False) Then
                 ret = False
                 Throw New Exception("추가할 자료가 이미 존재합니다." & vbNewLine & _
-                                    "전표번호[" & 전표번호 & "]를 확인하여 주십시오.")
+                                    "전표번호[" & 전표.전표번호 & "]를 확인하여 주십시오.")
             End If
 
             If (isAdd = True) Then
