@@ -376,10 +376,13 @@ Public Class cls계정일계
             계정대변 = 0
             str차대변구분 = ""
             If reader.HasRows Then
-                reader.Read()
-                계정차변 = CDbl(checknull(reader.GetValue(reader.GetOrdinal("차변금액합계")), "D"))
-                계정대변 = CDbl(checknull(reader.GetValue(reader.GetOrdinal("대변금액합계")), "D"))
-                str차대변구분 = checknull(reader.GetValue(reader.GetOrdinal("차대변구분")), "S")
+                Do While reader.Read()
+                    계정차변 = 계정차변 + CDbl(checknull(reader.GetValue(reader.GetOrdinal("차변금액합계")), "D"))
+                    계정대변 = 계정대변 + CDbl(checknull(reader.GetValue(reader.GetOrdinal("대변금액합계")), "D"))
+                    If str차대변구분 = "" Then
+                        str차대변구분 = checknull(reader.GetValue(reader.GetOrdinal("차대변구분")), "S")
+                    End If
+                Loop
             End If
             reader.Close()
 
@@ -871,6 +874,11 @@ Public Class cls계정일계
         Catch ex As System.Exception
             result = False
             Call resetodbcCmd(cmd, reader)
+            Call resetodbcCmd(cmd1, reader)
+            If Not sb1 Is Nothing And Not pb1 Is Nothing Then
+                pb1.Visible = False
+                sb1.Refresh()
+            End If
             Throw New System.Exception(ex.ToString + vbCrLf + vbCrLf + str쿼리)
 
         End Try
@@ -1510,7 +1518,12 @@ error1:
 
             rtnValue = True
         Catch ex As Exception
-            If Not frm Is Nothing Then frm.Visible = False
+            If Not frm Is Nothing Then
+                frm.resetPBVisible()
+                frm.TopMost = False
+                frm.Visible = False
+                frm.Dispose()
+            End If
             rtnValue = False
             If ok_complete = True Then
                 rollbackTrans()
