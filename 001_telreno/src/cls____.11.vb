@@ -628,9 +628,9 @@ TryAgain:
                 nCurDay = r_date_cur_pageindex.Day
 
                 ' A break fires only when the day number or the month number differs from the
-                ' previous row. Going from the 5th of one month to the 5th of the next gives no 일계
-                ' row, only the 월계 row.
-                If nPrevDay <> nCurDay Then
+                ' previous row. Going from the 5th of one month to the 5th of the next gives an 일계
+                ' row and then the 월계 row.
+                If nPrevDay <> nCurDay OrElse nPrevMonth <> r_date_cur_pageindex.Month Then
                     ' 일계 Row 만듬
                     spread계정별원장.ActiveSheet.Rows(nAddedRowIndex).BackColor = COLOR_일계
 
@@ -940,6 +940,7 @@ TryAgain:
         Dim odbcRd As OdbcDataReader
 
         Dim str, str차대변구분, str계정코드 As String
+        Dim d행차변, d행대변 As Double
         Dim i, 계정순번 As Integer
         Dim 시작일자, 계정코드, 거래처코드, 계정분류, 계정그룹, 차대변구분, 검색어 As String
         Dim strOP1, strOP2 As String
@@ -1031,27 +1032,29 @@ TryAgain:
 
             d차변금액 = 0
             d대변금액 = 0
+            d계정잔액 = 0
             ' With no matching rows, both sums stay 0 and the balance comes out 0.
-            If odbcRd.HasRows Then
-                odbcRd.Read()
-
+            ' Every 차대변구분 group is read and added to the sums and the balance.
+            Do While odbcRd.Read()
                 str차대변구분 = checknull(odbcRd("차대변구분"), "S")
-                d차변금액 = checknull(odbcRd.GetValue(odbcRd.GetOrdinal("차변금액")), "D")
-                d대변금액 = checknull(odbcRd.GetValue(odbcRd.GetOrdinal("대변금액")), "D")
-            End If
+                d행차변 = checknull(odbcRd.GetValue(odbcRd.GetOrdinal("차변금액")), "D")
+                d행대변 = checknull(odbcRd.GetValue(odbcRd.GetOrdinal("대변금액")), "D")
+                d차변금액 += d행차변
+                d대변금액 += d행대변
+
+                ' A 대 account is 대변 minus 차변. A 차 account, or one missing from the account table, is
+                ' 차변 minus 대변. For example, 차변 100 and 대변 30 give 70 for 차 and -70 for 대.
+                Select Case str차대변구분
+                    Case cls차대변구분.차
+                        d계정잔액 += d행차변 - d행대변
+                    Case cls차대변구분.대
+                        d계정잔액 += d행대변 - d행차변
+                    Case Else
+                        d계정잔액 += d행차변 - d행대변
+                End Select
+            Loop
 
             odbcRd.Close()
-
-            ' A 대 account is 대변 minus 차변. A 차 account, or one missing from the account table, is
-            ' 차변 minus 대변. For example, 차변 100 and 대변 30 give 70 for 차 and -70 for 대.
-            Select Case str차대변구분
-                Case cls차대변구분.차
-                    d계정잔액 = d차변금액 - d대변금액
-                Case cls차대변구분.대
-                    d계정잔액 = d대변금액 - d차변금액
-                Case Else
-                    d계정잔액 = d차변금액 - d대변금액
-            End Select
 
         Catch ex As Exception
             bStatus = False
@@ -2073,6 +2076,7 @@ TryAgain:
             DataTbl.Clear()
         Catch ex As Exception
             frm.Visible = False
+            frm.Dispose()
             bStatus = False
 
             resetodbcCmd(odbcCmd, odbcRd)
