@@ -936,9 +936,9 @@ Public Class cls계정과목
 
         Try
 
-            ' initData resets this instance, not the 계정과목 argument. When no row matches, an
-            ' argument that is a different instance keeps its previous values.
-            Call initData()
+            ' initData resets the 계정과목 argument, so no previous values remain when no row
+            ' matches.
+            Call 계정과목.initData()
 
             ' A blank code returns False without touching the database.
             If Trim(str계정코드) = "" Then
@@ -953,6 +953,7 @@ Public Class cls계정과목
             Call DbManager.setodbcCmd(cmd, rd)
 
             Dim strSQL As String
+            Dim bFound As Boolean = False
 
             strSQL = "select 계정.*, 분류.계정대분류명, 분류.분류레벨"
             strSQL = strSQL & " from " & TBLNAME_계정과목 & " as 계정"
@@ -1002,13 +1003,18 @@ Public Class cls계정과목
                     계정과목.최종수정일자 = Date.Parse(str등록일자)
                 End If
                 계정과목.분류레벨 = CInt(cls공통.checknull(rd.Item("분류레벨"), "N"))
+                bFound = True
             End If
             rd.Close()
 
             계정과목.계정일계.계정코드 = str계정코드
-            ' The result is whatever get기초잔액 returns. The daily-ledger code is set even when no
-            ' account row was found.
-            ret = 계정과목.계정일계.get기초잔액()
+            ' The result is whatever get기초잔액 returns, or False when no account row was found.
+            ' The daily-ledger code is set even when no account row was found.
+            If bFound Then
+                ret = 계정과목.계정일계.get기초잔액()
+            Else
+                ret = False
+            End If
 
         Catch ex As Exception
             ret = False
