@@ -1195,6 +1195,8 @@ Public Class cls차기이월
             ' Sale-card rows are copied one by one with their original slip numbers when they are
             ' unsettled, or when they were settled on or after next January 1. For example, a
             ' December 28 sale settled on January 3 is carried over with 입출금여부 'N'.
+            ' Only the year's own rows ('0') are read: the card dialog settles only those, so an
+            ' opening row keeps 입출금여부 'N' and would come back every year.
             sqlQuery = "INSERT INTO " & Me.m_대상DB & cls카드내역.TBLNAME_카드내역
             sqlQuery = sqlQuery & "(거래일자, 자료종류, 전표번호, 전표종류, 거래처코드,"
             sqlQuery = sqlQuery & "카드구분, 카드번호, 카드거래종류, 적요, 거래금액,"
@@ -1256,7 +1258,7 @@ Public Class cls차기이월
             cmd.ExecuteNonQuery()
             '
             sqlQuery = " SELECT 거래처코드, SUM(거래금액) AS 거래금액합계"
-            sqlQuery = sqlQuery & " FROM " & Me.m_원본DB & cls카드내역.TBLNAME_카드내역
+            sqlQuery = sqlQuery & " FROM " & Me.m_대상DB & cls카드내역.TBLNAME_카드내역
             sqlQuery = sqlQuery & " WHERE 거래일자 =" & q_기말
             sqlQuery = sqlQuery & " AND 자료종류 = '1'"
             sqlQuery = sqlQuery & " AND 카드구분 ='" & cls카드구분.판매 & "'"
@@ -1485,8 +1487,8 @@ Public Class cls차기이월
         '
         sqlQuery = "INSERT INTO " & Me.m_대상DB & cls계정원장.TBLNAME_계정원장
         ' For 자산 and 부채, the filters below select exactly the accounts the first insert excluded.
-        ' These are totalled per account without a customer code. For 자본 no filter is added here,
-        ' so the same accounts are also written as per-account totals.
+        ' These are totalled per account without a customer code. For 자본 the filter matches no
+        ' row, because the first insert already wrote those accounts.
         sqlQuery = sqlQuery & "(거래일자, 자료종류, 계정코드"
         sqlQuery = sqlQuery & ",차변금액, 대변금액, 적요, 폐기여부)"
         sqlQuery = sqlQuery & "(SELECT "
@@ -1513,6 +1515,8 @@ Public Class cls차기이월
                 sqlQuery = sqlQuery & ")"
             Case "부채"
                 sqlQuery = sqlQuery & " AND 계정.그룹식별자 = '예수금'"
+            Case "자본"
+                sqlQuery = sqlQuery & " AND 1=0"
         End Select
 
         sqlQuery = sqlQuery & " GROUP BY 원장.계정코드"
