@@ -1385,7 +1385,7 @@ FIN:
         '화면리스트 로드
         If Not m_bLoaded화면리스트 Then
             If Not cls화면정보.load리스트("cls작업환경", m_array화면번호, m_array화면제목) Then
-                Return False
+                Return ""
             End If
             m_bLoaded화면리스트 = True
         End If
