@@ -743,6 +743,9 @@ Public Class cls상품분류
                 With spread상품분류
                     With .ActiveSheet
                         ngroup = CInt(checknull(drow.Item("상품분류단계"), "N"))
+                        If ngroup <= 0 Then
+                            ngroup = 1
+                        End If
                         ' igroup tracks the highest level seen, which bounds the relation loop.
                         If ngroup > igroup Then
                             igroup = ngroup
