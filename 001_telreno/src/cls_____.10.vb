@@ -161,21 +161,24 @@ Partial Public Class cls매입매출장
                     SQL = SQL & " (입출.전표종류='" & cls전표종류.데모위탁 & "')"
                 Case cls전표종류.판매위탁
                     SQL = SQL & " (입출.전표종류='" & cls전표종류.판매위탁 & "')"
+                Case Else
+                    SQL = SQL.Substring(0, SQL.Length - " and ".Length)
             End Select
 
             '20090825
             If 검색조건.검색어 <> "" Then
-                If SQL <> "" Then SQL = SQL & " and "
 
                 If g_작업환경.DB분리여부_거래처마스터 Then
                     With g_작업환경.m_cls거래처마스터_필드정보
                         If .거래처명 <> "" Then
+                            If SQL <> "" Then SQL = SQL & " and "
                             ' Single quotes in the search text are doubled so the value stays
                             ' inside the SQL literal.
                             SQL = SQL & " 거래처." & .거래처명 & " like '%" & Replace(검색조건.검색어, "'", "''") & "%'"
                         End If
                     End With
                 Else
+                    If SQL <> "" Then SQL = SQL & " and "
                     SQL = SQL & " 거래처.거래처명 like '%" & Replace(검색조건.검색어, "'", "''") & "%'"
                 End If
 
@@ -266,7 +269,7 @@ Partial Public Class cls매입매출장
                         m_nextMonth_재고량 = 0.0#
 
                         newdate = DateTime.Parse(cls공통.checknull(.GetValue(.GetOrdinal("거래일자")), "S"))
-                        nCurrentMonth = newdate.Month
+                        nCurrentMonth = newdate.Year * 100 + newdate.Month
                     End If
 
                     n입고수량 = 0.0#
@@ -343,7 +346,7 @@ Partial Public Class cls매입매출장
                     '************************************************************
                     newdate = DateTime.Parse(cls공통.checknull(.GetValue(.GetOrdinal("거래일자")), "S"))
 
-                    nNextMonth = newdate.Month
+                    nNextMonth = newdate.Year * 100 + newdate.Month
 
                     ' A month change closes the previous month first: a 월계 row with that month's
                     ' sums, then an 이월 row with the cumulative totals so far. Only after that does
