@@ -96,7 +96,7 @@ Partial Public Class cls매입매출장
             End If
 
             If 검색조건.검색어 <> "" Then
-                If sql조건 <> "" Then sql조건 &= " and "
+                If sql조건 <> "" AndAlso (Not g_작업환경.DB분리여부_거래처마스터 OrElse g_작업환경.m_cls거래처마스터_필드정보.거래처명 <> "") Then sql조건 &= " and "
                 If g_작업환경.DB분리여부_거래처마스터 Then
                     With g_작업환경.m_cls거래처마스터_필드정보
                         If .거래처명 <> "" Then
@@ -272,7 +272,7 @@ Partial Public Class cls매입매출장
 
                         '월계가 생겼을 때는 이월 행을 넣고 대상월 변경해준다.
                         spread상품별입출고현황.ActiveSheet.Rows(n행위치).ForeColor = Common.FCOLOR_이월
-                        With 이월_매입누계
+                        With 누계_상품별
                             spread상품별입출고현황.ActiveSheet.SetValue(n행위치, 0, "")
                             spread상품별입출고현황.ActiveSheet.SetValue(n행위치, 2, "이월")
 
