@@ -165,6 +165,7 @@ Partial Public Class cls매입매출장
                 SQL = SQL & "    )"
                 SQL = SQL & "    OR (자료종류 ='3'"
                 SQL = SQL & "       AND 거래일자 >= " & 시작일자
+                SQL = SQL & "       AND 폐기여부='N'"
                 SQL = SQL & "       AND 거래일자 < " & DbManager.DATE_QT & 검색조건.시작일자.ToShortDateString & DbManager.DATE_QT
                 SQL = SQL & "    )"
                 aDateValue_지난달 = cls공통.setFirstDayInMonth(검색조건.시작일자)
@@ -186,8 +187,10 @@ Partial Public Class cls매입매출장
                     If sKey <> "" Then sKey = sKey & ","
                     sKey = sKey & " 상품." & .상품제조사
                 End If
-                If sKey <> "" Then sKey = sKey & ","
-                sKey = sKey & " 상품." & .상품명
+                If .상품명 <> "" Then
+                    If sKey <> "" Then sKey = sKey & ","
+                    sKey = sKey & " 상품." & .상품명
+                End If
                 If sKey <> "" Then SQL = SQL & " ORDER BY " & sKey
 
             End With
@@ -349,6 +352,8 @@ Partial Public Class cls매입매출장
             ' Errors are shown to the user and reported through the return value, not rethrown.
             MsgBox(ex.ToString, MsgBoxStyle.Critical)
             result = False
+        Finally
+            If sb1 IsNot Nothing Then progress1.Dispose()
         End Try
 
         ' This runs after both success and a caught exception.
