@@ -88,6 +88,7 @@ Partial Public Class cls매입매출장
 
             If 검색조건.검색어 <> "" Then
                 If strSQL_where <> "" Then strSQL_where = strSQL_where & " and "
+                strSQL_where = strSQL_where & " ("
 
                 With Common.g_작업환경.m_cls거래처마스터_필드정보
                     If .거래처명 <> "" Then
@@ -95,10 +96,12 @@ Partial Public Class cls매입매출장
                         Me.odbcCmd.Parameters.AddWithValue("거래처명", "%" & 검색조건.검색어 & "%")
                     End If
                     If .대표자명 <> "" Then
+                        If .거래처명 <> "" Then strSQL_where = strSQL_where & " or"
                         strSQL_where = strSQL_where & " 거래처." & .대표자명 & " like ?"
                         Me.odbcCmd.Parameters.AddWithValue("대표자명", "%" & 검색조건.검색어 & "%")
                     End If
                 End With
+                strSQL_where = strSQL_where & ")"
             End If
 
             Dim strOR_상품 As String = ""
@@ -134,11 +137,16 @@ Partial Public Class cls매입매출장
                         & ",'' as 거래처명"
 
                     strSQL_order = ""
+                    If .대표자명 <> "" AndAlso 검색조건.검색어 <> "" Then
+                        strSQL_order = "" _
+                            & " left join " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처" _
+                            & " on 입출.거래처코드=거래처." & .거래처코드
+                    End If
                 End If
             End With
 
             ' Each quantity column is non-zero only for its own slip kind. 매출 also needs a
-            ' matching 매출 row with 처리방법 '4' or '5'. Both 선출고 columns need 처리방법 '3' on the 매출 join.
+            ' matching 매출 row with 처리방법 '4' or '5'. Both 선출고 columns need 처리방법 '3' on the 선출고 join.
             SQL = "select" _
                 & " 입출.거래일자, 입출.전표번호, 입출.전표종류, 입출.거래처코드" _
                 & strOR_상품 _
@@ -154,12 +162,12 @@ Partial Public Class cls매입매출장
                 & " as 매출" _
                 & " , (case when 입출.전표종류='" + cls전표종류.AS선출고 + "'" _
                 & " and 선출고.선출고전표번호 is not null" _
-                & "       and (매출.처리방법='" + "3" + "')" _
+                & "       and (선출고.처리방법='" + "3" + "')" _
                 & " then 입출.수량 else 0 end)" _
                 & " as 선출고" _
                 & " , (case when 입출.전표종류='" + cls전표종류.AS선출고 + "'" _
                 & " and 선출고.환입전표번호 is not null" _
-                & "       and (매출.처리방법='" + "3" + "')" _
+                & "       and (선출고.처리방법='" + "3" + "')" _
                 & " then 입출.수량 else 0 end)" _
                 & " as 선출고환입" _
                 & " , 입출.비고, 접수.접수번호, 입출.ID" _
