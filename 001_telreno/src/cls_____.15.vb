@@ -176,13 +176,13 @@ Partial Public Class cls매입매출장
 
             sql = sql & ") AS 입출"
 
-            ' A slip line is summed once per combination of matching ledger rows across these
-            ' joins.
-            sql = sql & " LEFT JOIN " & clsAS관리대장.TBLNAME_AS관리대장 & " 출고 ON 입출.거래일자=출고.출고일자 AND 입출.전표번호=출고.출고전표번호"
-            sql = sql & " LEFT JOIN " & clsAS관리대장.TBLNAME_AS관리대장 & " 선출 ON 입출.거래일자=선출.선출고일자 AND 입출.전표번호=선출.선출고전표번호"
-            sql = sql & " LEFT JOIN " & clsAS관리대장.TBLNAME_AS관리대장 & " 환입 ON 입출.거래일자=환입.환입일자 AND 입출.전표번호=환입.환입전표번호"
+            ' Each join yields at most one ledger row per slip date and number, so a slip line is
+            ' summed once.
+            sql = sql & " LEFT JOIN (SELECT 출고일자, 출고전표번호, MIN(처리방법) AS 처리방법 FROM " & clsAS관리대장.TBLNAME_AS관리대장 & " GROUP BY 출고일자, 출고전표번호) 출고 ON 입출.거래일자=출고.출고일자 AND 입출.전표번호=출고.출고전표번호"
+            sql = sql & " LEFT JOIN (SELECT 선출고일자, 선출고전표번호, MIN(처리방법) AS 처리방법 FROM " & clsAS관리대장.TBLNAME_AS관리대장 & " GROUP BY 선출고일자, 선출고전표번호) 선출 ON 입출.거래일자=선출.선출고일자 AND 입출.전표번호=선출.선출고전표번호"
+            sql = sql & " LEFT JOIN (SELECT 환입일자, 환입전표번호, MIN(처리방법) AS 처리방법 FROM " & clsAS관리대장.TBLNAME_AS관리대장 & " GROUP BY 환입일자, 환입전표번호) 환입 ON 입출.거래일자=환입.환입일자 AND 입출.전표번호=환입.환입전표번호"
             ' 매출 ( 용역 매출 , 상품 (SD) 매출 )
-            sql = sql & " LEFT JOIN " & clsAS관리대장.TBLNAME_AS관리대장 & " 매출 ON 입출.거래일자=매출.출고일자 AND 입출.전표번호=매출.매출전표번호"
+            sql = sql & " LEFT JOIN (SELECT 출고일자, 매출전표번호, MIN(처리방법) AS 처리방법 FROM " & clsAS관리대장.TBLNAME_AS관리대장 & " GROUP BY 출고일자, 매출전표번호) 매출 ON 입출.거래일자=매출.출고일자 AND 입출.전표번호=매출.매출전표번호"
 
             ' Products come from period rows only. A product with opening stock but no movement in
             ' the range gets no grid row.
@@ -388,6 +388,10 @@ Partial Public Class cls매입매출장
             ' The caller gets a new exception whose message holds the full original text. The
             ' False set above never reaches the caller on this path.
             Throw New Exception(e.ToString)
+        Finally
+            If (pbar IsNot Nothing) Then
+                pbar.Dispose()
+            End If
         End Try
 
         DbManager.resetodbcCmd(cmd, dr1)
