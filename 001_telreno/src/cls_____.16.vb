@@ -46,6 +46,7 @@ Partial Public Class cls매입매출장
             If DbManager.g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
                 loadSpread상품별매입매출집계표 = False
+                If Not pb Is Nothing Then pb.Dispose()
                 Exit Function
             End If
 
@@ -109,13 +110,13 @@ Partial Public Class cls매입매출장
                 strSql = strSql & "("
                 strSql = strSql & " SELECT 입출.상품코드"
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.수량 else 0 end) as 매입수량"
-                strSql = strSql & ",avg(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.단가 else 0 end) as 평균매입단가"
+                strSql = strSql & ",avg(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.단가 else null end) as 평균매입단가"
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액"
-                strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액세액미포함"
+                strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.공급가 else 0 end) as 매입금액세액미포함"
                 ' AS선출고 counts as a sale in every sales column, as it does in the voucher filter
                 ' at 174.
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.수량 else 0 end) as 매출수량"
-                strSql = strSql & ",avg(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 else 0 end) as 평균매출단가"
+                strSql = strSql & ",avg(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 else null end) as 평균매출단가"
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.합계금액 else 0 end) as 매출금액"
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.공급가 else 0 end) as 매출금액세액미포함"
 
@@ -250,10 +251,12 @@ Partial Public Class cls매입매출장
                     strPartCode = strPartCode & " 상품." & .상품제조사
                 End If
 
-                If strPartCode <> "" Then
-                    strPartCode = strPartCode & ","
+                If .상품명 <> "" Then
+                    If strPartCode <> "" Then
+                        strPartCode = strPartCode & ","
+                    End If
+                    strPartCode = strPartCode & " 상품." & .상품명
                 End If
-                strPartCode = strPartCode & " 상품." & .상품명
 
                 If strPartCode <> "" Then
                     strSql = strSql & " ORDER BY " & strPartCode
@@ -347,14 +350,22 @@ Partial Public Class cls매입매출장
                             .Cells(그리드추가행계수, 13).Text = cls작업환경.format_internal(분류별매출손익합계)
                             .Cells(그리드추가행계수, 15).Text = cls작업환경.format_internal(분류별매출손익합계2)
 
-                            매출손익이익율 = 분류별매출손익합계 / System.Math.Abs(분류별매출원가합계)
-                            매출손익이익율 = 매출손익이익율 * 100
-                            매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                            If 분류별매출원가합계 <> 0 Then
+                                매출손익이익율 = 분류별매출손익합계 / System.Math.Abs(분류별매출원가합계)
+                                매출손익이익율 = 매출손익이익율 * 100
+                                매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                            Else
+                                매출손익이익율 = 100
+                            End If
                             .Cells(그리드추가행계수, 14).Text = 매출손익이익율
 
-                            매출손익이익율 = 분류별매출손익합계2 / System.Math.Abs(분류별매출원가합계2)
-                            매출손익이익율 = 매출손익이익율 * 100
-                            매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                            If 분류별매출원가합계2 <> 0 Then
+                                매출손익이익율 = 분류별매출손익합계2 / System.Math.Abs(분류별매출원가합계2)
+                                매출손익이익율 = 매출손익이익율 * 100
+                                매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                            Else
+                                매출손익이익율 = 100
+                            End If
                             .Cells(그리드추가행계수, 16).Text = 매출손익이익율
 
                             그리드추가행계수 = 그리드추가행계수 + 1
@@ -545,14 +556,22 @@ Partial Public Class cls매입매출장
                     .Cells(그리드추가행계수, 13).Text = cls작업환경.format_internal(분류별매출손익합계)
                     .Cells(그리드추가행계수, 15).Text = cls작업환경.format_internal(분류별매출손익합계2)
 
-                    매출손익이익율 = 분류별매출손익합계 / System.Math.Abs(분류별매출원가합계)
-                    매출손익이익율 = 매출손익이익율 * 100
-                    매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                    If 분류별매출원가합계 <> 0 Then
+                        매출손익이익율 = 분류별매출손익합계 / System.Math.Abs(분류별매출원가합계)
+                        매출손익이익율 = 매출손익이익율 * 100
+                        매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                    Else
+                        매출손익이익율 = 100
+                    End If
                     .Cells(그리드추가행계수, 14).Text = 매출손익이익율
 
-                    매출손익이익율 = 분류별매출손익합계2 / System.Math.Abs(분류별매출원가합계2)
-                    매출손익이익율 = 매출손익이익율 * 100
-                    매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                    If 분류별매출원가합계2 <> 0 Then
+                        매출손익이익율 = 분류별매출손익합계2 / System.Math.Abs(분류별매출원가합계2)
+                        매출손익이익율 = 매출손익이익율 * 100
+                        매출손익이익율 = cls작업환경.round_internal(매출손익이익율, 2)
+                    Else
+                        매출손익이익율 = 100
+                    End If
                     .Cells(그리드추가행계수, 16).Text = 매출손익이익율
 
                     그리드추가행계수 = 그리드추가행계수 + 1
@@ -576,6 +595,7 @@ Partial Public Class cls매입매출장
         ' return at 60.
         Call DbManager.resetodbcCmd(cmd, drwResult)
         If Not sb1 Is Nothing Then
+            pb.Dispose()
             sb1.Refresh()
         End If
     End Function
