@@ -53,6 +53,9 @@ Partial Public Class cls매입매출장
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
                 ' Exit Function returns the function's default value, False, not result.
+                If sb1 IsNot Nothing Then
+                    pgb1.Dispose()
+                End If
                 Exit Function
             End If
 
@@ -164,12 +167,12 @@ Partial Public Class cls매입매출장
 
 
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.수량 else 0 end) as 매입수량"
-            str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.단가 else 0 end) as 평균매입단가"
+            str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.단가 end) as 평균매입단가"
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액"
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액세액미포함"
 
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.수량 else 0 end) as 매출수량"
-            str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 else 0 end) as 평균매출단가"
+            str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 end) as 평균매출단가"
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.합계금액 else 0 end) as 매출금액"
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.공급가 else 0 end) as 매출금액세액미포함"
 
@@ -184,7 +187,7 @@ Partial Public Class cls매입매출장
             End If
 
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.수량 else 0 end) as AS선출고"
-            str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 else 0 end) as 평균AS선출고단가"
+            str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 end) as 평균AS선출고단가"
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.합계금액 else 0 end) as AS선출고금액"
 
             str_fieldInfo = str_fieldInfo & " FROM " & TBLNAME_매입매출장 & " AS 입출"
@@ -644,6 +647,7 @@ Partial Public Class cls매입매출장
             resetodbcCmd(cmd, rs)
             If sb1 IsNot Nothing Then
                 pgb1.Visible = False
+                pgb1.Dispose()
             End If
             If sb1 IsNot Nothing Then
                 sb1.Refresh()
@@ -659,6 +663,7 @@ Partial Public Class cls매입매출장
         resetodbcCmd(cmd, rs)
         If sb1 IsNot Nothing Then
             pgb1.Visible = False
+            pgb1.Dispose()
         End If
         If sb1 IsNot Nothing Then
             sb1.Refresh()
