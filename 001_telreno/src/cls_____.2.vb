@@ -849,9 +849,9 @@ Public Class cls조립품정보
         Try
             Dim nRow As Integer, nMaxRow As Integer
 
-            ' Only strList is cleared; quantities are appended to str수량List as it stands, so the
-            ' two lists line up by index only if it starts empty.
+            ' Both lists are cleared, so codes and quantities line up by index.
             strList.Clear()
+            str수량List.Clear()
 
             'create command
             setodbcCmd(odbcCmd, rs)
