@@ -428,7 +428,7 @@ Partial Public Class cls거래처원장
             Else
                 '거래처원장레코드를 수정한다.
                 sSQL = "update " & cls거래처원장.TBLNAME_거래처원장
-                ' 거래일자, 전표번호 and the two card columns keep their stored values; only the columns
+                ' 거래일자 and 전표번호 keep their stored values; only the columns
                 ' listed here change.
                 sSQL &= " set 전표종류='" & Replace(거래처원장.전표종류, "'", "''") & "'"
                 sSQL &= ",거래처코드='" & Replace(거래처원장.거래처코드, "'", "''") & "'"
@@ -438,6 +438,8 @@ Partial Public Class cls거래처원장
                 sSQL &= ",외상매입대변=" & 거래처원장.외상매입대변
                 sSQL &= ",외상매출차변=" & 거래처원장.외상매출차변
                 sSQL &= ",외상매출대변=" & 거래처원장.외상매출대변
+                sSQL &= ",카드외상매출차변=" & 거래처원장.카드외상매출차변
+                sSQL &= ",카드외상매출대변=" & 거래처원장.카드외상매출대변
                 sSQL &= ",폐기여부='" & Replace(거래처원장.폐기여부, "'", "''") & "'"
                 sSQL &= ",고객담당자='" & Replace(거래처원장.고객담당자, "'", "''") & "'"
                 sSQL &= ",계정코드='" & Replace(거래처원장.계정코드, "'", "''") & "'"
@@ -530,15 +532,17 @@ write_exit:
                                   ")"
             Else
                 ' str연산자 is "+" to add a voucher's amounts or "-" to take them back out. Only the
-                ' six columns named here are adjusted.
+                ' eight columns named here are adjusted.
                 cmd.CommandText = "update " & cls거래처원장.TBLNAME_거래처원장 & _
                                 " set " & _
-                                "매입금액=매입금액" & str연산자 & 거래처원장.매입금액 & _
-                                ",매출금액=매출금액" & str연산자 & 거래처원장.매출금액 & _
-                                ",외상매입차변=외상매입차변" & str연산자 & 거래처원장.외상매입차변 & _
-                                ",외상매입대변=외상매입대변" & str연산자 & 거래처원장.외상매입대변 & _
-                                ",외상매출차변=외상매출차변" & str연산자 & 거래처원장.외상매출차변 & _
-                                ",외상매출대변=외상매출대변" & str연산자 & 거래처원장.외상매출대변 & _
+                                "매입금액=매입금액" & str연산자 & "(" & 거래처원장.매입금액 & ")" & _
+                                ",매출금액=매출금액" & str연산자 & "(" & 거래처원장.매출금액 & ")" & _
+                                ",외상매입차변=외상매입차변" & str연산자 & "(" & 거래처원장.외상매입차변 & ")" & _
+                                ",외상매입대변=외상매입대변" & str연산자 & "(" & 거래처원장.외상매입대변 & ")" & _
+                                ",외상매출차변=외상매출차변" & str연산자 & "(" & 거래처원장.외상매출차변 & ")" & _
+                                ",외상매출대변=외상매출대변" & str연산자 & "(" & 거래처원장.외상매출대변 & ")" & _
+                                ",카드외상매출차변=카드외상매출차변" & str연산자 & "(" & 거래처원장.카드외상매출차변 & ")" & _
+                                ",카드외상매출대변=카드외상매출대변" & str연산자 & "(" & 거래처원장.카드외상매출대변 & ")" & _
                                 " where " & _
                                 "   자료종류='" & "4" & "'" & _
                                 " and 거래일자=" & str거래일자 & _
