@@ -380,7 +380,7 @@ Partial Public Class cls거래처원장
                                   " and 거래일자=" & DATE_QT & DbManager.cls기준일자종류.현재고 & DATE_QT
                 Else
                     strWork = "레코드 추가"
-                    ' The insert stores the amounts as given. strSign is not applied to them.
+                    ' The insert applies strSign to the amounts against a starting value of zero.
                     odbcCmd.CommandText =
                                 "insert into " & TBLNAME_거래처원장 &
                                 "(거래처코드, 거래일자, 자료종류, 매입금액, 매출금액, 외상매입차변, 외상매입대변, 외상매출차변, 외상매출대변, 카드외상매출차변, 카드외상매출대변)" &
@@ -389,12 +389,12 @@ Partial Public Class cls거래처원장
                                         ", " & DATE_QT & DbManager.cls기준일자종류.현재고 & DATE_QT &
                                         ",'" & "4" & "'" &
                                         ", 0, 0" &
-                                        ", " & CStr(d외상매입차변) &
-                                        ", " & CStr(d외상매입대변) &
-                                        ", " & CStr(d외상매출차변) &
-                                        ", " & CStr(d외상매출대변) &
-                                        ", " & CStr(d카드외상매출차변) &
-                                        ", " & CStr(d카드외상매출대변) & ")"
+                                        ", 0" & strSign & "(" & CStr(d외상매입차변) & ")" &
+                                        ", 0" & strSign & "(" & CStr(d외상매입대변) & ")" &
+                                        ", 0" & strSign & "(" & CStr(d외상매출차변) & ")" &
+                                        ", 0" & strSign & "(" & CStr(d외상매출대변) & ")" &
+                                        ", 0" & strSign & "(" & CStr(d카드외상매출차변) & ")" &
+                                        ", 0" & strSign & "(" & CStr(d카드외상매출대변) & ")" & ")"
                 End If
                 odbcCmd.Parameters.Clear()
                 odbcCmd.Parameters.AddWithValue("@거래처코드", str거래처코드)
