@@ -254,7 +254,7 @@ Partial Public Class cls거래처원장
                     ssql = ssql & "            )"
                     ssql = ssql & "            OR  (자료종류='3'"
                     ssql = ssql & "                AND 거래일자 >=" & str기초일자
-                    ssql = ssql & "                AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT
+                    ssql = ssql & "                AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToString("yyyy-MM-dd") & DbManager.DATE_QT
                     ssql = ssql & "                AND 폐기여부='N'"
                     ssql = ssql & "                AND (외상매출차변 <> 0 OR 외상매출대변 <> 0 OR 외상매입차변 <> 0 OR 외상매입대변 <> 0"
                     ssql = ssql & "                    OR 카드외상매출차변 <> 0 OR 카드외상매출대변 <> 0)"
@@ -264,8 +264,8 @@ Partial Public Class cls거래처원장
                     If dt기준일자.Day < System.DateTime.DaysInMonth(dt기준일자.Year, dt기준일자.Month) Then
                         Dim dt시작 As Date = Date.Parse(dt기준일자.Year.ToString("0000") & "-" & dt기준일자.Month.ToString("00") & "-01")
                         ssql = ssql & "        OR  (자료종류='0'"
-                        ssql = ssql & "            AND 거래일자 >=" & DbManager.DATE_QT & dt시작.ToShortDateString & DbManager.DATE_QT
-                        ssql = ssql & "            AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT
+                        ssql = ssql & "            AND 거래일자 >=" & DbManager.DATE_QT & dt시작.ToString("yyyy-MM-dd") & DbManager.DATE_QT
+                        ssql = ssql & "            AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToString("yyyy-MM-dd") & DbManager.DATE_QT
                         ssql = ssql & "            AND 폐기여부='N'"
                         ssql = ssql & "            AND (외상매출차변 <> 0 OR 외상매출대변 <> 0 OR 외상매입차변 <> 0 OR 외상매입대변 <> 0"
                         ssql = ssql & "                OR 카드외상매출차변 <> 0 OR 카드외상매출대변 <> 0)"
@@ -291,7 +291,7 @@ Partial Public Class cls거래처원장
                     ssql = ssql & "            )"
                     ssql = ssql & "            OR  (자료종류='3'"
                     ssql = ssql & "                AND 거래일자 >=" & str기초일자
-                    ssql = ssql & "                AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT
+                    ssql = ssql & "                AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToString("yyyy-MM-dd") & DbManager.DATE_QT
                     ssql = ssql & "                AND 폐기여부='N'"
                     ssql = ssql & "                AND (외상매출차변 <> 0 OR 외상매출대변 <> 0 OR 외상매입차변 <> 0 OR 외상매입대변 <> 0"
                     ssql = ssql & "                    OR 카드외상매출차변 <> 0 OR 카드외상매출대변 <> 0)"
@@ -301,8 +301,8 @@ Partial Public Class cls거래처원장
                     If dt기준일자.Day < System.DateTime.DaysInMonth(dt기준일자.Year, dt기준일자.Month) Then
                         Dim dt시작 As Date = Date.Parse(dt기준일자.Year.ToString("0000") & "-" & dt기준일자.Month.ToString("00") & "-01")
                         ssql = ssql & "        OR  (자료종류='0'"
-                        ssql = ssql & "            AND 거래일자 >=" & DbManager.DATE_QT & dt시작.ToShortDateString & DbManager.DATE_QT
-                        ssql = ssql & "            AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT
+                        ssql = ssql & "            AND 거래일자 >=" & DbManager.DATE_QT & dt시작.ToString("yyyy-MM-dd") & DbManager.DATE_QT
+                        ssql = ssql & "            AND 거래일자 <=" & DbManager.DATE_QT & dt기준일자.ToString("yyyy-MM-dd") & DbManager.DATE_QT
                         ssql = ssql & "            AND 폐기여부='N'"
                         ssql = ssql & "            AND (외상매출차변 <> 0 OR 외상매출대변 <> 0 OR 외상매입차변 <> 0 OR 외상매입대변 <> 0"
                         ssql = ssql & "                OR 카드외상매출차변 <> 0 OR 카드외상매출대변 <> 0)"
@@ -617,7 +617,10 @@ Partial Public Class cls거래처원장
                 .Visible = True
             End With
 
-            If progbar1 IsNot Nothing Then progbar1.Visible = False
+            If progbar1 IsNot Nothing Then
+                progbar1.Visible = False
+                progbar1.Dispose()
+            End If
             Throw New Exception(ex.ToString)
         End Try
 
@@ -626,7 +629,10 @@ Partial Public Class cls거래처원장
             .Visible = True
         End With
 
-        If progbar1 IsNot Nothing Then progbar1.Visible = False
+        If progbar1 IsNot Nothing Then
+            progbar1.Visible = False
+            progbar1.Dispose()
+        End If
         Return bResult
     End Function
 #End Region
