@@ -45,7 +45,7 @@ Partial Public Class cls거래처원장
                 str거래일자기준일자 = "subdate(" & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT
                 str거래일자기준일자 = str거래일자기준일자 & ",  case when b.여신일수 = 0 or b.여신일수 is null then " & n여신한도일수 & " else b.여신일수 end )"
             Else
-                str거래일자기준일자 = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -" & n여신한도일수 & " else -b.여신일수 end"
+                str거래일자기준일자 = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -(" & n여신한도일수 & ") else -b.여신일수 end"
                 str거래일자기준일자 = str거래일자기준일자 & ", " & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT & ")"
             End If
 
@@ -88,7 +88,7 @@ Partial Public Class cls거래처원장
                 str거래일자기준일자 = "subdate(" & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT
                 str거래일자기준일자 = str거래일자기준일자 & ", case when b.여신일수 = 0 or b.여신일수 is null then " & n여신한도일수 & " else b.여신일수 end)"
             Else
-                str거래일자기준일자 = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -" & n여신한도일수 & " else -b.여신일수 end"
+                str거래일자기준일자 = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -(" & n여신한도일수 & ") else -b.여신일수 end"
                 str거래일자기준일자 = str거래일자기준일자 & ", " & DbManager.DATE_QT & dt기준일자.ToShortDateString & DbManager.DATE_QT & ")"
             End If
             '여신기준일입금액 구하기
