@@ -619,6 +619,11 @@ Public Class cls상품현재고
 
         str검색어SQL = toSqlText(조건_str검색어)
 
+        결과_n자료개수 = 0
+        결과_n합계수량 = 0
+        결과_d재고금액세액미포함 = 0
+        결과_d재고금액세액포함 = 0
+
         '-------------------------------------------------------------------------------
         setodbcCmd(odbccmd, rs)
         '-------------------------------------------------------------------------------
@@ -885,7 +890,7 @@ Public Class cls상품현재고
 		' The LEFT JOINs keep products that lack a price, master or category row. Their missing
 		' fields come back NULL and are read through checknull.
 		strSQL = strSQL & " LEFT JOIN " & cls상품매입가격.TBLNAME_상품매입가격 & " as 매입가"
-        strSQL = strSQL & " on 재고.상품코드=매입가.상품코드"
+        strSQL = strSQL & " on 재고.상품코드=매입가.상품코드 and 매입가.폐기여부='N'"
         
             strSQL = strSQL & " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " AS 상품"
             strSQL = strSQL & "        ON 재고.상품코드=상품." & .상품코드 & ""
@@ -1065,13 +1070,7 @@ Public Class cls상품현재고
                 Dim n기초단가 As Double
                 Dim 금액 As Double
                 Dim 수량 As Double
-                ' The result totals are reset only when the query returns rows. With an empty
-                ' result they keep the previous call's values.
                 i = 0
-                결과_n자료개수 = 0
-                결과_n합계수량 = 0
-                결과_d재고금액세액미포함 = 0
-                결과_d재고금액세액포함 = 0
 
                 Dim x As Integer
                 Dim blnFOUND As Boolean
@@ -1124,10 +1123,12 @@ Public Class cls상품현재고
                     '-------------------------------------------------------------------------------
                     If b보고서출력 = True And (i Mod iPageRow) = (iPageRow - 1) Then
                         ' In report mode the last row of each page (i Mod 53 = 52) takes the
-                        ' company-name footer instead of record cells, and drawFooter moves i past
-                        ' it.
+                        ' company-name footer, and drawFooter moves i past it. The record then
+                        ' goes on the next page, after its header.
                         drawFooter상품재고장(spread상품재고장, i)
-                    Else
+                        spread상품재고장.ActiveSheet.AddRows(i, iPageRow)
+                        drawHeader상품재고장(spread상품재고장, i, iPageRow)
+                    End If
                         For x = 0 To COL_COUNT - 1
                             strField = ""
                             s데이타타입 = "C"
@@ -1296,7 +1297,6 @@ Public Class cls상품현재고
                         결과_n합계수량 = 결과_n합계수량 + 수량
                         결과_n자료개수 = 결과_n자료개수 + 1
                         i = i + 1
-                    End If
                 Loop
 
 				'-------------------------------------------------------------------------------
@@ -1656,7 +1656,9 @@ Public Class cls상품현재고
                         '-------------------------------------------------------------------------------
                         If b보고서출력 = True And (i Mod iPageRow) = (iPageRow - 1) Then
                             drawFooter상품재고장(spread상품재고장, i)
-                        Else
+                            spread상품재고장.ActiveSheet.AddRows(i, iPageRow)
+                            drawHeader상품재고장(spread상품재고장, i, iPageRow)
+                        End If
                             For x = 0 To COL_COUNT - 1
                                 strField = ""
                                 s데이타타입 = "C"
@@ -1744,7 +1746,6 @@ Public Class cls상품현재고
                             '-------------------------------------------------------------------------------
                             n개수 = n개수 + 1
                             i = i + 1
-                        End If
                     Loop
 
                     '-------------------------------------------------------------------------------
