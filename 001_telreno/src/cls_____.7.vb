@@ -246,6 +246,26 @@ Exit_Function:
 
             Select Case g_작업환경.DB종류
                 Case "MDB"
+                    ' Jet SQL has no CASE expression, so IIf builds the same totals.
+                    str기준 = "sum(iif(전표종류='" & cls전표종류.매입 & "', 단가*수량, 0)) AS 단가합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.매입 & "', 1, 0)) AS 매입건수"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.매입 & "', 수량, 0)) AS 매입수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.매출 & "', 수량, 0)) AS 매출수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.AS선출고 & "', 수량, 0)) as AS선출고수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.재고조정 & "', 수량, 0)) AS 재고조정수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.데모위탁 & "', 수량, 0)) as 데모출입수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.판매위탁 & "', 수량, 0)) as 위탁출입수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.AS입고 & "', 수량, 0)) as AS입고수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.AS출고 & "', 수량, 0)) as AS출고수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.데모수탁 & "', 수량, 0)) as 데모입출수량합계"
+                    str기준 = str기준 & ", sum(iif(전표종류='" & cls전표종류.판매수탁 & "', 수량, 0)) as 수탁입출수량합계"
+                    If g_작업환경.b부가세포함매입단가 = True Then
+                        str기준 = str기준 & ", max(iif(전표종류='" & cls전표종류.매입 & "', iif(부가세 = 0, 단가*" & d부가세율 & ", 단가), 0)) AS 최고매입가"
+                        str기준 = str기준 & ", min(iif(전표종류='" & cls전표종류.매입 & "', iif(부가세 = 0, 단가*" & d부가세율 & ", 단가), 1.0E+99)) AS 최저매입가"
+                    Else
+                        str기준 = str기준 & ", max(iif(전표종류='" & cls전표종류.매입 & "', 단가, 0)) AS 최고매입가"
+                        str기준 = str기준 & ", min(iif(전표종류='" & cls전표종류.매입 & "', 단가, 1.0E+99)) AS 최저매입가"
+                    End If
 
                 Case Else
                     ' 단가합계 sums 단가*수량 over purchase rows only.
