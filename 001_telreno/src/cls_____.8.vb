@@ -30,6 +30,14 @@ Partial Public Class cls매입매출장
                     sql수량 = "iif(입출.전표종류='" & telreno.cls전표종류.매출 & "'"
                     sql수량 = sql수량 & " or 입출.전표종류='" & telreno.cls전표종류.AS선출고 & "',"
                     sql수량 = sql수량 & "-수량,수량)"
+
+                    sqlAS수량 = "iif(입출.전표종류='" & telreno.cls전표종류.AS입고 & "',수량,"
+                    sqlAS수량 = sqlAS수량 & "iif(입출.전표종류='" & telreno.cls전표종류.AS출고 & "',-수량,0))"
+
+                    sql데모0 = "iif(입출.전표종류='" & telreno.cls전표종류.데모수탁 & "',수량,0)"
+                    sql판매0 = "iif(입출.전표종류='" & telreno.cls전표종류.판매수탁 & "',수량,0)"
+                    sql데모3 = "iif(입출.전표종류='" & telreno.cls전표종류.데모위탁 & "',수량,0)"
+                    sql판매3 = "iif(입출.전표종류='" & telreno.cls전표종류.판매위탁 & "',수량,0)"
                 Case Else
                     ' Only purchases and stock adjustments add and only sales and AS pre-shipments
                     ' subtract; other types count 0. For example, purchase 10, sale 3 and AS-in 2
