@@ -131,10 +131,10 @@ Partial Public Class cls매입매출장
             End Select
 
             If 검색조건.검색어 <> "" Then
-                If str조건 <> "" Then str조건 = str조건 & " and "
                 If g_작업환경.DB분리여부_거래처마스터 Then
                     With g_작업환경.m_cls거래처마스터_필드정보
                         If .거래처명 <> "" Then
+                            If str조건 <> "" Then str조건 = str조건 & " and "
                             str조건 = str조건 & " 거래처." & .거래처명 & " like ?"
                             ' ODBC binds "?" placeholders by position, not by name, so parameters
                             ' must be added in the same order their placeholders appear in the SQL
@@ -143,6 +143,7 @@ Partial Public Class cls매입매출장
                         End If
                     End With
                 Else
+                    If str조건 <> "" Then str조건 = str조건 & " and "
                     str조건 = str조건 & " 거래처.거래처명 like ?"
                     cmd구매.Parameters.AddWithValue("검색어", "%" & 검색조건.검색어 & "%")
                 End If
