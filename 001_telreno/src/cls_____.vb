@@ -195,128 +195,131 @@ Public Class cls직원마스터
 
         setodbcCmd(odbcCmd, odbcReader)
 
-        odbcCmd.CommandText = "select * from " & cls직원마스터.TBLNAME_직원마스터 & " where 직원번호=?"
-        odbcCmd.Parameters.Clear()
-        addParam(odbcCmd, 직원.직원번호)
+        Try
+            odbcCmd.CommandText = "select * from " & cls직원마스터.TBLNAME_직원마스터 & " where 직원번호=?"
+            odbcCmd.Parameters.Clear()
+            addParam(odbcCmd, 직원.직원번호)
 
-        odbcReader = odbcCmd.ExecuteReader()
-        bNotFound = True
-        If odbcReader.HasRows = True Then
-            bNotFound = False
-        End If
-        odbcReader.Close()
+            odbcReader = odbcCmd.ExecuteReader()
+            bNotFound = True
+            If odbcReader.HasRows = True Then
+                bNotFound = False
+            End If
+            odbcReader.Close()
 
-        If strMethod = "추가" And bNotFound = False Then
-            MsgBox("추가할 자료가 이미 존재합니다" & vbCrLf & _
-                        "직원번호를 확인하여 주십시오", MsgBoxStyle.Critical)
-            bRet = False
-
-        Else
-
-            필드값검사(직원)
-
-            If bNotFound = True Then
-                '미존재 직원이면
-                직원.등록자 = g_str직원아이디
-                직원.등록일자 = DateTime.Now
-
-                odbcCmd.CommandText = "insert into " & cls직원마스터.TBLNAME_직원마스터 & " (" & _
-                                            cls직원마스터.직원마스터레코드필드 & ")" & _
-                                            "  values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
-                odbcCmd.Parameters.Clear()
-                addParam(odbcCmd, 직원.사용자아이디)
-                addParam(odbcCmd, 직원.사용자암호)
-                addParam(odbcCmd, 직원.직원번호)
-                addParam(odbcCmd, 직원.직원명)
-                addParam(odbcCmd, 직원.직원직급)
-                addParam(odbcCmd, 직원.직원직책)
-                addParam(odbcCmd, 직원.직원부서)
-                addParam(odbcCmd, 직원.직원입사일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.직원재직여부)
-                addParam(odbcCmd, 직원.직원퇴사일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.직원사용권한)
-                addParam(odbcCmd, 직원.직원주민번호)
-                addParam(odbcCmd, 직원.직원생일.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.직원전화번호)
-                addParam(odbcCmd, 직원.직원긴급연락처)
-                addParam(odbcCmd, 직원.직원우편번호)
-                addParam(odbcCmd, 직원.직원주소)
-                addParam(odbcCmd, 직원.직원전자우편)
-                addParam(odbcCmd, 직원.직원급여통장)
-                addParam(odbcCmd, 직원.직원비고)
-                addParam(odbcCmd, 직원.폐기여부)
-                addParam(odbcCmd, 직원.등록일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.등록자)
-                addParam(odbcCmd, 직원.최종수정일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.최종수정자)
+            If strMethod = "추가" And bNotFound = False Then
+                MsgBox("추가할 자료가 이미 존재합니다" & vbCrLf & _
+                            "직원번호를 확인하여 주십시오", MsgBoxStyle.Critical)
+                bRet = False
 
             Else
-                '존재하는 정보이면 update
-                직원.최종수정자 = g_str직원아이디
-                직원.최종수정일자 = DateTime.Now
-                ' 수정가능한 update이어야 한다
-                odbcCmd.CommandText = "update " & cls직원마스터.TBLNAME_직원마스터 & " set " & _
-                                            "사용자아이디=?,사용자암호=?" & _
-                                            ",직원명=?,직원직급=?" & _
-                                            ",직원직책=?,직원부서=?" & _
-                                            ",직원입사일자=?" & _
-                                            ",직원재직여부=?,직원퇴사일자=?" & _
-                                            ",직원사용권한=?,직원주민번호=?" & _
-                                            ",직원생일=?" & _
-                                            ",직원전화번호=?,직원긴급연락처=?" & _
-                                            ",직원우편번호=?,직원주소=?,직원전자우편=?" & _
-                                            ",직원급여통장=?,직원비고=?" & _
-                                            ",폐기여부=?" & _
-                                            ",등록일자=?" & _
-                                            ",등록자=?" & _
-                                            ",최종수정일자=?" & _
-                                            ",최종수정자=?" & _
-                                            " where 직원번호=?"
-                odbcCmd.Parameters.Clear()
-                addParam(odbcCmd, 직원.사용자아이디)
-                addParam(odbcCmd, 직원.사용자암호)
-                addParam(odbcCmd, 직원.직원명)
-                addParam(odbcCmd, 직원.직원직급)
-                addParam(odbcCmd, 직원.직원직책)
-                addParam(odbcCmd, 직원.직원부서)
-                addParam(odbcCmd, 직원.직원입사일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.직원재직여부)
-                addParam(odbcCmd, 직원.직원퇴사일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.직원사용권한)
-                addParam(odbcCmd, 직원.직원주민번호)
-                addParam(odbcCmd, 직원.직원생일.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.직원전화번호)
-                addParam(odbcCmd, 직원.직원긴급연락처)
-                addParam(odbcCmd, 직원.직원우편번호)
-                addParam(odbcCmd, 직원.직원주소)
-                addParam(odbcCmd, 직원.직원전자우편)
-                addParam(odbcCmd, 직원.직원급여통장)
-                addParam(odbcCmd, 직원.직원비고)
-                addParam(odbcCmd, 직원.폐기여부)
-                addParam(odbcCmd, 직원.등록일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.등록자)
-                addParam(odbcCmd, 직원.최종수정일자.ToString("u").Replace("Z", ""))
-                addParam(odbcCmd, 직원.최종수정자)
-                addParam(odbcCmd, 직원.직원번호)
-            End If
 
-            odbcCmd.ExecuteNonQuery()
+                필드값검사(직원)
 
-            If bNotFound = True Then
-                odbcCmd.CommandText = "select ID from " & cls직원마스터.TBLNAME_직원마스터 & " where 직원번호=?"
-                odbcCmd.Parameters.Clear()
-                addParam(odbcCmd, 직원.직원번호)
-                odbcReader = odbcCmd.ExecuteReader()
-                If odbcReader.HasRows = True Then
-                    odbcReader.Read()
-                    직원.ID = CInt(checknull(odbcReader.GetValue(odbcReader.GetOrdinal("ID")), "N"))
+                If bNotFound = True Then
+                    '미존재 직원이면
+                    직원.등록자 = g_str직원아이디
+                    직원.등록일자 = DateTime.Now
+
+                    odbcCmd.CommandText = "insert into " & cls직원마스터.TBLNAME_직원마스터 & " (" & _
+                                                cls직원마스터.직원마스터레코드필드 & ")" & _
+                                                "  values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
+                    odbcCmd.Parameters.Clear()
+                    addParam(odbcCmd, 직원.사용자아이디)
+                    addParam(odbcCmd, 직원.사용자암호)
+                    addParam(odbcCmd, 직원.직원번호)
+                    addParam(odbcCmd, 직원.직원명)
+                    addParam(odbcCmd, 직원.직원직급)
+                    addParam(odbcCmd, 직원.직원직책)
+                    addParam(odbcCmd, 직원.직원부서)
+                    addParam(odbcCmd, 직원.직원입사일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.직원재직여부)
+                    addParam(odbcCmd, 직원.직원퇴사일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.직원사용권한)
+                    addParam(odbcCmd, 직원.직원주민번호)
+                    addParam(odbcCmd, 직원.직원생일.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.직원전화번호)
+                    addParam(odbcCmd, 직원.직원긴급연락처)
+                    addParam(odbcCmd, 직원.직원우편번호)
+                    addParam(odbcCmd, 직원.직원주소)
+                    addParam(odbcCmd, 직원.직원전자우편)
+                    addParam(odbcCmd, 직원.직원급여통장)
+                    addParam(odbcCmd, 직원.직원비고)
+                    addParam(odbcCmd, 직원.폐기여부)
+                    addParam(odbcCmd, 직원.등록일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.등록자)
+                    addParam(odbcCmd, 직원.최종수정일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.최종수정자)
+
+                Else
+                    '존재하는 정보이면 update
+                    직원.최종수정자 = g_str직원아이디
+                    직원.최종수정일자 = DateTime.Now
+                    ' 수정가능한 update이어야 한다
+                    odbcCmd.CommandText = "update " & cls직원마스터.TBLNAME_직원마스터 & " set " & _
+                                                "사용자아이디=?,사용자암호=?" & _
+                                                ",직원명=?,직원직급=?" & _
+                                                ",직원직책=?,직원부서=?" & _
+                                                ",직원입사일자=?" & _
+                                                ",직원재직여부=?,직원퇴사일자=?" & _
+                                                ",직원사용권한=?,직원주민번호=?" & _
+                                                ",직원생일=?" & _
+                                                ",직원전화번호=?,직원긴급연락처=?" & _
+                                                ",직원우편번호=?,직원주소=?,직원전자우편=?" & _
+                                                ",직원급여통장=?,직원비고=?" & _
+                                                ",폐기여부=?" & _
+                                                ",등록일자=?" & _
+                                                ",등록자=?" & _
+                                                ",최종수정일자=?" & _
+                                                ",최종수정자=?" & _
+                                                " where 직원번호=?"
+                    odbcCmd.Parameters.Clear()
+                    addParam(odbcCmd, 직원.사용자아이디)
+                    addParam(odbcCmd, 직원.사용자암호)
+                    addParam(odbcCmd, 직원.직원명)
+                    addParam(odbcCmd, 직원.직원직급)
+                    addParam(odbcCmd, 직원.직원직책)
+                    addParam(odbcCmd, 직원.직원부서)
+                    addParam(odbcCmd, 직원.직원입사일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.직원재직여부)
+                    addParam(odbcCmd, 직원.직원퇴사일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.직원사용권한)
+                    addParam(odbcCmd, 직원.직원주민번호)
+                    addParam(odbcCmd, 직원.직원생일.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.직원전화번호)
+                    addParam(odbcCmd, 직원.직원긴급연락처)
+                    addParam(odbcCmd, 직원.직원우편번호)
+                    addParam(odbcCmd, 직원.직원주소)
+                    addParam(odbcCmd, 직원.직원전자우편)
+                    addParam(odbcCmd, 직원.직원급여통장)
+                    addParam(odbcCmd, 직원.직원비고)
+                    addParam(odbcCmd, 직원.폐기여부)
+                    addParam(odbcCmd, 직원.등록일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.등록자)
+                    addParam(odbcCmd, 직원.최종수정일자.ToString("u").Replace("Z", ""))
+                    addParam(odbcCmd, 직원.최종수정자)
+                    addParam(odbcCmd, 직원.직원번호)
                 End If
-                odbcReader.Close()
-            End If
-        End If
 
-        odbcCmd.Parameters.Clear()
-        resetodbcCmd(odbcCmd, odbcReader)
+                odbcCmd.ExecuteNonQuery()
+
+                If bNotFound = True Then
+                    odbcCmd.CommandText = "select ID from " & cls직원마스터.TBLNAME_직원마스터 & " where 직원번호=?"
+                    odbcCmd.Parameters.Clear()
+                    addParam(odbcCmd, 직원.직원번호)
+                    odbcReader = odbcCmd.ExecuteReader()
+                    If odbcReader.HasRows = True Then
+                        odbcReader.Read()
+                        직원.ID = CInt(checknull(odbcReader.GetValue(odbcReader.GetOrdinal("ID")), "N"))
+                    End If
+                    odbcReader.Close()
+                End If
+            End If
+
+        Finally
+            odbcCmd.Parameters.Clear()
+            resetodbcCmd(odbcCmd, odbcReader)
+        End Try
         Return bRet
     End Function
 
