@@ -443,7 +443,7 @@ Public Class cls거래처마스터
             strCode = Chr((Date.Now.Year - 1995) + 65) & Chr(Date.Now.Month + 64) & Format(Date.Now.Day, "00") & strID
             With Common.g_작업환경.m_cls거래처마스터_필드정보
                 strSQL = "SELECT " & .거래처코드 & " FROM " & cls거래처마스터.TBLNAME_거래처마스터
-                strSQL = strSQL & " WHERE " & .거래처코드 & "='" & strCode & "'"
+                strSQL = strSQL & " WHERE " & .거래처코드 & "='" & SqlText(strCode) & "'"
             End With
             odbcCmd.CommandText = strSQL
             odbcRd = odbcCmd.ExecuteReader()
@@ -483,6 +483,8 @@ Public Class cls거래처마스터
             Dim strFields As String
             Dim strCondition As String
             Call setodbcCmd(odbcCmd, odbcRd)
+            odbcCmd.Connection = g_odbcConnection
+            odbcCmd.Transaction = g_odbcTrans
             If Common.g_작업환경.DB분리여부_거래처마스터 Then
                 With Common.g_작업환경.m_cls거래처마스터_필드정보
                     strFields = .getSelectFields거래처마스터("")
@@ -1127,6 +1129,7 @@ get레코드_ret:
                     거래처.최종수정자 = checknull(odbcRd.GetValue(odbcRd.GetOrdinal("최종수정자")), "S")
                 End If
                 거래처.폐기여부 = checknull(odbcRd.GetValue(odbcRd.GetOrdinal("폐기여부")), "S")
+                거래처.고객담당자 = checknull(odbcRd.GetValue(odbcRd.GetOrdinal("고객담당자")), "S")
             End If
             odbcRd.Close()
             거래처.기초잔액.거래처코드 = 거래처.거래처코드
@@ -1712,296 +1715,294 @@ get거래처마스터레코드_ret:
     Private Function getUpdateFields거래처마스터(ByVal 거래처 As cls거래처마스터) As String
         Dim strFields As String = ""
         Try
-            If g_작업환경.DB분리여부_거래처마스터 = True Then
-                Dim 거래처필드 As cls거래처마스터_필드정보
-                거래처필드 = Common.g_작업환경.m_cls거래처마스터_필드정보
-                strFields = ""
-                If 거래처필드.거래처구분 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.거래처구분 & "='" & SqlText(거래처.거래처구분) & "'"
+            Dim 거래처필드 As cls거래처마스터_필드정보
+            거래처필드 = Common.g_작업환경.m_cls거래처마스터_필드정보
+            strFields = ""
+            If 거래처필드.거래처구분 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.거래처명 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.거래처명 & "='" & SqlText(거래처.거래처명) & "'"
+                strFields = strFields & 거래처필드.거래처구분 & "='" & SqlText(거래처.거래처구분) & "'"
+            End If
+            If 거래처필드.거래처명 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.주민등록번호 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.주민등록번호 & "='" & SqlText(거래처.주민등록번호) & "'"
+                strFields = strFields & 거래처필드.거래처명 & "='" & SqlText(거래처.거래처명) & "'"
+            End If
+            If 거래처필드.주민등록번호 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.주민등록번호 & "='" & SqlText(거래처.주민등록번호) & "'"
+            End If
+
+            If 거래처필드.전화 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.전화 & "='" & SqlText(거래처.전화) & "'"
+            End If
+            If 거래처필드.긴급전화 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.긴급전화 & "='" & SqlText(거래처.긴급전화) & "'"
+            End If
+
+            If 거래처필드.팩스 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.팩스 & "='" & SqlText(거래처.팩스) & "'"
+            End If
+            If 거래처필드.우편번호 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.우편번호 & "='" & SqlText(거래처.우편번호) & "'"
+            End If
+            If 거래처필드.주소 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.주소 & "='" & SqlText(거래처.주소) & "'"
+            End If
+            If 거래처필드.상가명_동 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.상가명_동 & "='" & SqlText(거래처.상가명_동) & "'"
+            End If
+            If 거래처필드.전자우편 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.전자우편 & "='" & SqlText(거래처.전자우편) & "'"
+            End If
+            If 거래처필드.사용자아이디 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.사용자아이디 & "='" & SqlText(거래처.사용자아이디) & "'"
+            End If
+            If 거래처필드.사용자암호 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.사용자암호 & "='" & SqlText(거래처.사용자암호) & "'"
+            End If
+            If 거래처필드.암호힌트1 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.암호힌트1 & "='" & SqlText(거래처.암호힌트1) & "'"
+            End If
+            If 거래처필드.암호힌트2 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.암호힌트2 & "='" & SqlText(거래처.암호힌트2) & "'"
+            End If
+            If 거래처필드.메일수신여부 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.메일수신여부 & "='" & SqlText(거래처.메일수신여부) & "'"
+            End If
+            If 거래처필드.적립포인트 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.적립포인트 & " = " & CStr(거래처.적립포인트)
+            End If
+            If 거래처필드.고객등급 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.고객등급 & "='" & SqlText(거래처.고객등급) & "'"
+            End If
+            If 거래처필드.고객등급유효시작일자 <> "" And 거래처.고객등급유효시작일자.Year <> 1 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                If Common.g_작업환경.DB종류 = "MYSQL" Then
+                    strFields = strFields & 거래처필드.고객등급유효시작일자 & "=" & DATE_QT & 거래처.고객등급유효시작일자.ToShortDateString & DATE_QT
+                Else
+                    strFields = strFields & 거래처필드.고객등급유효시작일자 & "=" & DATE_QT & 거래처.고객등급유효시작일자.ToString("u").Replace("Z", "") & DATE_QT
+                End If
+            End If
+            If 거래처필드.고객등급유효종료일자 <> "" And 거래처.고객등급유효종료일자.Year <> 1 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                If Common.g_작업환경.DB종류 = "MYSQL" Then
+                    strFields = strFields & 거래처필드.고객등급유효종료일자 & "=" & DATE_QT & 거래처.고객등급유효종료일자.ToShortDateString & DATE_QT
+                Else
+                    strFields = strFields & 거래처필드.고객등급유효종료일자 & "=" & DATE_QT & 거래처.고객등급유효종료일자.ToString("u").Replace("Z", "") & DATE_QT
                 End If
 
-                If 거래처필드.전화 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.전화 & "='" & SqlText(거래처.전화) & "'"
+            End If
+            If 거래처필드.상태 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.긴급전화 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.긴급전화 & "='" & SqlText(거래처.긴급전화) & "'"
+                strFields = strFields & 거래처필드.상태 & "='" & SqlText(거래처.상태) & "'"
+            End If
+            If 거래처필드.탈퇴일자 <> "" And 거래처.탈퇴일자.Year <> 1 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-
-                If 거래처필드.팩스 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.팩스 & "='" & SqlText(거래처.팩스) & "'"
-                End If
-                If 거래처필드.우편번호 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.우편번호 & "='" & SqlText(거래처.우편번호) & "'"
-                End If
-                If 거래처필드.주소 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.주소 & "='" & SqlText(거래처.주소) & "'"
-                End If
-                If 거래처필드.상가명_동 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.상가명_동 & "='" & SqlText(거래처.상가명_동) & "'"
-                End If
-                If 거래처필드.전자우편 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.전자우편 & "='" & SqlText(거래처.전자우편) & "'"
-                End If
-                If 거래처필드.사용자아이디 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.사용자아이디 & "='" & SqlText(거래처.사용자아이디) & "'"
-                End If
-                If 거래처필드.사용자암호 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.사용자암호 & "='" & SqlText(거래처.사용자암호) & "'"
-                End If
-                If 거래처필드.암호힌트1 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.암호힌트1 & "='" & SqlText(거래처.암호힌트1) & "'"
-                End If
-                If 거래처필드.암호힌트2 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.암호힌트2 & "='" & SqlText(거래처.암호힌트2) & "'"
-                End If
-                If 거래처필드.메일수신여부 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.메일수신여부 & "='" & SqlText(거래처.메일수신여부) & "'"
-                End If
-                If 거래처필드.적립포인트 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.적립포인트 & " = " & CStr(거래처.적립포인트)
-                End If
-                If 거래처필드.고객등급 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.고객등급 & "='" & SqlText(거래처.고객등급) & "'"
-                End If
-                If 거래처필드.고객등급유효시작일자 <> "" And 거래처.고객등급유효시작일자.Year <> 1 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    If Common.g_작업환경.DB종류 = "MYSQL" Then
-                        strFields = strFields & 거래처필드.고객등급유효시작일자 & "=" & DATE_QT & 거래처.고객등급유효시작일자.ToShortDateString & DATE_QT
-                    Else
-                        strFields = strFields & 거래처필드.고객등급유효시작일자 & "=" & DATE_QT & 거래처.고객등급유효시작일자.ToString("u").Replace("Z", "") & DATE_QT
-                    End If
-                End If
-                If 거래처필드.고객등급유효종료일자 <> "" And 거래처.고객등급유효종료일자.Year <> 1 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    If Common.g_작업환경.DB종류 = "MYSQL" Then
-                        strFields = strFields & 거래처필드.고객등급유효종료일자 & "=" & DATE_QT & 거래처.고객등급유효종료일자.ToShortDateString & DATE_QT
-                    Else
-                        strFields = strFields & 거래처필드.고객등급유효종료일자 & "=" & DATE_QT & 거래처.고객등급유효종료일자.ToString("u").Replace("Z", "") & DATE_QT
-                    End If
-
-                End If
-                If 거래처필드.상태 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.상태 & "='" & SqlText(거래처.상태) & "'"
-                End If
-                If 거래처필드.탈퇴일자 <> "" And 거래처.탈퇴일자.Year <> 1 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    If Common.g_작업환경.DB종류 = "MYSQL" Then
-                        strFields = strFields & 거래처필드.탈퇴일자 & "=" & DATE_QT & 거래처.탈퇴일자.ToShortDateString & DATE_QT
-                    Else
-                        strFields = strFields & 거래처필드.탈퇴일자 & "=" & DATE_QT & 거래처.탈퇴일자.ToString("u").Replace("Z", "") & DATE_QT
-                    End If
-
-                End If
-                If 거래처필드.고객담당자 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.고객담당자 & "='" & SqlText(거래처.고객담당자) & "'"
-                End If
-                If 거래처필드.폐기여부 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.폐기여부 & "='" & SqlText(거래처.폐기여부) & "'"
+                If Common.g_작업환경.DB종류 = "MYSQL" Then
+                    strFields = strFields & 거래처필드.탈퇴일자 & "=" & DATE_QT & 거래처.탈퇴일자.ToShortDateString & DATE_QT
+                Else
+                    strFields = strFields & 거래처필드.탈퇴일자 & "=" & DATE_QT & 거래처.탈퇴일자.ToString("u").Replace("Z", "") & DATE_QT
                 End If
 
-                If 거래처필드.상호 <> "" And 거래처필드.상호 <> 거래처필드.거래처명 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.상호 & "='" & SqlText(거래처.상호) & "'"
+            End If
+            If 거래처필드.고객담당자 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.사업자번호 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.사업자번호 & "='" & SqlText(거래처.사업자번호) & "'"
+                strFields = strFields & 거래처필드.고객담당자 & "='" & SqlText(거래처.고객담당자) & "'"
+            End If
+            If 거래처필드.폐기여부 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.사업장우편번호 <> "" And 거래처필드.사업장우편번호 <> 거래처필드.우편번호 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.사업장우편번호 & "='" & SqlText(거래처.사업장우편번호) & "'"
-                End If
-                If 거래처필드.사업장주소 <> "" And 거래처필드.사업장주소 <> 거래처필드.주소 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.사업장주소 & "='" & SqlText(거래처.사업장주소) & "'"
-                End If
-                If 거래처필드.사업장상가명_동 <> "" And 거래처필드.사업장상가명_동 <> 거래처필드.상가명_동 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.사업장상가명_동 & "='" & SqlText(거래처.사업장상가명_동) & "'"
-                End If
-                If 거래처필드.업태 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.업태 & "='" & SqlText(거래처.업태) & "'"
-                End If
-                If 거래처필드.업종 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.업종 & "='" & SqlText(거래처.업종) & "'"
-                End If
-                If 거래처필드.주거래품목 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.주거래품목 & "='" & SqlText(거래처.주거래품목) & "'"
-                End If
-                If 거래처필드.상품dc율 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.상품dc율 & "=" & CStr(거래처.상품dc율)
-                End If
-                If 거래처필드.홈페이지 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.홈페이지 & "='" & SqlText(거래처.홈페이지) & "'"
-                End If
-                If 거래처필드.비고 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.비고 & "='" & SqlText(거래처.비고) & "'"
-                End If
-                If 거래처필드.대표자명 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.대표자명 & "='" & SqlText(거래처.대표자명) & "'"
-                End If
-                If 거래처필드.대표자내선번호 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.대표자내선번호 & "='" & SqlText(거래처.대표자내선번호) & "'"
-                End If
-                If 거래처필드.대표자긴급전화 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.대표자긴급전화 & "='" & SqlText(거래처.대표자긴급전화) & "'"
-                End If
+                strFields = strFields & 거래처필드.폐기여부 & "='" & SqlText(거래처.폐기여부) & "'"
+            End If
 
-                If 거래처필드.대표자전자우편 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.대표자전자우편 & "='" & SqlText(거래처.대표자전자우편) & "'"
+            If 거래처필드.상호 <> "" And 거래처필드.상호 <> 거래처필드.거래처명 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.담당자명 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.담당자명 & "='" & SqlText(거래처.담당자명) & "'"
+                strFields = strFields & 거래처필드.상호 & "='" & SqlText(거래처.상호) & "'"
+            End If
+            If 거래처필드.사업자번호 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.담당자내선번호 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.담당자내선번호 & "='" & SqlText(거래처.담당자내선번호) & "'"
+                strFields = strFields & 거래처필드.사업자번호 & "='" & SqlText(거래처.사업자번호) & "'"
+            End If
+            If 거래처필드.사업장우편번호 <> "" And 거래처필드.사업장우편번호 <> 거래처필드.우편번호 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.담당자긴급전화 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.담당자긴급전화 & "='" & SqlText(거래처.담당자긴급전화) & "'"
+                strFields = strFields & 거래처필드.사업장우편번호 & "='" & SqlText(거래처.사업장우편번호) & "'"
+            End If
+            If 거래처필드.사업장주소 <> "" And 거래처필드.사업장주소 <> 거래처필드.주소 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.담당자전자우편 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.담당자전자우편 & "='" & SqlText(거래처.담당자전자우편) & "'"
+                strFields = strFields & 거래처필드.사업장주소 & "='" & SqlText(거래처.사업장주소) & "'"
+            End If
+            If 거래처필드.사업장상가명_동 <> "" And 거래처필드.사업장상가명_동 <> 거래처필드.상가명_동 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.최종수정일자 <> "" And 거래처.최종수정일자.Year <> 1 Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    If Common.g_작업환경.DB종류 = "MYSQL" Then
-                        strFields = strFields & 거래처필드.최종수정일자 & "=" & DATE_QT & 거래처.최종수정일자.ToShortDateString & DATE_QT
-                    Else
-                        strFields = strFields & 거래처필드.최종수정일자 & "=" & DATE_QT & 거래처.최종수정일자.ToString("u").Replace("Z", "") & DATE_QT
-                    End If
+                strFields = strFields & 거래처필드.사업장상가명_동 & "='" & SqlText(거래처.사업장상가명_동) & "'"
+            End If
+            If 거래처필드.업태 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
-                If 거래처필드.최종수정자 <> "" Then
-                    If strFields <> "" Then
-                        strFields = strFields & ","
-                    End If
-                    strFields = strFields & 거래처필드.최종수정자 & "='" & SqlText(거래처.최종수정자) & "'"
+                strFields = strFields & 거래처필드.업태 & "='" & SqlText(거래처.업태) & "'"
+            End If
+            If 거래처필드.업종 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
                 End If
+                strFields = strFields & 거래처필드.업종 & "='" & SqlText(거래처.업종) & "'"
+            End If
+            If 거래처필드.주거래품목 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.주거래품목 & "='" & SqlText(거래처.주거래품목) & "'"
+            End If
+            If 거래처필드.상품dc율 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.상품dc율 & "=" & CStr(거래처.상품dc율)
+            End If
+            If 거래처필드.홈페이지 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.홈페이지 & "='" & SqlText(거래처.홈페이지) & "'"
+            End If
+            If 거래처필드.비고 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.비고 & "='" & SqlText(거래처.비고) & "'"
+            End If
+            If 거래처필드.대표자명 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.대표자명 & "='" & SqlText(거래처.대표자명) & "'"
+            End If
+            If 거래처필드.대표자내선번호 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.대표자내선번호 & "='" & SqlText(거래처.대표자내선번호) & "'"
+            End If
+            If 거래처필드.대표자긴급전화 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.대표자긴급전화 & "='" & SqlText(거래처.대표자긴급전화) & "'"
+            End If
+
+            If 거래처필드.대표자전자우편 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.대표자전자우편 & "='" & SqlText(거래처.대표자전자우편) & "'"
+            End If
+            If 거래처필드.담당자명 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.담당자명 & "='" & SqlText(거래처.담당자명) & "'"
+            End If
+            If 거래처필드.담당자내선번호 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.담당자내선번호 & "='" & SqlText(거래처.담당자내선번호) & "'"
+            End If
+            If 거래처필드.담당자긴급전화 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.담당자긴급전화 & "='" & SqlText(거래처.담당자긴급전화) & "'"
+            End If
+            If 거래처필드.담당자전자우편 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.담당자전자우편 & "='" & SqlText(거래처.담당자전자우편) & "'"
+            End If
+            If 거래처필드.최종수정일자 <> "" And 거래처.최종수정일자.Year <> 1 Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                If Common.g_작업환경.DB종류 = "MYSQL" Then
+                    strFields = strFields & 거래처필드.최종수정일자 & "=" & DATE_QT & 거래처.최종수정일자.ToShortDateString & DATE_QT
+                Else
+                    strFields = strFields & 거래처필드.최종수정일자 & "=" & DATE_QT & 거래처.최종수정일자.ToString("u").Replace("Z", "") & DATE_QT
+                End If
+            End If
+            If 거래처필드.최종수정자 <> "" Then
+                If strFields <> "" Then
+                    strFields = strFields & ","
+                End If
+                strFields = strFields & 거래처필드.최종수정자 & "='" & SqlText(거래처.최종수정자) & "'"
             End If
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical)
@@ -2124,7 +2125,7 @@ finished:
             End If
             b_ret = cls일련번호발행대장.get일련번호(tableName, ID)
             If b_ret = False Then
-                GoTo getMaxID거래처마스터_ret
+                Throw New Exception("일련번호를 발행하지 못했습니다.")
             End If
             b_ret = True
         Catch ex As Exception
