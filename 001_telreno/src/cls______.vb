@@ -190,6 +190,7 @@ Public Class cls상품매입가격
             odbcDr.Close()
         Catch ex As Exception
             ret = False
+            Call resetodbcCmd(odbcCmd, odbcDr)
             Throw New Exception(ex.ToString)
         End Try
         Call resetodbcCmd(odbcCmd, odbcDr)
