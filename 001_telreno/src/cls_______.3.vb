@@ -819,6 +819,7 @@ Public Class cls계산서발행대장
                 ' looked up once the register row is deleted. If this returns False, the register
                 ' rows are left in place.
                 If myP품목리스트.delete레코드BY등록번호(dt등록일자, n등록번호) = False Then
+                    delete레코드BY전표번호 = False
                     Exit Try
                 End If
             End If
