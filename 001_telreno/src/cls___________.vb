@@ -141,9 +141,9 @@ Public Class cls거래처별매입매출실적표
 
             ' Dates are placed in the SQL text as literals, not as parameters, so they do not
             ' shift the order of the ? placeholders.
-            str시작일자 = g_작업환경.str날짜구분문자 _
+            str시작일자 = DATE_QT _
                 & dt시작일자.ToShortDateString() & DATE_QT
-            str종료일자 = g_작업환경.str날짜구분문자 _
+            str종료일자 = DATE_QT _
                 & dt종료일자.ToShortDateString() & DATE_QT
 
 
@@ -209,15 +209,15 @@ Public Class cls거래처별매입매출실적표
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
                         & "' THEN 전표.매출원가 ELSE 0 END) as 매출원가합계"
                     If bVAT포함매출 Then str전표Select = str전표Select _
-                        & ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 _
+                        & ",SUM(CASE WHEN (전표.전표종류='" & cls전표종류.매출 _
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
-                        & "' AND 전표.부가세 <> 0 THEN 전표.합계금액 ELSE 0 END) as 매출금액합계" _
-                        & ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 _
+                        & "') AND 전표.부가세 <> 0 THEN 전표.합계금액 ELSE 0 END) as 매출금액합계" _
+                        & ",SUM(CASE WHEN (전표.전표종류='" & cls전표종류.매출 _
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
-                        & "' AND 전표.부가세 <> 0 THEN 전표.부가세 ELSE 0 END) as 매출부가세합계" _
-                        & ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 _
+                        & "') AND 전표.부가세 <> 0 THEN 전표.부가세 ELSE 0 END) as 매출부가세합계" _
+                        & ",SUM(CASE WHEN (전표.전표종류='" & cls전표종류.매출 _
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
-                        & "' AND 전표.부가세 <> 0 THEN 전표.매출원가 ELSE 0 END) as 매출원가합계"
+                        & "') AND 전표.부가세 <> 0 THEN 전표.매출원가 ELSE 0 END) as 매출원가합계"
 
                     If b세액미포함금액계산 Then
                         str전표Select = str전표Select _
