@@ -217,6 +217,7 @@ Partial Public Class frmMain
         Try
             Dim o_frm As New frm0088
             o_frm.ShowDialog()
+            o_frm.Dispose()
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
@@ -230,6 +231,7 @@ Partial Public Class frmMain
             o_frm5120.m_b자동선택 = False
             o_frm5120.m_str거래처명 = ""
             o_frm5120.ShowDialog()
+            o_frm5120.Dispose()
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
