@@ -171,9 +171,9 @@ Partial Public Class frmMain
                 bRet = False
             End Try
 
-            ' bRet is reset to True here, so the warning below reflects only this 부품수량 step.
-            ' Results of the 조립품정보 and 조립품구성 steps above are overwritten and never reach the check
-            ' at 200.
+            ' bRet is reset to True here, so it reflects only this 부품수량 step. The check below also
+            ' looks for the 조립품정보 and 조립품구성 tables, so a failure in those steps still shows the
+            ' warning (their flags stay False where the tables existed already).
             Try
                 bRet = True
                 If g_작업환경.패치_조립품정보_부품수량 = False Then
@@ -190,7 +190,7 @@ Partial Public Class frmMain
 
             ' The progress dialog is hidden while the message box is up and then shown again.
             ' Startup continues even when this step failed.
-            If bRet = False Then
+            If bRet = False OrElse Not cls자료관리.existTable(cls조립품정보.TBLNAME_조립품) OrElse Not cls자료관리.existTable(cls조립품구성.TBLNAME_조립품구성) Then
                 _progressDialog.Visible = False
                 MsgBox("조립품관련 기능 업데이트에 실패하여 조립품관련 기능을" & vbCrLf & _
                         "사용할 수 없습니다." & vbCrLf & vbCrLf & _
@@ -730,7 +730,7 @@ Partial Public Class frmMain
             m_게시판.loadSpread(spread사내게시판)
             set사내게시판_결과()
 
-            If spread사내게시판.ActiveSheet.ActiveRowIndex > 0 Then
+            If spread사내게시판.ActiveSheet.ActiveRowIndex >= 0 AndAlso spread사내게시판.ActiveSheet.RowCount > 0 Then
                 getValueSpread사내게시판(0)
                 set사내게시판_DialogItems()
             End If
