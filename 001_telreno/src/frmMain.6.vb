@@ -80,6 +80,7 @@ Partial Public Class frmMain : Inherits System.Windows.Forms.Form
         ' every call.
         Dim frm2930신상품등록 As New DiscountSalesForm
         frm2930신상품등록.ShowDialog()
+        frm2930신상품등록.Dispose()
     End Sub
     Private Sub launch2939()
 
