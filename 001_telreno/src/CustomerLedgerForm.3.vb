@@ -38,6 +38,7 @@ Partial Public Class CustomerLedgerForm
         ' On a monochrome page the amount colours fall back to black and the watermark to light
         ' gray. demoBrush is assigned only here.
         If Not e.PageSettings.Color Then
+            demoBrush.Dispose()
             demoBrush = New System.Drawing.SolidBrush(System.Drawing.Color.LightGray)
             clr입금 = System.Drawing.Color.Black
             clr출금 = System.Drawing.Color.Black
@@ -534,6 +535,7 @@ NextPage:
                             ' Empty text, including blanked zeros, is skipped rather than drawn.
                             If wrapped_text <> "" Then e.Graphics.DrawString(wrapped_text, item_font, CType(item_brush, System.Drawing.Brush), left, bk_rect.Y)
                             If item_brush IsNot Me.brush Then item_brush.Dispose()
+                            If item_font IsNot font자료 And item_font IsNot font상품 Then item_font.Dispose()
 
                             If bk_rect.Y > max_item Then max_item = bk_rect.Y
                         Next j
