@@ -119,9 +119,9 @@ Partial Public Class ProductMasterForm
                 Throw New Exception(msg)
             End If
 
-            ' The date part uses the current culture's short date pattern. Saving twice on the
-            ' same day targets the same path.
-            fname = cls작업환경.출력문서폴더 & "\" & Me.SCR_ID & "_" & Date.Now.ToShortDateString & ".xls"
+            ' The date part is yyyy-MM-dd, so no culture puts a path separator in the name.
+            ' Saving twice on the same day targets the same path.
+            fname = cls작업환경.출력문서폴더 & "\" & Me.SCR_ID & "_" & Date.Now.ToString("yyyy-MM-dd") & ".xls"
             Me.spread상품마스터.SaveExcel(fname, FarPoint.Win.Spread.Model.IncludeHeaders.BothCustomOnly)
         Catch ex As Exception
             disErrMsg(Me.SCR_ID, "엑셀파일로 저장중 오류가 발생하였습니다.", ex, 0)
@@ -156,6 +156,7 @@ Partial Public Class ProductMasterForm
         Next
 
         Me.FSIZE_자료 = g_작업환경.일반보고서_자료글꼴_크기
+        If Me.font자료 IsNot Nothing Then Me.font자료.Dispose()
         Me.font자료 = New Font(g_작업환경.일반보고서_자료글꼴_이름, Me.FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
         Me.page_no = 1
         Me.current_row = 0
