@@ -760,9 +760,9 @@ sub_exit:
                 Throw New Exception(s_error_msg)
             End If
 
-            ' The file goes to 출력문서폴더, named from the screen ID plus today's short date, e.g.
-            ' "5100-거래처정보 관리_" followed by the date and ".xls".
-            s_엑셀파일 = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & Date.Now.ToShortDateString & ".xls"
+            ' The file goes to 출력문서폴더, named from the screen ID plus today's date, e.g.
+            ' "5100-거래처정보 관리_" followed by the date as yyyy-MM-dd and ".xls".
+            s_엑셀파일 = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & Date.Now.ToString("yyyy-MM-dd") & ".xls"
             spread거래처마스터.SaveExcel(s_엑셀파일, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
         Catch ex As Exception
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
@@ -803,6 +803,7 @@ sub_exit:
         current_row = 0
 
         ' The font size is in millimetres, not points.
+        If font자료 IsNot Nothing Then font자료.Dispose()
         font자료 = New Font(g_작업환경.일반보고서_자료글꼴_이름, FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
 
         i = 0
