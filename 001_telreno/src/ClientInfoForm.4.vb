@@ -90,7 +90,7 @@ Partial Public Class ClientInfoForm
 		If bSkipPage Then e.Graphics.SetClip(New Rectangle(0, 0, 0, 0))
 
 		'흑백인쇄일 경우
-		If Not e.PageSettings.Color Then demoBrush = New System.Drawing.SolidBrush(Color.LightGray)
+		If Not e.PageSettings.Color Then demoBrush.Dispose() : demoBrush = New System.Drawing.SolidBrush(Color.LightGray)
 
 		'------------------------------------------------------------------------------------
 		'첫번째 페이지 그리기
