@@ -929,7 +929,7 @@ Public Class SupplierBalanceForm
                 Throw New Exception(msg)
             End If
 
-            Dim file As String = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & Date.Now.ToShortDateString & ".xls"
+            Dim file As String = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & Date.Now.ToString("yyyy-MM-dd") & ".xls"
 
             Me.spread거래처외상잔액.SaveExcel(file, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
 
@@ -953,6 +953,7 @@ Public Class SupplierBalanceForm
         current_row = 0
 
         FSIZE_자료 = g_작업환경.일반보고서_자료글꼴_크기
+        If font자료 IsNot Nothing Then font자료.Dispose()
         font자료 = New Font(g_작업환경.일반보고서_자료글꼴_이름, FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
     End Sub
     Private Sub pd1_EndPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
@@ -994,16 +995,20 @@ Public Class SupplierBalanceForm
         to_page = e.PageSettings.PrinterSettings.ToPage
 
         If e.PageSettings.Color = False Then
+            Me.demoBrush.Dispose()
             Me.demoBrush = New SolidBrush(Color.LightGray)
         End If
+NextPage:
         Call e.Graphics.Clear(Color.White)
+        ' Pages before the chosen range are laid out with nothing drawn, so the rows still advance.
+        If print_range = System.Drawing.Printing.PrintRange.SomePages And page_no < from_page Then e.Graphics.SetClip(Rectangle.Empty)
 
         r = Me.current_row
 
         With Me.spread거래처외상잔액.ActiveSheet
             If (((print_range = System.Drawing.Printing.PrintRange.AllPages) Or _
                 ((print_range = System.Drawing.Printing.PrintRange.SomePages) And _
-                 ((page_no >= from_page) And (page_no <= to_page))) _
+                 (page_no <= to_page)) _
                 ) And (r < .RowCount)) Then
                 Dim dblWidth As Double
                 Dim dblHeight As Double
@@ -1263,6 +1268,10 @@ nextSheet:
         End With
 
         page_no = page_no + 1
+        If print_range = System.Drawing.Printing.PrintRange.SomePages And page_no <= from_page And e.HasMorePages Then
+            e.Graphics.ResetClip()
+            GoTo NextPage
+        End If
     End Sub
 
     Private Sub process인쇄(Optional ByVal b미리보기 As Boolean = False)
