@@ -652,7 +652,7 @@ Partial Public Class Dialog2030Form
             End If
 
             str파일명 = cls작업환경.출력문서폴더 & "\" & SCR_ID & _
-                        Date.Now.ToShortDateString & _
+                        Date.Now.ToString("yyyy-MM-dd") & _
                         ".xls"
             spread카드매출리스트.SaveExcel(str파일명, FarPoint.Win.Spread.Model.IncludeHeaders.RowHeadersCustomOnly)
         Catch ex As Exception
