@@ -461,8 +461,8 @@ Partial Public Class SalesSlipForm
             End If
             Me.Cursor = Cursors.WaitCursor
             ' 파일명 설정
-            Dim s_파일명 As String = cls작업환경.출력문서폴더 & "\2100-전표리스트_" & dt시작일자.Value.ToShortDateString() & "_" & _
-                dt종료일자.Value.ToShortDateString() & "_" & DateTime.Now.ToShortDateString() & ".xls"
+            Dim s_파일명 As String = cls작업환경.출력문서폴더 & "\2100-전표리스트_" & dt시작일자.Value.ToString("yyyy-MM-dd") & "_" & _
+                dt종료일자.Value.ToString("yyyy-MM-dd") & "_" & DateTime.Now.ToString("yyyy-MM-dd") & ".xls"
 
             spread전표리스트.SaveExcel(s_파일명, IncludeHeaders.ColumnHeadersCustomOnly)
 
