@@ -641,6 +641,30 @@ Public Class MasterDataTests
         Assert.Equal({"", "Print"}, Ui.Shown)
     End Sub
 
+    ''' <summary>
+    ''' Pages 2 to 2, as the print dialog sets them (drawn by a preview controller): the rows of page 1 are
+    ''' laid out unseen, so the one page drawn holds the rows after them, up to the last.
+    ''' </summary>
+    <Fact>
+    Public Sub Employee_PageRangeFromPage2DrawsItsOwnRows()
+        Login("t6500r", "6500")
+        For i As Integer = 1 To 60
+            AddEmployee("E" & i.ToString("00"), "직원" & i, "Y")
+        Next
+        Answer(DialogResult.OK)
+        Dim f As EmployeeMasterForm = Open6500()
+        Dim doc As Printing.PrintDocument = f.UltraPrintDocument1
+        Dim rows As New List(Of Integer)
+        AddHandler doc.PrintPage, Sub(s, e) rows.Add(Field(Of Integer)(f, "current_row"))
+        doc.PrinterSettings.PrintRange = Printing.PrintRange.SomePages
+        doc.PrinterSettings.FromPage = 2
+        doc.PrinterSettings.ToPage = 2
+        doc.PrintController = New Printing.PreviewPrintController
+        doc.Print()
+        Assert.Equal({61}, rows) ' E01 to E60 and the administrator: 54 rows on page 1, the other 7 on page 2
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub Employee_EmptyNameIsRefusedAndSavesNothing()
         Login("t6500n", "6500")
