@@ -1298,7 +1298,7 @@ Partial Public Class TradeStatementForm
                                     Dim i_Enter2 As Integer = InStr(s, "\n")
                                     SizeF1 = e.Graphics.MeasureString(s, font하단내부전달)
                                     If i_Enter <> 0 Or i_Enter2 <> 0 Or SizeF1.Width > mm2unit(attack_width) Then
-                                        If i_Enter <> 0 Then
+                                        If i_Enter <> 0 And (i_Enter2 = 0 Or i_Enter < i_Enter2) Then
                                             s0 = Mid(s, 1, i_Enter - 1)
                                             If s.Length > i_Enter Then
                                                 If Mid(s, i_Enter + 1, 1) = vbLf Then
