@@ -181,8 +181,8 @@ Public Class CashVoucherForm
             End If
             If m_전표.write전표레코드(m_strCallerID, m_전표, DbManager.cls기록종류.추가) AndAlso _
                o자동분개.전표관련자료기록(m_strCallerID, m_전표, True) AndAlso _
-               o자동분개.거래처관련자료기록(m_strCallerID, m_전표) Then
-                DbManager.commitTrans()
+               o자동분개.거래처관련자료기록(m_strCallerID, m_전표) AndAlso _
+               DbManager.commitTrans() Then
                 b_tran = False
             Else
                 DbManager.rollbackTrans()
