@@ -563,7 +563,7 @@ Partial Public Class Dialog2030Form
                             End If
 
                             If bln트랜잭션적용 Then
-                                DbManager.commitTrans()
+                                If Not DbManager.commitTrans() Then Exit Try
                             End If
 
                             bln트랜잭션적용 = False
