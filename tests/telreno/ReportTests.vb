@@ -184,4 +184,21 @@ Public Class ReportTests
         f.Close()
     End Sub
 
+    ''' <summary>Issue 34: a period that starts on the 31st is compared with the period from the last day of the shorter month before.</summary>
+    <Fact>
+    Public Sub PeriodStartingOnThe31stAfterAShorterMonth()
+        Dim main As frmMain = Start()
+        Sale(#2/28/2026#, 10000)
+        Sale(#3/31/2026#, 50000)
+        Ui.ClickTool(main, "2510")
+        Dim f As SettlementReportForm = Dialog.Dialog2510
+        f.rb기간.PerformClick()
+        f.dt시작일자.Value = #3/31/2026#
+        f.dt종료일자.Value = #3/31/2026#
+        f.btn검색.PerformClick()
+        Assert.Empty(Ui.Shown)
+        Assert.Equal("50,000|10,000", Cells(f, 6, 1, 2))
+        f.Close()
+    End Sub
+
 End Class

@@ -206,6 +206,20 @@ Public Class VoucherTests
         Assert.Equal(0, Count(cls매입매출장.TBLNAME_매입매출장, cls전표종류.매출))
         Assert.Equal(0, Count(cls거래처원장.TBLNAME_거래처원장, cls전표종류.매출))
     End Sub
+    ' Issue 34: a product picked on a line without a quantity gets quantity 1 and that line's amounts.
+    <Fact>
+    Public Sub AProductPickedOnALineWithoutQuantityIsPricedForOne()
+        Setup()
+        TestDb.Scalar("UPDATE " & cls상품마스터.TBLNAME_상품마스터 & " SET 상품소매출가격=1000 WHERE 상품코드='P001'")
+        Ui.OnDialog = Sub(d) If TypeOf d Is ProductSearchForm Then Raise(d.Controls.OfType(Of DataGridView)().First(), "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
+        Ui.ClickTool(Open2100(), "매출전표")
+        Dim v = Last2120()
+        Application.DoEvents()
+        Dim sp = Ctl(Of FarPoint.Win.Spread.FpSpread)(v, "spread매입매출장")
+        EditCell(sp, 0, 5, "볼펜")
+        Assert.Equal("볼펜|1|1,000", String.Join("|", {5, 10, 13}.Select(Function(c) sp.ActiveSheet.Cells(0, c).Text)))
+        v.Close()
+    End Sub
     <Fact>
     Public Sub EditRepostsViewIsReadOnlyAndPreEditOpens()
         Setup()
