@@ -97,6 +97,7 @@ Partial Public Class cls매입매출장
             ' This returns before anything is queried, so the grid keeps its old rows.
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", vbInformation)
+                If sb1 IsNot Nothing Then prgbar.Dispose()
                 Return False
             End If
 
@@ -343,6 +344,7 @@ Partial Public Class cls매입매출장
             loadSpread영업사원별거래내역 = False
             Call resetodbcCmd(cmd, dr)
             If sb1 IsNot Nothing Then prgbar.Visible = False
+            If sb1 IsNot Nothing Then prgbar.Dispose()
             If sb1 IsNot Nothing Then sb1.Refresh()
             ' Cleanup is repeated here because the lines after End Try do not run on this path.
             ' The rethrow loses the original exception type.
@@ -351,6 +353,7 @@ Partial Public Class cls매입매출장
 
         Call resetodbcCmd(cmd, dr)
         If sb1 IsNot Nothing Then prgbar.Visible = False
+        If sb1 IsNot Nothing Then prgbar.Dispose()
         If sb1 IsNot Nothing Then sb1.Refresh()
 
         Return loadSpread영업사원별거래내역
