@@ -732,6 +732,7 @@ Public Class cls계정일계
             result = False
             If Not sb1 Is Nothing Then
                 pb1.Visible = False
+                pb1.Dispose()
                 sb1.Refresh()
             End If
             Call resetodbcCmd(cmd, reader)
@@ -745,6 +746,7 @@ Public Class cls계정일계
         Call resetodbcCmd(cmd1, reader)
         If Not sb1 Is Nothing Then
             pb1.Visible = False
+            pb1.Dispose()
             sb1.Refresh()
         End If
         Return result
@@ -877,6 +879,7 @@ Public Class cls계정일계
             Call resetodbcCmd(cmd1, reader)
             If Not sb1 Is Nothing And Not pb1 Is Nothing Then
                 pb1.Visible = False
+                pb1.Dispose()
                 sb1.Refresh()
             End If
             Throw New System.Exception(ex.ToString + vbCrLf + vbCrLf + str쿼리)
@@ -888,6 +891,7 @@ Public Class cls계정일계
         Call resetodbcCmd(cmd1, reader)
         If Not sb1 Is Nothing Then
             pb1.Visible = False
+            pb1.Dispose()
             sb1.Refresh()
         End If
         Return result
