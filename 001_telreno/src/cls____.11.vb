@@ -915,6 +915,7 @@ TryAgain:
 
         '--------------------------------------------------------------------------------
         pbar.Visible = False
+        pbar.Dispose()
         If Not sb1 Is Nothing Then sb1.Update()
 
         ' This runs after both success and failure, so the grid is never left hidden.
@@ -1186,6 +1187,7 @@ TryAgain:
             End If
         End If
         odbcRd = Nothing
+        If Not odbcCmd Is Nothing Then odbcCmd.Dispose()
         odbcCmd = Nothing
     End Function
 
