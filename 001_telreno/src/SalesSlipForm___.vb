@@ -368,6 +368,7 @@ Partial Public Class SalesSlipForm
 
 FINISH_LINE:
         pb.Visible = False
+        pb.Dispose()
         Me.Cursor = Cursors.Default
 
         m_bDoEvents = True
