@@ -146,6 +146,27 @@ Public Class LedgerTests
         b.Close()
     End Sub
 
+    ''' <summary>5310: sales on the 2nd of February and of March each close their own day before the month closes.</summary>
+    <Fact>
+    Public Sub LedgerClosesTheDayBetweenTheSameDayOfTwoMonths()
+        Setup("5310")
+        Post(cls전표종류.매출, #2/2/2026#, "C001", 10000, 10000)
+        Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
+        Dialog.EnsureDialog5310()
+        Dim f As CustomerLedgerForm = Dialog.Dialog5310
+        f.Show()
+        Application.DoEvents()
+        f.dt시작일자.Value = #2/1/2026#
+        f.dt종료일자.Value = 작업일
+        f.ed거래처명.Text = "가나상사=C001"
+        f.btn검색.PerformClick()
+        Dim sheet = f.spread거래처원장.ActiveSheet
+        Assert.Equal("전일 이월잔액,매출,일계,월계,전월 이월잔액,매출,일계,월계,누계", String.Join(",", Rows(sheet, 4).Split(","c).Take(9)))
+        Assert.Equal("0|10,000|10,000|10,000|10,000|60,000|50,000|50,000|60,000", String.Join("|", Enumerable.Range(0, 9).Select(Function(r) sheet.Cells(r, 21).Text)))
+        Assert.Empty(Ui.Shown)
+        f.Close()
+    End Sub
+
     ''' <summary>3005 closes February and March: day closings, and the month closings 5300's 현잔액집계 then sums.</summary>
     <Fact>
     Public Sub DailyClosingBatchClosesDaysAndMonths()
