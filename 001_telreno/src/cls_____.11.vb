@@ -200,7 +200,7 @@ Partial Public Class cls매입매출장
 
                         '첫번째 행에서 취급해야할것 => 대상월, 판매누계등 초기화.
                         해당일자 = DateTime.Parse(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal("거래일자")), "S"))
-                        n대상월 = 해당일자.Month
+                        n대상월 = 해당일자.Year * 100 + 해당일자.Month
                     End If
 
                     해당일자_매입매출.Reset()
@@ -239,12 +239,12 @@ Partial Public Class cls매입매출장
                     해당일자_매입매출.실재고 = 해당일자_매입매출.재고수량 - 해당일자_매입매출.데모출입 - 해당일자_매입매출.위탁출입
                     '=====================================================================================
                     해당일자 = DateTime.Parse(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal("거래일자")), "S"))
-                    n현재월 = 해당일자.Month
+                    n현재월 = 해당일자.Year * 100 + 해당일자.Month
 
                     ' A month change writes the previous month's subtotal and then a carry row
                     ' before the current movement row. n대상월 is first set from the first fetched
-                    ' row, so no subtotal appears ahead of the first month. Only the month number
-                    ' is compared, so the break depends on the date ordering of the query.
+                    ' row, so no subtotal appears ahead of the first month. Year and month are
+                    ' compared together, so the same month of another year also breaks.
                     If n대상월 <> n현재월 Then
                         ' n행위치 already holds an added empty row at this point, so the subtotal
                         ' overwrites that row instead of adding another.
