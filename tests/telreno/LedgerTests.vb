@@ -217,6 +217,23 @@ Public Class LedgerTests
         main.Dispose()
     End Sub
 
+    ''' <summary>8004 carries an equity account's balance once, not once per partner and again as an account total.</summary>
+    <Fact>
+    Public Sub CarryForwardWritesAnEquityBalanceOnce()
+        Setup()
+        TestDb.Scalar("INSERT INTO " & cls계정과목.TBLNAME_계정과목 & " (계정코드, 계정명, 차대변구분, 계정대분류, 그룹식별자, 수정가능여부, 폐기여부) VALUES ('자본', '자본금', '대', '31', '', 'N', 'N')")
+        TestDb.Scalar("INSERT INTO " & cls계정원장.TBLNAME_계정원장 & " (거래일자, 자료종류, 전표번호, 거래처코드, 계정코드, 차변금액, 대변금액, 폐기여부) VALUES ('2026-01-02', '0', 1, '', '자본', 0, 1000000, 'N')")
+        Ui.AutoClose(DialogResult.Yes)
+        Dim main As New frmMain With {.m_bDoEvents = True}
+        Ui.ClickTool(main, "8004")
+        Dim f As Dialog8004Form = Dialog.Dialog8004
+        Application.DoEvents()
+        f.btn이월.PerformClick()
+        Assert.Equal(1000000.0, CDbl(TestDb.Scalar("SELECT SUM(대변금액 - 차변금액) FROM " & cls계정원장.TBLNAME_계정원장 & " WHERE 자료종류='1' AND 거래일자='2027-01-01' AND 계정코드='자본'")))
+        f.Close()
+        main.Dispose()
+    End Sub
+
     ''' <summary>5310 from the main menu for a typed partner; 전표조회 opens the voucher in 2120, 계산서발행내역 opens 5210.</summary>
     <Fact>
     Public Sub LedgerForATypedPartnerOpensItsVoucher()
