@@ -136,7 +136,7 @@ Partial Public Class cls매입매출장
 
 
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.수량 else 0 end) as AS선출고"
-                strSql = strSql & ",avg(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 else 0 end) as 평균AS선출고단가"
+                strSql = strSql & ",avg(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 else null end) as 평균AS선출고단가"
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.합계금액 else 0 end) as AS선출고금액"
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.재고조정 & "' then 입출.수량 else 0 end) as 재고조정"
                 strSql = strSql & ",sum(case when 입출.전표종류='" & cls전표종류.데모위탁 & "' THEN 입출.수량 else 0 end) as 데모출입"
