@@ -169,7 +169,7 @@ Partial Public Class cls매입매출장
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.수량 else 0 end) as 매입수량"
             str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.단가 end) as 평균매입단가"
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액"
-            str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액세액미포함"
+            str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.공급가 else 0 end) as 매입금액세액미포함"
 
             str_fieldInfo = str_fieldInfo & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.수량 else 0 end) as 매출수량"
             str_fieldInfo = str_fieldInfo & ",avg(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.단가 end) as 평균매출단가"
@@ -283,13 +283,15 @@ Partial Public Class cls매입매출장
                         str그룹아이템 = str그룹아이템 & " 상품." & .상품제조사
                     End If
 
-                    ' The product name is always the last sort key, so a separator is added
+                    ' The product name, when set, is the last sort key, so a separator is added
                     ' whenever an earlier key exists.
-                    If str그룹아이템 <> "" Then
-                        str그룹아이템 = str그룹아이템 & ","
+                    If .상품명 <> "" Then
+                        If str그룹아이템 <> "" Then
+                            str그룹아이템 = str그룹아이템 & ","
+                        End If
+                        '상품명칭
+                        str그룹아이템 = str그룹아이템 & " 상품." & .상품명
                     End If
-                    '상품명칭
-                    str그룹아이템 = str그룹아이템 & " 상품." & .상품명
                     If str그룹아이템 <> "" Then
                         str_fieldInfo = str_fieldInfo & ", " & str그룹아이템
                     End If
