@@ -56,6 +56,7 @@ Partial Public Class cls매입매출장
             ' query is refused.
             If DbManager.g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
+                If Not sb1 Is Nothing Then pbar.Dispose()
                 Return False
             End If
 
@@ -158,12 +159,12 @@ Partial Public Class cls매입매출장
             '--------------------------------------------------------------------
             strSql = strSql + ",sum(case when 입출.전표종류='" + cls전표종류.매입 + "' then 입출.수량 else 0 end) as 매입수량"
 
-            ' Rows of other slip kinds give 0 inside the CASE, so this average is taken over every
-            ' row in the group, not only purchase rows.
-            strSql = strSql + ",avg(case when 입출.전표종류='" + cls전표종류.매입 + "' then 입출.단가 else 0 end) as 평균매입단가"
+            ' Rows of other slip kinds give NULL inside the CASE, so this average is taken over the
+            ' purchase rows only.
+            strSql = strSql + ",avg(case when 입출.전표종류='" + cls전표종류.매입 + "' then 입출.단가 else null end) as 평균매입단가"
             strSql = strSql + ",sum(case when 입출.전표종류='" + cls전표종류.매입 + "' then 입출.합계금액 else 0 end) as 매입금액"
 
-            strSql = strSql + ",sum(case when 입출.전표종류='" + cls전표종류.매입 + "' then 입출.합계금액 else 0 end) as 매입금액세액미포함"
+            strSql = strSql + ",sum(case when 입출.전표종류='" + cls전표종류.매입 + "' then 입출.공급가 else 0 end) as 매입금액세액미포함"
             '--------------------------------------------------------------------
             '매출정보 검색
             '--------------------------------------------------------------------
@@ -173,7 +174,7 @@ Partial Public Class cls매입매출장
                 strSql + ",sum(case when 입출.전표종류='" + cls전표종류.매출 + "' or 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.수량 else 0 end) as 매출수량"
 
             strSql = _
-                strSql + ",avg(case when 입출.전표종류='" + cls전표종류.매출 + "' or 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.단가 else 0 end) as 평균매출단가"
+                strSql + ",avg(case when 입출.전표종류='" + cls전표종류.매출 + "' or 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.단가 else null end) as 평균매출단가"
 
             strSql = _
                 strSql + ",sum(case when 입출.전표종류='" + cls전표종류.매출 + "' or 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.합계금액 else 0 end) as 매출금액"
@@ -211,7 +212,7 @@ Partial Public Class cls매입매출장
                 strSql + ",sum(case when 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.수량 else 0 end) as AS선출고"
 
             strSql = _
-                strSql + ",avg(case when 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.단가 else 0 end) as 평균AS선출고단가"
+                strSql + ",avg(case when 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.단가 else null end) as 평균AS선출고단가"
 
             strSql = _
                 strSql + ",sum(case when 입출.전표종류='" + cls전표종류.AS선출고 + "' then 입출.합계금액 else 0 end) as AS선출고금액"
@@ -309,8 +310,10 @@ Partial Public Class cls매입매출장
                     If strOrder상품 <> "" Then strOrder상품 = strOrder상품 + ","
                     strOrder상품 = strOrder상품 + " 상품." + cls상품.상품제조사
                 End If
-                If strOrder상품 <> "" Then strOrder상품 = strOrder상품 + ","
-                strOrder상품 = strOrder상품 + " 상품." + cls상품.상품명
+                If cls상품.상품명 <> "" Then
+                    If strOrder상품 <> "" Then strOrder상품 = strOrder상품 + ","
+                    strOrder상품 = strOrder상품 + " 상품." + cls상품.상품명
+                End If
                 If strOrder상품 <> "" Then
                     strSql = strSql + ", " + strOrder상품
                 End If
@@ -659,6 +662,7 @@ Partial Public Class cls매입매출장
             Call DbManager.resetodbcCmd(cmd, dataReader)
             If Not sb1 Is Nothing Then
                 pbar.Visible = False
+                pbar.Dispose()
             End If
             If Not sb1 Is Nothing Then
                 sb1.Refresh()
@@ -674,6 +678,7 @@ Partial Public Class cls매입매출장
 
         If Not sb1 Is Nothing Then
             pbar.Visible = False
+            pbar.Dispose()
         End If
 
         If Not sb1 Is Nothing Then
