@@ -126,6 +126,24 @@ Public Class LedgerTests
         f.Close()
     End Sub
 
+    ''' <summary>
+    ''' After 현잔액집계 the partner of an unclosed month has no current-balance row; a sale deleted and
+    ''' entered again then leaves the balance where it was.
+    ''' </summary>
+    <Fact>
+    Public Sub SaleDeletedAndEnteredAgainAfterTheRebuildLeavesTheCurrentBalance()
+        Setup("5300")
+        Dim v As cls전표 = Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
+        Dim f As SupplierBalanceForm = Open5300()
+        Ui.ClickTool(f, "현잔액집계")
+        f.Close()
+        Dim sql As String = "SELECT 외상매출차변 FROM " & cls거래처원장.TBLNAME_거래처원장 & " WHERE 자료종류='4' AND 거래처코드='C001'"
+        Assert.Null(TestDb.Scalar(sql))
+        Assert.True(v.delete전표("t"))
+        Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
+        Assert.Equal(0D, CDec(TestDb.Scalar(sql)))
+    End Sub
+
     ''' <summary>5310 opened from 5300 for the active partner: carry-forward, daily, monthly and running totals.</summary>
     <Fact>
     Public Sub LedgerOpensFromBalancesWithCarryForwardAndTotals()
