@@ -148,6 +148,26 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub Client_EditUpdatesWithThePartnerMasterInTheMainDatabase()
+        Login("t5100m", "5100")
+        AddPartner("C001", "호랑이상사", "2")
+        Answer(DialogResult.OK)
+        g_작업환경.DB분리여부_거래처마스터 = False
+        Try
+            Dim f As ClientInfoForm = Open5100()
+            Search5100(f, "전체=0", "", "200", False)
+            Ui.ClickTool(f, "수정")
+            Text(f, "ed거래처명").Text = "호랑이유통"
+            Press(f, "btnWrite")
+            f.Close()
+            Assert.True(Ui.Shown.Count = 0, String.Join("|", Ui.Shown))
+            Assert.Equal("호랑이유통", TestDb.Scalar("SELECT 거래처명 FROM " & cls거래처마스터.TBLNAME_거래처마스터 & " WHERE 거래처코드='C001'"))
+        Finally
+            g_작업환경.DB분리여부_거래처마스터 = True
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Client_EmptyNameIsRefusedAndSavesNothing()
         Login("t5100n", "5100")
         Answer(DialogResult.OK)
