@@ -319,7 +319,7 @@ Partial Public Class cls거래처원장
                                 여신기준일_datestr = "subdate(" & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT
                                 여신기준일_datestr = 여신기준일_datestr & ",  case when b.여신일수 = 0 or b.여신일수 is null then " & 검색조건_여신한도일수 & " else b.여신일수 end )"
                             Case Else
-                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -" & 검색조건_여신한도일수 & " else -b.여신일수 end"
+                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -(" & 검색조건_여신한도일수 & ") else -b.여신일수 end"
                                 여신기준일_datestr = 여신기준일_datestr & ", " & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT & ")"
                         End Select
 
@@ -411,7 +411,7 @@ Partial Public Class cls거래처원장
                                 여신기준일_datestr = "subdate(" & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT
                                 여신기준일_datestr = 여신기준일_datestr & ",  case when b.여신일수 = 0 or b.여신일수 is null then " & 검색조건_여신한도일수 & " else b.여신일수 end )"
                             Case Else
-                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -" & 검색조건_여신한도일수 & " else -b.여신일수 end"
+                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -(" & 검색조건_여신한도일수 & ") else -b.여신일수 end"
                                 여신기준일_datestr = 여신기준일_datestr & ", " & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT & ")"
                         End Select
 
@@ -513,7 +513,7 @@ Partial Public Class cls거래처원장
                                 여신기준일_datestr = "subdate(" & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT
                                 여신기준일_datestr = 여신기준일_datestr & ",  case when b.여신일수 = 0 or b.여신일수 is null then " & 검색조건_여신한도일수 & " else b.여신일수 end )"
                             Case Else
-                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -" & 검색조건_여신한도일수 & " else -b.여신일수 end"
+                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -(" & 검색조건_여신한도일수 & ") else -b.여신일수 end"
                                 여신기준일_datestr = 여신기준일_datestr & ", " & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT & ")"
                         End Select
 
@@ -613,7 +613,7 @@ Partial Public Class cls거래처원장
                                 여신기준일_datestr = "subdate(" & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT
                                 여신기준일_datestr = 여신기준일_datestr & ",  case when b.여신일수 = 0 or b.여신일수 is null then " & 검색조건_여신한도일수 & " else b.여신일수 end )"
                             Case Else
-                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -" & 검색조건_여신한도일수 & " else -b.여신일수 end"
+                                여신기준일_datestr = "dateadd(day, case when b.여신일수 = 0 or b.여신일수 is null then -(" & 검색조건_여신한도일수 & ") else -b.여신일수 end"
                                 여신기준일_datestr = 여신기준일_datestr & ", " & DbManager.DATE_QT & 검색조건_기준일자.ToShortDateString & DbManager.DATE_QT & ")"
                         End Select
 
