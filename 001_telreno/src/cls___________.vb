@@ -542,15 +542,15 @@ Public Class cls거래처별매입매출실적표
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
                         & "' THEN 전표.매출원가 ELSE 0 END) as 매출원가합계"
                     If bVAT포함매출 Then str전표Select = str전표Select _
-                        & ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 _
+                        & ",SUM(CASE WHEN (전표.전표종류='" & cls전표종류.매출 _
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
-                        & "' AND 전표.부가세 <> 0 THEN 전표.합계금액 ELSE 0 END) as 매출금액합계" _
-                        & ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 _
+                        & "') AND 전표.부가세 <> 0 THEN 전표.합계금액 ELSE 0 END) as 매출금액합계" _
+                        & ",SUM(CASE WHEN (전표.전표종류='" & cls전표종류.매출 _
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
-                        & "' AND 전표.부가세 <> 0 THEN 전표.부가세 ELSE 0 END) as 매출부가세합계" _
-                        & ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 _
+                        & "') AND 전표.부가세 <> 0 THEN 전표.부가세 ELSE 0 END) as 매출부가세합계" _
+                        & ",SUM(CASE WHEN (전표.전표종류='" & cls전표종류.매출 _
                         & "' OR 전표.전표종류='" & cls전표종류.AS선출고 _
-                        & "' AND 전표.부가세 <> 0 THEN 전표.매출원가 ELSE 0 END) as 매출원가합계"
+                        & "') AND 전표.부가세 <> 0 THEN 전표.매출원가 ELSE 0 END) as 매출원가합계"
 
                     str전표Select = str전표Select _
                         & ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 _
