@@ -1388,6 +1388,10 @@ Public Class cls상품현재고
         strSQLtop = ""
         strSQL_Limit = ""
         str검색어SQL = toSqlText(str검색어)
+
+        n개수 = 0
+        d합계금액 = 0
+
         '-------------------------------------------------------------------------------
         setodbcCmd(odbccmd, rs)
         '-------------------------------------------------------------------------------
@@ -1629,10 +1633,6 @@ Public Class cls상품현재고
 
                     Dim i As Integer
                     i = 0
-                    ' n개수 and d합계금액 are reset only when rows come back. With none they keep the
-                    ' caller's values.
-                    n개수 = 0
-                    d합계금액 = 0
                     Dim x As Integer
                     Dim ob데이타 As Object
                     Dim n단가 As Double
