@@ -277,6 +277,7 @@ Partial Public Class DatabaseSettingsForm
             End If
         Catch ex As Exception
             result = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Private Sub set거래처마스터필드정보()
@@ -299,6 +300,7 @@ Partial Public Class DatabaseSettingsForm
             End If
         Catch ex As Exception
             result = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Private Sub set상품분류필드정보_가져오기()
@@ -321,6 +323,7 @@ Partial Public Class DatabaseSettingsForm
             End If
         Catch ex As Exception
             result = False
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
