@@ -168,6 +168,41 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub Client_EditShowsTheSavedBusinessFieldsInTheirOwnColumns()
+        Login("t5100g", "5100")
+        AddPartner("C001", "호랑이상사", "2")
+        Answer(DialogResult.OK)
+        Dim f As ClientInfoForm = Open5100()
+        Search5100(f, "전체=0", "", "200", False)
+        Ui.ClickTool(f, "수정")
+        Text(f, "ed사업자번호").Text = "123-45-67890"
+        Text(f, "ed상호").Text = "호랑이"
+        Text(f, "ed주소").Text = "서울"
+        Text(f, "ed업태").Text = "도매"
+        Press(f, "btnWrite")
+        Dim sheet As FarPoint.Win.Spread.SheetView = Field(Of FarPoint.Win.Spread.FpSpread)(f, "spread거래처마스터").ActiveSheet
+        ' columns 3, 4, 14 and 17 of strFieldArray: 사업자번호, 상호, 주소, 업태
+        Assert.Equal({"123-45-67890", "호랑이", "서울", "도매"}, {sheet.Cells(0, 3).Text, sheet.Cells(0, 4).Text, sheet.Cells(0, 14).Text, sheet.Cells(0, 17).Text})
+        f.Close()
+        Assert.True(Ui.Shown.Count = 0, String.Join("|", Ui.Shown))
+    End Sub
+
+    <Fact>
+    Public Sub Client_SearchWithNoRowsClearsTheCreditLimitFields()
+        Login("t5100c", "5100")
+        AddPartner("C001", "호랑이상사", "2")
+        TestDb.Scalar("INSERT INTO " & cls거래처여신한도.TBLNAME_거래처여신한도 & " (거래처코드, 여신한도액, 계좌번호) VALUES ('C001', 300000, '123-45')")
+        Answer(DialogResult.OK)
+        Dim f As ClientInfoForm = Open5100()
+        Search5100(f, "전체=0", "", "200", False)
+        Assert.Equal("123-45", Text(f, "ed결제계좌").Text)
+        Assert.Empty(Search5100(f, "전체=0", "없는거래처", "200", False))
+        Assert.Equal({"", ""}, {Text(f, "ed여신한도액").Text, Text(f, "ed결제계좌").Text})
+        f.Close()
+        Assert.True(Ui.Shown.Count = 0, String.Join("|", Ui.Shown))
+    End Sub
+
+    <Fact>
     Public Sub Client_EmptyNameIsRefusedAndSavesNothing()
         Login("t5100n", "5100")
         Answer(DialogResult.OK)
