@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 5: the cash voucher screen 2110 opened from 2100's 신규 popup (입금/출금), 수정 and 조회,
+''' The cash voucher screen 2110 opened from 2100's 신규 popup (입금/출금), 수정 and 조회,
 ''' and the tax invoice screen 2106 opened by 2100's 계산서 tool.
 ''' </summary>
 <Collection("db")>

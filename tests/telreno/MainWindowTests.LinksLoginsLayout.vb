@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 18: the main window's (and issue 22: 7010's) web links, the three login tries and the layout at the default size.
+''' The main window's (and 7010's) web links, the three login tries and the layout at the default size.
 ''' </summary>
 Partial Public Class MainWindowTests
 
@@ -13,7 +13,7 @@ Partial Public Class MainWindowTests
             seen.Add(Ui.Opened(Sub() Link(l)))
             Assert.True(main.Visible AndAlso Not main.IsDisposed)
         Next
-        ' Issue 22: 7010's links (tab 사용자인증), 7010 opened by the main window's 환경설정 link.
+        ' 7010's links (tab 사용자인증), 7010 opened by the main window's 환경설정 link.
         Link(main.llb환경설정)
         Dialog7010.SettingsTabControl.SelectedTab = Dialog7010.SettingsTabControl.Tabs("사용자인증")
         For Each l As LinkLabel In {Dialog7010.LinkLabel1, Dialog7010.llb인증키요청}

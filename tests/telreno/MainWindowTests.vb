@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports FarPoint.Win.Spread
 
 ''' <summary>
-''' Issue 6: the main window as the program starts it (New frmMain, its Load): first run, login,
+''' The main window as the program starts it (New frmMain, its Load): first run, login,
 ''' launchers, 사내게시판, the status tabs, log-out.
 ''' </summary>
 <Collection("db")>

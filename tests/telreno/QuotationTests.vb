@@ -1,7 +1,7 @@
 Imports System.Data.Odbc
 
 ''' <summary>
-''' Issue 11: the quotation screens (1100, and 1120, 1110, 1115 from its tools), 1200, the plug-in
+''' The quotation screens (1100, and 1120, 1110, 1115 from its tools), 1200, the plug-in
 ''' launchers and the screens nothing opens (0094, 2113, 2115), reached as the program reaches them.
 ''' </summary>
 <Collection("db")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 10: 2510/2520 settlement reports, opened from the main window's tools, on vouchers posted
+''' 2510/2520 settlement reports, opened from the main window's tools, on vouchers posted
 ''' the way 2120 posts them.
 ''' </summary>
 <Collection("db")>
@@ -77,7 +77,7 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>
-    ''' Issue 16: the new database's own chart carries a purchase and a sale into 3005's day sums (the VAT
+    ''' The new database's own chart carries a purchase and a sale into 3005's day sums (the VAT
     ''' paid and the cost of sales on their debit side) and into 2510's income and balance rows.
     ''' </summary>
     <Fact>
@@ -165,7 +165,7 @@ Public Class ReportTests
         f.Close()
     End Sub
 
-    ''' <summary>Issue 25: 기간 runs the report from the start to the end date set, against the period before.</summary>
+    ''' <summary>기간 runs the report from the start to the end date set, against the period before.</summary>
     <Fact>
     Public Sub PeriodChoiceSumsTheDaysFromStartToEnd()
         Dim main As frmMain = Start()
@@ -184,7 +184,7 @@ Public Class ReportTests
         f.Close()
     End Sub
 
-    ''' <summary>Issue 34: a period that starts on the 31st is compared with the period from the last day of the shorter month before.</summary>
+    ''' <summary>A period that starts on the 31st is compared with the period from the last day of the shorter month before.</summary>
     <Fact>
     Public Sub PeriodStartingOnThe31stAfterAShorterMonth()
         Dim main As frmMain = Start()

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 9: the voucher screens 2100 (list), 2120 (매입/매출 voucher), 2101, 2105 and 2030,
+''' The voucher screens 2100 (list), 2120 (매입/매출 voucher), 2101, 2105 and 2030,
 ''' opened as the main window opens them and driven through their tools, editors and grids.
 ''' </summary>
 <Collection("db")>
@@ -206,7 +206,7 @@ Public Class VoucherTests
         Assert.Equal(0, Count(cls매입매출장.TBLNAME_매입매출장, cls전표종류.매출))
         Assert.Equal(0, Count(cls거래처원장.TBLNAME_거래처원장, cls전표종류.매출))
     End Sub
-    ' Issue 34: a product picked on a line without a quantity gets quantity 1 and that line's amounts.
+    ' A product picked on a line without a quantity gets quantity 1 and that line's amounts.
     <Fact>
     Public Sub AProductPickedOnALineWithoutQuantityIsPricedForOne()
         Setup()
@@ -434,7 +434,7 @@ Public Class VoucherTests
                                                            End Sub)
     End Sub
 
-    ' Issue 31: a non-number typed in 2110's 금액, in the 은행금액 dialog before 확인 and in a 6100 price before 저장
+    ' A non-number typed in 2110's 금액, in the 은행금액 dialog before 확인 and in a 6100 price before 저장
     ' opens the error window; the screen or dialog stays open with what was typed, and nothing is written or deleted.
     <Fact>
     Public Sub ANonNumberTypedInAnAmountShowsTheErrorAndTheScreenStaysAsItWas()
