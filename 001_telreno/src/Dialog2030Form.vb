@@ -258,8 +258,7 @@ Partial Public Class Dialog2030Form
     ' 선택된 구매상세의 상품리스트 해당 스프레드 화면에 표시
     '-----------------------------------------------------------------------
     Private Function displaySpread상품리스트() As Boolean
-        Dim bln_Return As Boolean = True
-        Return bln_Return
+        Return True
     End Function
     '-----------------------------------------------------------------------
     ' 스프레드의 선택된 행의 값을 구하여 현재 보관하고 있는 카드내역에 대입

@@ -870,7 +870,6 @@ Public Class cls자동분개
     ''' </summary>
     Private Function 계정원장기록(ByRef 전표 As cls전표) As Boolean
         Dim bResult As Boolean = False
-        Dim bProcResult As Boolean
         Try
             Dim m_계정원장 As New cls계정원장("")
             Dim n매출원가 As Double = 0d
@@ -905,40 +904,31 @@ Public Class cls자동분개
                     If 분개_재고조정(전표, m_계정원장) = False Then Exit Try
 
                 Case cls전표종류.대체
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case cls전표종류.AS입고
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case cls전표종류.AS출고
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case cls전표종류.AS교체
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case cls전표종류.데모수탁
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case cls전표종류.데모위탁
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case cls전표종류.판매수탁
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case cls전표종류.판매위탁
-                    bProcResult = True
-                    Return bProcResult
+                    Return True
 
                 Case Else
-                    bProcResult = False
-                    Return bProcResult
+                    Return False
             End Select
 
             bResult = True
