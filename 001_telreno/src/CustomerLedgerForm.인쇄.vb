@@ -321,7 +321,7 @@ NextPage:
                                         ElseIf s_transaction_type = cls전표종류.출금 Then
                                             item_brush = New System.Drawing.SolidBrush(clr출금)
                                         End If
-                                        item_font = New Font("굴림", CSng(2.8), FontStyle.Regular, GraphicsUnit.Millimeter)
+                                        item_font = New Font("굴림", 2.8F, FontStyle.Regular, GraphicsUnit.Millimeter)
 
                                     Case 4
                                         item_font = font상품

@@ -158,7 +158,7 @@ NextPage:
                 item_refs = New String() {"C", "C", "C", "C", "C", "C", "C", "C", "C"}
 
                 '---------------------------------------------------------------------------
-                items = New String() {CStr(0), CStr(2), CStr(3), CStr(6), CStr(4), CStr(COL_직원긴급연락처), CStr(7), CStr(8), CStr(COL_직원급여통장)}
+                items = New String() {CStr(COL_사용자아이디), CStr(COL_직원번호), CStr(COL_직원명), CStr(COL_직원부서), CStr(COL_직원직급), CStr(COL_직원긴급연락처), CStr(COL_직원입사일자), CStr(COL_직원재직여부), CStr(COL_직원급여통장)}
 
                 paddings = New Double() {21, 20, 15, 30, 13, 27, 21, 8, 38}
                 ' Right edges in mm. Each spaces(i) equals lefts(i + 1) and is used for right

@@ -289,7 +289,7 @@ Partial Public Class ProductMasterForm
             ' Spread column indexes are kept as strings. The value 4 in the third column is
             ' matched by Select Case and replaced by a composed text, so it is not read as one
             ' cell.
-            words = {CStr(19), CStr(0), CStr(4), CStr(17)}
+            words = {CStr(COL_LIST.상품분류코드), CStr(COL_LIST.상품분류명), CStr(COL_LIST.상품명), CStr(COL_LIST.상품기초재고)}
             ArrayColWidth = {20.0F, 27.0F, 133.0F, 13.0F}
             ' Right edges in mm, used to right-align non-"C" columns. xpos holds the left
             ' edges of the same columns.
@@ -303,14 +303,14 @@ Partial Public Class ProductMasterForm
             If Me.opt인쇄포함.Enabled = True Then
                 If Me.opt인쇄포함.CheckedIndex = 0 Then
                     aligns(f) = "기초재고"
-                    words(f) = CStr(17)
+                    words(f) = CStr(COL_LIST.상품기초재고)
                 Else
                     aligns(f) = "현재고"
-                    words(f) = CStr(18)
+                    words(f) = CStr(COL_LIST.상품현재고)
                 End If
             Else
                 aligns(f) = ""
-                words(f) = CStr(18)
+                words(f) = CStr(COL_LIST.상품현재고)
             End If
 
             For f = 0 To UBound(xpos_r)
@@ -412,7 +412,7 @@ Partial Public Class ProductMasterForm
                             If b_break = False Then
                                 strAlignType = words(icx)
                                 Select Case strAlignType
-                                    Case CStr(4)
+                                    Case CStr(COL_LIST.상품명)
                                         ' The composed text is columns 2, 3, [4], 5 and 6,
                                         ' then column 1, each trimmed.
                                         txt = Trim(cls공통.checknull(spd.Cells(n_상품마스터의User_row, 2).Text, "S")) & "/"

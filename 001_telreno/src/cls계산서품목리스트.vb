@@ -372,7 +372,7 @@ write레코드_return:
 
             strQuery = "DELETE FROM " & TBLNAME_계산서품목리스트
             strQuery = strQuery & " WHERE 등록일자=" & cls공통.getStrDate(dt등록일자)
-            strQuery = strQuery & " AND 등록번호=" & CType(n등록번호, String)
+            strQuery = strQuery & " AND 등록번호=" & n등록번호
 
             odbccmd.CommandText = strQuery
             odbccmd.ExecuteNonQuery()
