@@ -467,10 +467,10 @@ Public Class cls거래처마스터
     Public Function get레코드(ByVal str거래처코드 As String) As Boolean
         Return get레코드_internal(g_odbcConnection, g_odbcTrans, str거래처코드)
     End Function
-    Public Function get레코드(ByRef g_odbcConnection As OdbcConnection, ByRef g_odbcTrans As OdbcTransaction, ByVal str거래처코드 As String) As Boolean
-        Return get레코드_internal(g_odbcConnection, g_odbcTrans, str거래처코드)
+    Public Function get레코드(ByRef odbcConnection As OdbcConnection, ByRef odbcTrans As OdbcTransaction, ByVal str거래처코드 As String) As Boolean
+        Return get레코드_internal(odbcConnection, odbcTrans, str거래처코드)
     End Function
-    Private Function get레코드_internal(ByRef g_odbcConnection As OdbcConnection, ByRef g_odbcTrans As OdbcTransaction, ByVal str거래처코드 As String) As Boolean
+    Private Function get레코드_internal(ByRef odbcConnection As OdbcConnection, ByRef odbcTrans As OdbcTransaction, ByVal str거래처코드 As String) As Boolean
         Dim b_ret As Boolean = True
         Dim odbcCmd As OdbcCommand
         Dim odbcRd As OdbcDataReader
@@ -483,8 +483,8 @@ Public Class cls거래처마스터
             Dim strFields As String
             Dim strCondition As String
             Call setodbcCmd(odbcCmd, odbcRd)
-            odbcCmd.Connection = g_odbcConnection
-            odbcCmd.Transaction = g_odbcTrans
+            odbcCmd.Connection = odbcConnection
+            odbcCmd.Transaction = odbcTrans
             If Common.g_작업환경.DB분리여부_거래처마스터 Then
                 With Common.g_작업환경.m_cls거래처마스터_필드정보
                     strFields = .getSelectFields거래처마스터("")
