@@ -2627,7 +2627,7 @@ finishedWithoutExit:
         Call resetodbcCmd(odbcCmd, odbcRd)
     End Function
 
-    Public Function get레코드(ByRef g_odbcConnection As Odbc.OdbcConnection, ByRef g_odbcTrans As Odbc.OdbcTransaction, Optional ByVal only상품마스터 As Boolean = False) As Boolean
+    Public Function get레코드(ByRef odbcConnection As Odbc.OdbcConnection, ByRef odbcTrans As Odbc.OdbcTransaction, Optional ByVal only상품마스터 As Boolean = False) As Boolean
 
         Dim odbcCmd As Odbc.OdbcCommand
         Dim odbcRd As Odbc.OdbcDataReader
@@ -2635,6 +2635,8 @@ finishedWithoutExit:
         get레코드 = True
         Try
             Call setodbcCmd(odbcCmd, odbcRd)
+            odbcCmd.Connection = odbcConnection
+            odbcCmd.Transaction = odbcTrans
 
             odbcCmd.CommandText = getSQL(only상품마스터)
 
