@@ -427,7 +427,7 @@ Partial Public Class Dialog2030Form
                     m_카드내역검색.카드번호 = m_cls카드내역.카드번호
                     m_카드내역검색.ID = m_cls카드내역.ID
 
-                    If Not m_카드내역검색.get카드내역레코드() Then Exit For
+                    If Not m_카드내역검색.get카드내역레코드() Then n실패건 += 1 : Exit For
 
                     '입금이 체크되어 있고 카드번호가 있으며 아직 입금되지 않은 경우
                     If m_cls카드내역.카드번호 <> "" And _

@@ -295,6 +295,18 @@ Public Class VoucherTests
         ClickCheck(sp, 0, 1)
         Assert.Equal("N", CStr(TestDb.Scalar(카드.Replace("입출금여부, ", ""))))
     End Sub
+    ' A card line the run can't read stops it, and it says that lines were left undone.
+    <Fact>
+    Public Sub CardDepositRunStoppedByALineItCannotReadSaysSo()
+        Setup()
+        NewVoucher(Open2100(), "매출전표", "btn저장후닫기")
+        GetType(frmMain).GetMethod("launch2030", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlgMain, Nothing)
+        ClickCheck(Ctl(Of FarPoint.Win.Spread.FpSpread)(Dialog.Dialog2030, "spread카드매출리스트"), 0, 0)
+        TestDb.Scalar("DROP TABLE " & cls신용카드.TBLNAME_신용카드)
+        Dim tb = Ctl(Of ToolBar)(Dialog.Dialog2030, "ToolBar1")
+        Raise(tb, "OnButtonClick", New ToolBarButtonClickEventArgs(tb.Buttons.Cast(Of ToolBarButton).First(Function(b) CStr(b.Tag) = "일괄처리")))
+        Assert.Contains(Ui.Shown, Function(m) m.StartsWith("일괄처리 중 오류가 발생되어 처리되지 않은 자료가 있습니다."))
+    End Sub
     <Fact>
     Public Sub StatementOfTheSelectedVoucherGoesToThePreviewWithItsItems()
         Setup()
