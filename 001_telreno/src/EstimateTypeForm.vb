@@ -216,6 +216,7 @@ Public Class EstimateTypeForm
     End Sub
     Private Sub initDialogItems()
         Call loadConfig()
+        Call setVisible유형()
         sed검색어.Text = ""
 
     End Sub

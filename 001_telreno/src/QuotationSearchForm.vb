@@ -256,6 +256,7 @@ Public Class QuotationSearchForm
 
     Private Sub initDialogItems()
         Call loadConfig()
+        Call setVisible견적서()
 
         dt거래일자.Value = g_작업환경.작업일자
         dt시작일자.Value = g_작업환경.작업일자

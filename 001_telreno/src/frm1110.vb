@@ -225,6 +225,7 @@ Public Class frm1110
 
     Private Sub initDialogItems()
         loadConfig()
+        setVisible유형()
         Me.sed검색어.Text = ""
     End Sub
 

@@ -160,8 +160,9 @@ Public Class QuotationTests
         f.Close()
     End Sub
 
-    ' Two quotation types, each with one item row; 1100 opened from the main window's tool.
+    ' Two quotation types, each with one item row; 1100 opened from the main window's tool, its 기타 columns saved as shown.
     Private Function OpenTypes(ByVal main As frmMain) As QuotationSearchForm
+        For Each scr As String In New String() {"1100", "1120"} : telreno.cls환경설정.setConfigString만상폴더("열명_기타", "True", scr) : Next
         Exec("INSERT INTO " & cls상품분류.TBLNAME_상품분류 & " (상품분류코드, 상품분류명) VALUES ('A1', '모니터류')")
         Exec("INSERT INTO " & cls견적서유형.TBLNAME_견적서유형 & " (유형번호, 유형명칭, 사용여부) VALUES (1, '사무용 PC', 'Y'), (2, '게임용 PC', 'N')")
         Exec("INSERT INTO " & cls견적서유형항목.TBLNAME_견적서유형항목 & " (유형번호, 순서, 상품분류코드, 사용여부) VALUES (1, 1, 'A1', 'Y'), (2, 1, 'B1', 'N')")
@@ -180,6 +181,7 @@ Public Class QuotationTests
         Dim types As FarPoint.Win.Spread.FpSpread = Field(Of FarPoint.Win.Spread.FpSpread)(t, "spread견적서유형")
         Dim items As FarPoint.Win.Spread.FpSpread = Field(Of FarPoint.Win.Spread.FpSpread)(t, "spread견적서유형항목")
         Assert.Equal("1100", t.m_strCallerID)
+        Assert.True(types.ActiveSheet.Columns(3).Visible And Field(Of FarPoint.Win.Spread.FpSpread)(q, "spread견적서").ActiveSheet.Columns(11).Visible)
         Assert.Equal("1,2", Column(types, 1))
         Assert.Equal("모니터류|Y", Column(items, 3) & "|" & Column(items, 0))
         ClickCell(types, 1, 2)
@@ -203,6 +205,7 @@ Public Class QuotationTests
         Pump()
         Dim r As frm1110 = Application.OpenForms.OfType(Of frm1110)().Single()
         Assert.Equal("1100", r.m_strCallerID)
+        Assert.True(Field(Of FarPoint.Win.Spread.FpSpread)(r, "spread견적서유형").ActiveSheet.Columns(3).Visible)
         Assert.Equal("사무용 PC,게임용 PC", Column(Field(Of FarPoint.Win.Spread.FpSpread)(r, "spread견적서유형"), 2))
         Assert.Equal("모니터류", Column(Field(Of FarPoint.Win.Spread.FpSpread)(r, "spread견적서유형항목"), 3))
         Assert.Empty(Ui.Shown)
