@@ -298,8 +298,8 @@ Public Class EstimateTypeForm
             ' 내용보이기.
             If spread견적서유형.ActiveSheet.RowCount > 0 Then
                 spread견적서유형.ActiveSheet.ActiveRowIndex = 0
-                Call display항목(0)
             End If
+            Call display항목(0)
 
             Call set검색결과()
 

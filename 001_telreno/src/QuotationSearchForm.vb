@@ -354,8 +354,8 @@ Public Class QuotationSearchForm
             'row0을 active로 하고 품목spread load
             If spread견적서.ActiveSheet.RowCount > 0 Then
                 spread견적서.ActiveSheet.ActiveRowIndex = 0
-                Call display품목(0)
             End If
+            Call display품목(0)
 
             Call set검색결과()
 

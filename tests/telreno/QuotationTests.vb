@@ -156,6 +156,7 @@ Public Class QuotationTests
         Field(Of DateTimePicker)(f, "dt종료일자").Value = #2024-03-31#
         search.PerformClick()
         Assert.Equal(0, spread.ActiveSheet.RowCount)
+        Assert.Equal(0, items.ActiveSheet.RowCount)
         Assert.Empty(Ui.Shown)
         f.Close()
     End Sub
@@ -191,6 +192,9 @@ Public Class QuotationTests
         Field(Of Button)(t, "btn검색").PerformClick()
         Assert.Equal("게임용 PC", Column(types, 2))
         Assert.Equal("B1", Column(items, 2))
+        Field(Of TextBox)(t, "sed검색어").Text = "없는 유형"
+        Field(Of Button)(t, "btn검색").PerformClick()
+        Assert.Equal(0, items.ActiveSheet.RowCount)
         Assert.Empty(Ui.Shown)
         Ui.ClickTool(t, "닫기")
         Assert.False(t.Visible)
