@@ -1037,7 +1037,7 @@ NextPage:
                 e.Graphics.DrawString(message, font거래처, brush, x, y)
 
                 '### 기준일
-                message = "기준일: " & DateTime.Now.ToShortDateString
+                message = "기준일: " & If(m_cls거래처원장.검색조건_b기준일자, m_cls거래처원장.검색조건_기준일자, DateTime.Now).ToShortDateString
                 stringSize = e.Graphics.MeasureString(message, font거래처)
                 x = base_x + mm2unit(dblWidth) - stringSize.Width
                 e.Graphics.DrawString(message, font거래처, brush, x, y)

@@ -92,12 +92,17 @@ Public Class LedgerTests
         f.Close()
     End Sub
 
+    ''' <summary>Searched as of a past 기준일자, the print heads the page with that date.</summary>
     <Fact>
     Public Sub BalancesPrintPutsTheRightColumnWhereTheCodeDraws()
         Setup("5300")
         Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
         Dim f As SupplierBalanceForm = Open5300()
+        f.dt기준일자.Checked = True
+        f.dt기준일자.Value = #3/10/2026#
+        f.btn검색.PerformClick()
         Dim words As String = MasterDataTests.Printed(Sub() Ui.ClickTool(f, "인쇄"), "수금예정액")
+        Assert.Contains(">2026-03-10<", words)
         ' the last column's title ends at the column's right edge, 194 mm from the left margin
         Dim right As Double = Val(Text.RegularExpressions.Regex.Match(words, "xMax=""([\d.]+)""[^>]*>수금예정액<").Groups(1).Value) * 25.4 / 72
         Assert.InRange(right, g_작업환경.일반보고서_여백_왼쪽 + 192, g_작업환경.일반보고서_여백_왼쪽 + 196)
