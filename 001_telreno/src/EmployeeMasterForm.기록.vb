@@ -382,7 +382,7 @@ Partial Public Class EmployeeMasterForm
         Dim strA As String
         Dim strB As String
         strNewID = Format(m_직원마스터.getMaxID직원마스터(), "000")
-        strA = Chr((DateTime.Now.Year - 1995) + 65)
+        strA = Chr((DateTime.Now.Year - 1995) Mod 26 + 65)
         Dim d As DateTime = DateTime.Now
         strB = Chr(d.Month + 64)
         get신규직원번호 = strA & strB & strNewID

@@ -655,7 +655,7 @@ Public Class MasterDataTests
         Text(f, "ed직원번호").Text = ""
         Press(f, "btn신규번호")
         Dim no As String = Text(f, "ed직원번호").Text
-        Assert.Equal(5, no.Length)
+        Assert.Matches("^[A-Z]{2}[0-9]{3}$", no)
         Text(f, "ed사용자아이디").Text = "kim"
         Text(f, "ed사용자암호").Text = "pw1"
         Text(f, "ed직원명").Text = "김영희"
