@@ -440,7 +440,7 @@ Public Class cls거래처마스터
         Do While True
             ID = getMaxID거래처마스터()
             strID = Format(ID, "0000")
-            strCode = Chr((Date.Now.Year - 1995) + 65) & Chr(Date.Now.Month + 64) & Format(Date.Now.Day, "00") & strID
+            strCode = Chr((Date.Now.Year - 1995) Mod 26 + 65) & Chr(Date.Now.Month + 64) & Format(Date.Now.Day, "00") & strID
             With Common.g_작업환경.m_cls거래처마스터_필드정보
                 strSQL = "SELECT " & .거래처코드 & " FROM " & cls거래처마스터.TBLNAME_거래처마스터
                 strSQL = strSQL & " WHERE " & .거래처코드 & "='" & SqlText(strCode) & "'"

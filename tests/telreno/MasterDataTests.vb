@@ -104,7 +104,7 @@ Public Class MasterDataTests
         Dim f As ClientInfoForm = Open5100()
         Ui.ClickTool(f, "추가")
         Dim code As String = Text(f, "ed거래처코드").Text
-        Assert.NotEqual("", code)
+        Assert.Matches("^[A-Z]{2}[0-9]{6}$", code)
         Assert.Equal(1, CInt(TestDb.Scalar("SELECT 일련번호 FROM " & cls일련번호발행대장.TBLNAME_일련번호발행대장)))
         Text(f, "ed거래처명").Text = "호랑이상사"
         Text(f, "ed기초외상매출금액").Text = "50,000"
