@@ -889,7 +889,7 @@ Partial Public Class cls거래처원장
                 .SetValue(rowIndexLoad, 9, cls작업환경.format_internal(cls연초이월.합계운반비))
                 .SetValue(rowIndexLoad, 25, "7")
                 rowIndexLoad += 1
-                d거래금액 = cls연초이월.합계매출금액 + cls연초이월.합계AS선출고금액 + cls연초이월.합계용역매출금액 + cls연초이월.합계운반비
+                d거래금액 = cls연초이월.합계매출금액 + cls연초이월.합계용역매출금액 + cls연초이월.합계운반비
                 .AddRows(rowIndexLoad, 1)
                 .Rows(rowIndexLoad).ForeColor = Color.Green
                 .SetValue(rowIndexLoad, 4, "(매출 총계)")

@@ -190,6 +190,23 @@ Public Class LedgerTests
         f.Close()
     End Sub
 
+    ''' <summary>5310: an AS advance shipment, part of the sales total, counts once in the grand total and the receivable subtotal.</summary>
+    <Fact>
+    Public Sub LedgerCountsAnAdvanceShipmentOnceInTheSalesTotals()
+        Setup("5310")
+        Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
+        Post(cls전표종류.AS선출고, #3/3/2026#, "C001", 10000, 10000)
+        Dialog.EnsureDialog5310()
+        Dim f As CustomerLedgerForm = Dialog.Dialog5310
+        f.Show()
+        Application.DoEvents()
+        f.ed거래처명.Text = "가나상사=C001"
+        f.btn검색.PerformClick()
+        Dim sheet = f.spread거래처원장.ActiveSheet, labels() As String = Rows(sheet, 4).Split(","c)
+        Assert.Equal("60,000|10,000|60,000|60,000", String.Join("|", {"매출(상품) 합계금액", "(AS선출고 합계금액)", "(매출 총계)", "(외상매출금 소계)"}.Select(Function(t) sheet.Cells(Array.IndexOf(labels, t), 9).Text)))
+        f.Close()
+    End Sub
+
     ''' <summary>3005 closes February and March: day closings, and the month closings 5300's 현잔액집계 then sums.</summary>
     <Fact>
     Public Sub DailyClosingBatchClosesDaysAndMonths()
