@@ -207,10 +207,10 @@ Partial Public Class cls거래처원장
                     Dim datePublish = Date.Parse(cls공통.checknull(dr("거래일자"), "S"))
                     Dim s거래일자 As String = datePublish.ToShortDateString
 
-                    ' nYEAR holds the month number and nDay the day of the year. The break checks
-                    ' compare only these numbers.
-                    nYEAR = datePublish.Month
-                    nDay = datePublish.DayOfYear
+                    ' nYEAR holds the year and month and nDay the year and day of the year. The break
+                    ' checks compare only these numbers.
+                    nYEAR = datePublish.Year * 100 + datePublish.Month
+                    nDay = datePublish.Year * 1000 + datePublish.DayOfYear
 
                     Dim nTempNo As Integer = cls공통.checknull(dr("전표번호"), "N")
                     s전표종류 = cls공통.checknull(dr("전표종류"), "S")

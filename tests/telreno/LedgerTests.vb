@@ -169,17 +169,19 @@ Public Class LedgerTests
         b.Close()
     End Sub
 
-    ''' <summary>5310: sales on the 2nd of February and of March each close their own day before the month closes.</summary>
-    <Fact>
-    Public Sub LedgerClosesTheDayBetweenTheSameDayOfTwoMonths()
+    ''' <summary>5310: sales on the same day of two months, also of two years, each close their own day before the month closes.</summary>
+    <Theory>
+    <InlineData("2026-02-02")>
+    <InlineData("2025-03-02")>
+    Public Sub LedgerClosesTheDayBetweenTheSameDayOfTwoMonths(ByVal 첫날 As String)
         Setup("5310")
-        Post(cls전표종류.매출, #2/2/2026#, "C001", 10000, 10000)
+        Post(cls전표종류.매출, Date.Parse(첫날), "C001", 10000, 10000)
         Post(cls전표종류.매출, #3/2/2026#, "C001", 50000, 50000)
         Dialog.EnsureDialog5310()
         Dim f As CustomerLedgerForm = Dialog.Dialog5310
         f.Show()
         Application.DoEvents()
-        f.dt시작일자.Value = #2/1/2026#
+        f.dt시작일자.Value = Date.Parse(첫날)
         f.dt종료일자.Value = 작업일
         f.ed거래처명.Text = "가나상사=C001"
         f.btn검색.PerformClick()
