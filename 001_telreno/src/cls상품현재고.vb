@@ -1408,8 +1408,8 @@ Public Class cls상품현재고
         Dim strSQL_상품분류코드 As String
         Dim n As Integer
         Dim s데이타타입 As String
-        ' The SELECT is assembled only when DB분리여부_상품마스터 is set.
-        If g_작업환경.DB분리여부_상품마스터 = True Then
+        ' The field map names the master's columns whether or not the master is kept in a separate
+        ' database, so the SELECT is built the same way in both cases.
             With g_작업환경.m_cls상품마스터_필드정보
 
                 strSQL = "SELECT " & strSQLtop & " 재고.*"
@@ -1617,7 +1617,6 @@ Public Class cls상품현재고
                     strSQL = strSQL & " ORDER BY " & strSQL_GroupBy
                 End If
             End With
-        End If
             '-------------------------------------------------------------------------------
             strSQL = strSQL & strSQL_Limit
             '-------------------------------------------------------------------------------

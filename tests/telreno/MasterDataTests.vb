@@ -529,6 +529,24 @@ Public Class MasterDataTests
         f.Close()
     End Sub
 
+    ''' <summary>The stock listing of one voucher kind lists the products with the product master in the main database too.</summary>
+    <Fact>
+    Public Sub Product_StockListingWithTheProductMasterInTheMainDatabase()
+        Login("t6100l", "6100")
+        AddCategory()
+        AddProduct("01000001", "연필")
+        TestDb.Scalar("INSERT INTO " & cls상품현재고.TBLNAME_상품현재고 & " (상품코드, 재고기준일자, 재고구분, 상품현재고) VALUES ('01000001', ?, '4', 7)", cls기준일자종류.현재고)
+        Dim grid As New FarPoint.Win.Spread.FpSpread, n As Integer, sum As Double
+        grid.Sheets.AddRange({New FarPoint.Win.Spread.SheetView})
+        g_작업환경.DB분리여부_상품마스터 = False
+        Try
+            Assert.True(New cls상품현재고().loadSpread상품재고장2("test", cls전표종류.매입, grid, {"상품명", "현재고"}, 2, "", True, True, True, False, n, sum, False, False))
+        Finally
+            g_작업환경.DB분리여부_상품마스터 = True
+        End Try
+        Assert.Equal("1|연필|7", n & "|" & grid.ActiveSheet.Cells(0, 0).Text & "|" & grid.ActiveSheet.Cells(0, 1).Text)
+    End Sub
+
     ''' <summary>Types into a cell of an editor's grid as a user does; Enter then moves on as the key does.</summary>
     Private Shared Sub Type(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As String, ByVal text As String, Optional ByVal enter As Boolean = False)
         grid.CurrentCell = grid.Rows(row).Cells(column)
