@@ -43,7 +43,7 @@ Partial Public Class cls매입매출장
             d매출원가2 = 0
             Call DbManager.setodbcCmd(tmpCmd, tmpDataReader)
             Dim cls As cls상품마스터_필드정보
-            If g_작업환경.DB분리여부_상품마스터 Then
+            ' The field map names the master's columns whether or not the master is kept apart.
                 cls = g_작업환경.m_cls상품마스터_필드정보
                 sql = "SELECT 입출.*"
                 ' Every product master field either maps to a real column or becomes an empty
@@ -119,7 +119,6 @@ Partial Public Class cls매입매출장
                     sql = sql & " left join " & cls상품분류.TBLNAME_상품분류 & " 분류 ON (상품." & cls.상품분류코드 & "=분류.상품분류코드)"
                 End If
                 cls = Nothing
-            End If
 
 
             sql = sql & " ORDER BY 입출.ID"
@@ -262,7 +261,7 @@ Partial Public Class cls매입매출장
             d매출원가2 = 0
             Call DbManager.setodbcCmd(tmpCmd, tmpDataReader)
             Dim cls As cls상품마스터_필드정보
-            If g_작업환경.DB분리여부_상품마스터 Then
+            ' The field map names the master's columns whether or not the master is kept apart.
                 cls = g_작업환경.m_cls상품마스터_필드정보
                 sql = "SELECT 입출.*"
                 If cls.상품분류코드 <> "" Then
@@ -327,7 +326,6 @@ Partial Public Class cls매입매출장
                     sql = sql & " left join " & cls상품분류.TBLNAME_상품분류 & " 분류 ON (상품." & cls.상품분류코드 & "=분류.상품분류코드)"
                 End If
                 cls = Nothing
-            End If
 
 
             sql = sql & " ORDER BY 입출.ID"

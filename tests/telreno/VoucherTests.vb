@@ -256,6 +256,24 @@ Public Class VoucherTests
         Assert.Equal("2", Ctl(Of FarPoint.Win.Spread.FpSpread)(v, "spread매입매출장").ActiveSheet.Cells(0, 10).Text)
         v.Close()
     End Sub
+    ''' <summary>조회 loads the voucher's items with the product master in the main database too.</summary>
+    <Fact>
+    Public Sub ViewLoadsTheItemsWithTheProductMasterInTheMainDatabase()
+        Setup()
+        Dim f = Open2100()
+        NewVoucher(f, "매출전표", "btn저장후닫기")
+        g_작업환경.DB분리여부_상품마스터 = False
+        Try
+            Ui.ClickTool(f, "조회")
+            Application.DoEvents()
+            Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(Last2120(), "spread매입매출장").ActiveSheet
+            Assert.Equal("볼펜/2", sh.Cells(0, 5).Text & "/" & sh.Cells(0, 10).Text)
+        Finally
+            g_작업환경.DB분리여부_상품마스터 = True
+        End Try
+        Last2120().Close()
+    End Sub
+
     ' Clicks a check box cell of a grid, as a user does.
     Private Shared Sub ClickCheck(ByVal sp As FarPoint.Win.Spread.FpSpread, ByVal r As Integer, ByVal c As Integer)
         GetType(FarPoint.Win.Spread.FpSpread).GetMethod("Toggle", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sp, New Object() {r, c})
