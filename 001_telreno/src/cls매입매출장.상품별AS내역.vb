@@ -146,7 +146,8 @@ Partial Public Class cls매입매출장
             End With
 
             ' Each quantity column is non-zero only for its own slip kind. 매출 also needs a
-            ' matching 매출 row with 처리방법 '4' or '5'. Both 선출고 columns need 처리방법 '3' on the 선출고 join.
+            ' matching 매출 row with 처리방법 '4' or '5'. 선출고 needs 처리방법 '3' on the 선출고 join, 선출고환입
+            ' on the 환입 join (the return slip's own row).
             SQL = "select" _
                 & " 입출.거래일자, 입출.전표번호, 입출.전표종류, 입출.거래처코드" _
                 & strOR_상품 _
@@ -166,8 +167,8 @@ Partial Public Class cls매입매출장
                 & " then 입출.수량 else 0 end)" _
                 & " as 선출고" _
                 & " , (case when 입출.전표종류='" + cls전표종류.AS선출고 + "'" _
-                & " and 선출고.환입전표번호 is not null" _
-                & "       and (선출고.처리방법='" + "3" + "')" _
+                & " and 환입.환입전표번호 is not null" _
+                & "       and (환입.처리방법='" + "3" + "')" _
                 & " then 입출.수량 else 0 end)" _
                 & " as 선출고환입" _
                 & " , 입출.비고, 접수.접수번호, 입출.ID" _

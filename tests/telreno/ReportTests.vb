@@ -1,6 +1,6 @@
 ''' <summary>
 ''' 2510/2520 settlement reports, opened from the main window's tools, on vouchers posted
-''' the way 2120 posts them.
+''' the way 2120 posts them, and the after-sales list by product.
 ''' </summary>
 <Collection("db")>
 Public Class ReportTests
@@ -199,6 +199,24 @@ Public Class ReportTests
         Assert.Empty(Ui.Shown)
         Assert.Equal("50,000|10,000", Cells(f, 6, 1, 2))
         f.Close()
+    End Sub
+
+    ''' <summary>The after-sales list by product shows a returned pre-shipment's return quantity on the return slip's row, not on the pre-shipment's.</summary>
+    <Fact>
+    Public Sub AfterSalesListShowsTheReturnOnTheReturnSlip()
+        Start()
+        Assert.True(New cls데이터테이블("t").alterTableAS관리대장_매출전표번호("t")) ' as the program's start patches it
+        For Each r As Object() In {New Object() {#3/2/2026#, 1, 3}, New Object() {#3/9/2026#, 2, 1}}
+            TestDb.Scalar("INSERT INTO " & cls매입매출장.TBLNAME_매입매출장 & " (거래일자, 전표번호, 전표종류, 거래처코드, 상품코드, 수량, 자료종류, 폐기여부) VALUES (?, ?, '9', 'C001', 'P1', ?, '0', 'N')", r)
+        Next
+        TestDb.Scalar("INSERT INTO " & clsAS관리대장.TBLNAME_AS관리대장 & " (접수번호, 처리방법, 선출고일자, 선출고전표번호, 환입일자, 환입전표번호) VALUES ('A1', '3', ?, 1, ?, 2)", #3/2/2026#, #3/9/2026#)
+        Dim sp As New FarPoint.Win.Spread.FpSpread
+        sp.Sheets.AddRange({New FarPoint.Win.Spread.SheetView})
+        sp.ActiveSheet.ColumnCount = 12
+        Dim fields(11) As String
+        fields(0) = "거래일자"
+        Assert.True(New cls매입매출장("t").loadSpread상품별AS내역(sp, fields, 12, New cls매입매출장검색조건))
+        Assert.Equal("3|,|1", String.Join(",", Enumerable.Range(0, 2).Select(Function(r) sp.ActiveSheet.Cells(r, 10).Text & "|" & sp.ActiveSheet.Cells(r, 11).Text)))
     End Sub
 
 End Class
