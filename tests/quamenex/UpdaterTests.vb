@@ -181,7 +181,8 @@ Public Class UpdaterTests
         Assert.Contains("a.dll", r.text("txtBox"))
         Assert.Contains("b.txt", r.text("txtBox"))
         r.click("btnUpdate")
-        Assert.True(r.waitText("txtBox", "업데이트가 정상적으로 수행되었습니다."), r.text("txtBox") & r.allMessages())
+        ' lbMsg takes the message after the log's last DoEvents, so the update's handler has ended when it shows
+        Assert.True(r.waitText("lbMsg", "업데이트가 정상적으로 수행되었습니다."), r.text("txtBox") & r.allMessages())
         Assert.Equal(100000, New FileInfo(Path.Combine(m_strApp, "a.dll")).Length)
         Assert.Equal("new b", File.ReadAllText(Path.Combine(m_strApp, "b.txt")))
         Assert.False(Directory.Exists(Path.Combine(m_strApp, "update")))
